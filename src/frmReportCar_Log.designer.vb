@@ -1,0 +1,331 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmReportCar_Log
+    Inherits System.Windows.Forms.Form
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。  
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmReportCar_Log))
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.btnPrint = New System.Windows.Forms.ToolStripButton()
+        Me.btnExport = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnViewImage = New System.Windows.Forms.ToolStripButton()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.cmbEventList = New System.Windows.Forms.ComboBox()
+        Me.txtValue = New System.Windows.Forms.TextBox()
+        Me.cmbTerminal = New System.Windows.Forms.ComboBox()
+        Me.cmbItem = New System.Windows.Forms.ComboBox()
+        Me.dtpTo = New System.Windows.Forms.DateTimePicker()
+        Me.dtpFrom = New System.Windows.Forms.DateTimePicker()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.chkTerminal = New System.Windows.Forms.CheckBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.chkItem = New System.Windows.Forms.CheckBox()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.chkDate = New System.Windows.Forms.CheckBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.btnFind = New System.Windows.Forms.Button()
+        Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
+        Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.查看抓拍图片ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStrip1.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.SplitContainer1.SuspendLayout()
+        Me.ContextMenuStrip1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnPrint, Me.btnExport, Me.ToolStripSeparator1, Me.btnViewImage})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(722, 25)
+        Me.ToolStrip1.TabIndex = 0
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'btnPrint
+        '
+        Me.btnPrint.Image = My.Resources.Resources.printer
+        Me.btnPrint.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnPrint.Name = "btnPrint"
+        Me.btnPrint.Size = New System.Drawing.Size(49, 22)
+        Me.btnPrint.Text = "打印"
+        '
+        'btnExport
+        '
+        Me.btnExport.Image = My.Resources.Resources.export
+        Me.btnExport.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnExport.Name = "btnExport"
+        Me.btnExport.Size = New System.Drawing.Size(49, 22)
+        Me.btnExport.Text = "导出"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 25)
+        '
+        'btnViewImage
+        '
+        Me.btnViewImage.Image = CType(resources.GetObject("btnViewImage.Image"), System.Drawing.Image)
+        Me.btnViewImage.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnViewImage.Name = "btnViewImage"
+        Me.btnViewImage.Size = New System.Drawing.Size(97, 22)
+        Me.btnViewImage.Text = "查看抓拍图片"
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.cmbEventList)
+        Me.Panel1.Controls.Add(Me.txtValue)
+        Me.Panel1.Controls.Add(Me.cmbTerminal)
+        Me.Panel1.Controls.Add(Me.cmbItem)
+        Me.Panel1.Controls.Add(Me.dtpTo)
+        Me.Panel1.Controls.Add(Me.dtpFrom)
+        Me.Panel1.Controls.Add(Me.Label4)
+        Me.Panel1.Controls.Add(Me.chkTerminal)
+        Me.Panel1.Controls.Add(Me.Label2)
+        Me.Panel1.Controls.Add(Me.chkItem)
+        Me.Panel1.Controls.Add(Me.Label5)
+        Me.Panel1.Controls.Add(Me.chkDate)
+        Me.Panel1.Controls.Add(Me.Label3)
+        Me.Panel1.Controls.Add(Me.Label1)
+        Me.Panel1.Controls.Add(Me.btnFind)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Location = New System.Drawing.Point(0, 25)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(722, 98)
+        Me.Panel1.TabIndex = 1
+        '
+        'cmbEventList
+        '
+        Me.cmbEventList.DropDownHeight = 500
+        Me.cmbEventList.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbEventList.FormattingEnabled = True
+        Me.cmbEventList.IntegralHeight = False
+        Me.cmbEventList.Location = New System.Drawing.Point(295, 68)
+        Me.cmbEventList.Name = "cmbEventList"
+        Me.cmbEventList.Size = New System.Drawing.Size(129, 20)
+        Me.cmbEventList.TabIndex = 6
+        Me.cmbEventList.Visible = False
+        '
+        'txtValue
+        '
+        Me.txtValue.Enabled = False
+        Me.txtValue.Location = New System.Drawing.Point(295, 40)
+        Me.txtValue.Name = "txtValue"
+        Me.txtValue.Size = New System.Drawing.Size(129, 21)
+        Me.txtValue.TabIndex = 5
+        '
+        'cmbTerminal
+        '
+        Me.cmbTerminal.DropDownHeight = 300
+        Me.cmbTerminal.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbTerminal.Enabled = False
+        Me.cmbTerminal.FormattingEnabled = True
+        Me.cmbTerminal.IntegralHeight = False
+        Me.cmbTerminal.Location = New System.Drawing.Point(121, 67)
+        Me.cmbTerminal.Name = "cmbTerminal"
+        Me.cmbTerminal.Size = New System.Drawing.Size(129, 20)
+        Me.cmbTerminal.TabIndex = 4
+        '
+        'cmbItem
+        '
+        Me.cmbItem.DropDownHeight = 300
+        Me.cmbItem.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbItem.Enabled = False
+        Me.cmbItem.FormattingEnabled = True
+        Me.cmbItem.IntegralHeight = False
+        Me.cmbItem.Location = New System.Drawing.Point(121, 41)
+        Me.cmbItem.Name = "cmbItem"
+        Me.cmbItem.Size = New System.Drawing.Size(129, 20)
+        Me.cmbItem.TabIndex = 4
+        '
+        'dtpTo
+        '
+        Me.dtpTo.CustomFormat = "yyyy-MM-dd HH:mm"
+        Me.dtpTo.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.dtpTo.Location = New System.Drawing.Point(295, 14)
+        Me.dtpTo.Name = "dtpTo"
+        Me.dtpTo.ShowUpDown = True
+        Me.dtpTo.Size = New System.Drawing.Size(129, 21)
+        Me.dtpTo.TabIndex = 3
+        '
+        'dtpFrom
+        '
+        Me.dtpFrom.CustomFormat = "yyyy-MM-dd HH:mm"
+        Me.dtpFrom.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.dtpFrom.Location = New System.Drawing.Point(121, 14)
+        Me.dtpFrom.Name = "dtpFrom"
+        Me.dtpFrom.ShowUpDown = True
+        Me.dtpFrom.Size = New System.Drawing.Size(129, 21)
+        Me.dtpFrom.TabIndex = 3
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(265, 44)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(11, 12)
+        Me.Label4.TabIndex = 1
+        Me.Label4.Text = "="
+        '
+        'chkTerminal
+        '
+        Me.chkTerminal.AutoSize = True
+        Me.chkTerminal.Location = New System.Drawing.Point(31, 68)
+        Me.chkTerminal.Name = "chkTerminal"
+        Me.chkTerminal.Size = New System.Drawing.Size(15, 14)
+        Me.chkTerminal.TabIndex = 2
+        Me.chkTerminal.UseVisualStyleBackColor = True
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(265, 18)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(17, 12)
+        Me.Label2.TabIndex = 1
+        Me.Label2.Text = "至"
+        '
+        'chkItem
+        '
+        Me.chkItem.AutoSize = True
+        Me.chkItem.Location = New System.Drawing.Point(31, 43)
+        Me.chkItem.Name = "chkItem"
+        Me.chkItem.Size = New System.Drawing.Size(15, 14)
+        Me.chkItem.TabIndex = 2
+        Me.chkItem.UseVisualStyleBackColor = True
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(76, 70)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(41, 12)
+        Me.Label5.TabIndex = 1
+        Me.Label5.Text = "控制器"
+        '
+        'chkDate
+        '
+        Me.chkDate.AutoSize = True
+        Me.chkDate.Checked = True
+        Me.chkDate.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.chkDate.Location = New System.Drawing.Point(31, 18)
+        Me.chkDate.Name = "chkDate"
+        Me.chkDate.Size = New System.Drawing.Size(15, 14)
+        Me.chkDate.TabIndex = 2
+        Me.chkDate.UseVisualStyleBackColor = True
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(64, 44)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(53, 12)
+        Me.Label3.TabIndex = 1
+        Me.Label3.Text = "查询条件"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(70, 18)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(47, 12)
+        Me.Label1.TabIndex = 1
+        Me.Label1.Text = "日期 从"
+        '
+        'btnFind
+        '
+        Me.btnFind.Location = New System.Drawing.Point(510, 39)
+        Me.btnFind.Name = "btnFind"
+        Me.btnFind.Size = New System.Drawing.Size(111, 23)
+        Me.btnFind.TabIndex = 0
+        Me.btnFind.Text = "查找"
+        Me.btnFind.UseVisualStyleBackColor = True
+        '
+        'SplitContainer1
+        '
+        Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer1.Location = New System.Drawing.Point(0, 123)
+        Me.SplitContainer1.Name = "SplitContainer1"
+        Me.SplitContainer1.Panel2Collapsed = True
+        Me.SplitContainer1.Size = New System.Drawing.Size(722, 340)
+        Me.SplitContainer1.SplitterDistance = 215
+        Me.SplitContainer1.TabIndex = 2
+        '
+        'ContextMenuStrip1
+        '
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.查看抓拍图片ToolStripMenuItem})
+        Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
+        Me.ContextMenuStrip1.Size = New System.Drawing.Size(143, 26)
+        '
+        '查看抓拍图片ToolStripMenuItem
+        '
+        Me.查看抓拍图片ToolStripMenuItem.Name = "查看抓拍图片ToolStripMenuItem"
+        Me.查看抓拍图片ToolStripMenuItem.Size = New System.Drawing.Size(142, 22)
+        Me.查看抓拍图片ToolStripMenuItem.Text = "查看抓拍图片"
+        '
+        'frmReportCar_Log
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(722, 463)
+        Me.Controls.Add(Me.SplitContainer1)
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Name = "frmReportCar_Log"
+        Me.ShowIcon = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "车辆进出记录表"
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        Me.SplitContainer1.ResumeLayout(False)
+        Me.ContextMenuStrip1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnExport As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents dtpTo As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpFrom As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents chkDate As System.Windows.Forms.CheckBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnFind As System.Windows.Forms.Button
+    Friend WithEvents txtValue As System.Windows.Forms.TextBox
+    Friend WithEvents cmbItem As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents chkItem As System.Windows.Forms.CheckBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents cmbTerminal As System.Windows.Forms.ComboBox
+    Friend WithEvents chkTerminal As System.Windows.Forms.CheckBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cmbEventList As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnViewImage As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 查看抓拍图片ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
