@@ -590,7 +590,7 @@ Partial Friend Class MSSQLDB
     ''' <param name="Findstr"></param>
     ''' <param name="TblName"></param>
     ''' <remarks></remarks>
-    Public Sub PatchCarPlaceFindstr(ByRef Findstr As String, Optional ByVal TblName As String = "DepartmentCar") Implements iDBStore.PatchCarPlaceFindstr
+    Public Sub PatchCarPlaceFindstr(ByRef Findstr As String, Optional ByVal TblName As String = "DepartmentCar")
         If Para.LogonUser.IsCarPlaceEnabled Then
             If String.IsNullOrEmpty(TblName) Then
                 Findstr = Findstr & " AND Department IN(select Did From DepartmentCar where Department Like N'" & Replace(Para.LogonUser.CarPlaceName, "'", "''") & "%')"
@@ -601,7 +601,7 @@ Partial Friend Class MSSQLDB
         End If
     End Sub
 
-    Public Sub PatchHouseFindstr(ByRef Findstr As String, ByVal TblName As String) Implements iDBStore.PatchHouseFindstr
+    Public Sub PatchHouseFindstr(ByRef Findstr As String, ByVal TblName As String)
         If Para.LogonUser.IsHouseEnabled Then
             If String.IsNullOrEmpty(TblName) Then
                 Findstr = Findstr & " AND Department IN(select Did From DepartmentHouse where Department Like N'" & Replace(Para.LogonUser.HouseName, "'", "''") & "%')"
@@ -612,7 +612,7 @@ Partial Friend Class MSSQLDB
         End If
     End Sub
 
-    Public Sub PatchCompanyFindstr(ByRef Findstr As String, ByVal TblName As String) Implements iDBStore.PatchCompanyFindstr
+    Public Sub PatchCompanyFindstr(ByRef Findstr As String, ByVal TblName As String)
         If Para.LogonUser.IsHouseEnabled Then
             If String.IsNullOrEmpty(TblName) Then
                 Findstr = Findstr & " AND Department IN(select Did From DepartmentHouse where Department Like N'" & Replace(Para.LogonUser.CompanyName, "'", "''") & "%')"

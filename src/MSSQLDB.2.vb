@@ -250,7 +250,7 @@ Partial Class MSSQLDB
         Return ds.Tables(0)
     End Function
 
-    Public Function LoadHousePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable Implements iDBStore.LoadHousePage
+    Public Function LoadHousePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, Optional ByVal Obj As Object = Nothing) As DataTable Implements iDBStore.LoadHousePage
         PatchHouseFindstr(FindStr, "House")
         Return LoadHousePageExetutor(CurrentPage, PageSize, FindStr, TotalCount, 0)
     End Function
@@ -273,6 +273,27 @@ Partial Class MSSQLDB
         conn.Close()
         WriteLog("修改住宅", En.Department)
     End Sub
+
+    Public Function GetHouse(ByVal Department As String) As House Implements iDBStore.GetHouse
+        Dim dt As New DataTable
+        Using conn As Common.DbConnection = DBFactory.CreateConnection
+            Dim da As Common.DbDataAdapter = DBFactory.CreateDataAdapter("select top 1 HNo,Department,DepType,HFeeRatio,HRentState from House where Department=@Department", conn)
+            Dim para As Common.DbParameter = da.SelectCommand.CreateParameter
+            para.ParameterName = "@Department"
+            para.DbType = DbType.String
+            para.Value = Department
+            da.SelectCommand.Parameters.Add(para)
+            da.Fill(dt)
+        End Using
+        If dt.Rows.Count = 0 Then Return Nothing
+        Dim En As New House
+        En.HouseNo = dt.Rows(0)("HNo").ToString
+        En.Department = dt.Rows(0)("Department").ToString
+        En.DepType = CInt(dt.Rows(0)("DepType"))
+        If Not IsDBNull(dt.Rows(0)("HFeeRatio")) Then En.FeeRatio = CInt(dt.Rows(0)("HFeeRatio"))
+        If Not IsDBNull(dt.Rows(0)("HRentState")) Then En.RentState = CInt(dt.Rows(0)("HRentState"))
+        Return En
+    End Function
 
     Private Sub CreateHousePara(ByRef cmd As Common.DbCommand, ByVal En As DBData.House)
         Dim para As Common.DbParameter

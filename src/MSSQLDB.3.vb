@@ -161,7 +161,7 @@ Partial Class MSSQLDB
     ''' an empty plate, for a plate found in neither table, or for a person row whose carFeeRatiobz
     ''' is empty.
     ''' </summary>
-    Public Function GetOneCarPlaceEntityByCarNo(ByVal CarNo As String) As DBData.CarPlace
+    Public Function GetOneCarPlaceEntityByCarNo(ByVal CarNo As String) As DBData.CarPlace Implements iDBStore.GetOneCarPlaceEntityByCarNo
         If String.IsNullOrEmpty(CarNo) Then Return Nothing
 
         Dim result As DBData.CarPlace = Nothing
@@ -563,7 +563,7 @@ Partial Class MSSQLDB
     ''' Reads one setting from the first wx_terminal row: 1 selects doorin, 2 doorout, 3 steptime.
     ''' Any other value of a, or an empty table, returns Nothing.
     ''' </summary>
-    Public Function Loadpara_fangke(ByVal a As Integer) As String
+    Public Function Loadpara_fangke(ByVal a As Integer) As String Implements iDBStore.Loadpara_fangke
         Dim str As String = Nothing
         Dim ds As DataSet
         Dim connection As DbConnection = Pool.DBFactory.CreateConnection
@@ -597,7 +597,7 @@ Partial Class MSSQLDB
     ''' True only when the first row for this visitorweixin has a reqtime on today's date. Without
     ''' an ORDER BY, which row comes first is up to the server.
     ''' </summary>
-    Public Function fangkeopendoor(ByVal weixin As String) As Boolean
+    Public Function fangkeopendoor(ByVal weixin As String) As Boolean Implements iDBStore.fangkeopendoor
         Dim bl As Boolean = False
         Dim ds As DataSet
         Dim connection As DbConnection = Pool.DBFactory.CreateConnection
@@ -628,7 +628,7 @@ Partial Class MSSQLDB
     ''' True when any wx_terminal row has door equal to uid. The number is sent as a quoted string,
     ''' so SQL Server converts it for the comparison.
     ''' </summary>
-    Public Function fangkedoorid(ByVal uid As Integer) As Boolean
+    Public Function fangkedoorid(ByVal uid As Integer) As Boolean Implements iDBStore.fangkedoorid
         Dim bl As Boolean = False
         Dim ds As DataSet
         Dim connection As DbConnection = Pool.DBFactory.CreateConnection

@@ -478,7 +478,7 @@ Partial Class MSSQLDB
         DBCommon.ExecuteNonQuery("update wx_baoxiu set status=N'" & Replace(status, "'", "''") & "',time2=N'" & time & "',result=N'" & Replace(result, "'", "''") & "' where ID=" & ID)
     End Sub
 
-    Public Sub zixunset(ByVal title As String, ByVal text As String, ByVal time As DateTime)
+    Public Sub zixunset(ByVal title As String, ByVal text As String, ByVal time As DateTime) Implements iDBStore.zixunset
         Dim NewConnection As DbConnection = DBFactory.CreateConnection()
         NewConnection.Open()
         Dim Cmd As DbCommand = NewConnection.CreateCommand()
@@ -668,7 +668,7 @@ Partial Class MSSQLDB
         Return Reader.Tables(0)
     End Function
 
-    Public Sub Deletezixun(ByVal ID As ULong)
+    Public Sub Deletezixun(ByVal ID As ULong) Implements iDBStore.Deletezixun
         Dim NewConnection As DbConnection = DBFactory.CreateConnection()
         NewConnection.Open()
         Dim SqlTrans As DbTransaction = NewConnection.BeginTransaction()
@@ -691,7 +691,7 @@ Partial Class MSSQLDB
     Private Sub Updatazixun(ByVal ID As ULong, ByVal title As String, ByVal text As String, ByVal time As DateTime) Implements iDBStore.Updatazixun
         DBCommon.ExecuteNonQuery("update wx_zixun set title=N'" & Replace(title, "'", "''") & "',time=N'" & time & "',text=N'" & Replace(text, "'", "''") & "' where ID=" & ID)
     End Sub
-    Public Sub DeleteOwner(ByVal ID As ULong, ByVal UserName As String, ByVal DepType As Para.TypeOfPerson)
+    Public Sub DeleteOwner(ByVal ID As ULong, ByVal UserName As String, ByVal DepType As Para.TypeOfPerson) Implements iDBStore.DeleteOwner
         Dim NewConnection As DbConnection = DBFactory.CreateConnection()
         NewConnection.Open()
         Dim SqlTrans As DbTransaction = NewConnection.BeginTransaction()
@@ -747,16 +747,16 @@ Partial Class MSSQLDB
         NewConnection = Nothing
         Return Reader.Tables(0)
     End Function
-    Public Function LoadOwnerPage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable
+    Public Function LoadOwnerPage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, Optional ByVal Obj As Object = Nothing) As DataTable Implements iDBStore.LoadOwnerPage
         PatchHouseFindstr(FindStr, "Persons")
         Return LoadOwnerPageExetutor(CurrentPage, PageSize, FindStr, TotalCount, 0)
     End Function
-    Public Function LoadOwnerCarPage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable
+    Public Function LoadOwnerCarPage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, Optional ByVal Obj As Object = Nothing) As DataTable Implements iDBStore.LoadOwnerCarPage
         PatchHouseFindstr(FindStr, "Persons")
         Return LoadOwnerPageExetutor(CurrentPage, PageSize, FindStr, TotalCount, 1)
     End Function
 
-    Public Function LoadCompanyEmployeePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable
+    Public Function LoadCompanyEmployeePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable Implements iDBStore.LoadCompanyEmployeePage
         PatchCompanyFindstr(FindStr, "Persons")
         Return LoadOwnerPageExetutor(CurrentPage, PageSize, FindStr, TotalCount, 2)
     End Function

@@ -65,7 +65,7 @@ Partial Class MSSQLDB
         cmd.Parameters.Add(param)
     End Sub
 
-    Function UpdateFloorAccession(ByVal En As DBData.GroupEntity) As Integer
+    Function UpdateFloorAccession(ByVal En As DBData.GroupEntity) As Integer Implements iDBStore.UpdateFloorAccession
         Dim intResult As Integer = 0
         Dim conn As DbConnection = DBFactory.CreateConnection()
         conn.Open()
@@ -112,7 +112,7 @@ Partial Class MSSQLDB
         Return intResult
     End Function
 
-    Function GetFloorAccession(ByVal GroupID As Integer) As Byte()
+    Function GetFloorAccession(ByVal GroupID As Integer) As Byte() Implements iDBStore.GetFloorAccession
         Dim result As Byte() = Nothing
         Dim objResult As Object = DBCommon.ExecuteScalar("SELECT FloorData FROM [FloorAccession] WHERE GroupID=" & GroupID)
         If IsNothing(objResult) = False Then
@@ -129,7 +129,7 @@ Partial Class MSSQLDB
         Return dt
     End Function
 
-    Sub AddOwnerFee(ByVal En As DBData.DetailFeeOwner)
+    Sub AddOwnerFee(ByVal En As DBData.DetailFeeOwner) Implements iDBStore.AddOwnerFee
         Dim conn As DbConnection
         conn = DBFactory.CreateConnection
         conn.Open()
@@ -160,7 +160,7 @@ Partial Class MSSQLDB
         End Try
     End Sub
 
-    Sub DeleteOwnerLatestFee(ByVal HouseID As ULong, ByVal Memo As String)
+    Sub DeleteOwnerLatestFee(ByVal HouseID As ULong, ByVal Memo As String) Implements iDBStore.DeleteOwnerLatestFee
         Dim sqltext As String
         sqltext = "Declare @ID bigint " & _
         " select top 1 @ID=ID from DetailFeeOwner where HouseID=" & HouseID.ToString & " and Flag=0 Order by AddDate DESC " & _
@@ -171,7 +171,7 @@ Partial Class MSSQLDB
         WriteLog("撤销物业缴费", Memo)
     End Sub
 
-    Function GetLatestOwnerFeeDetail(ByVal HouseID As ULong) As DBData.DetailFeeOwner
+    Function GetLatestOwnerFeeDetail(ByVal HouseID As ULong) As DBData.DetailFeeOwner Implements iDBStore.GetLatestOwnerFeeDetail
         Dim sqltext As String
         Dim dr As DataRow
         sqltext = "select top 1 * from DetailFeeOwner where HouseID=" & HouseID & " and Flag=0 order by AddDate DESC"
@@ -203,7 +203,7 @@ Partial Class MSSQLDB
 
     '--------Group：车辆缴费-------------
 
-    Sub AddStaticCarFee(ByVal En As DBData.DetailFeeOwner)
+    Sub AddStaticCarFee(ByVal En As DBData.DetailFeeOwner) Implements iDBStore.AddStaticCarFee
         Dim conn As DbConnection
         conn = DBFactory.CreateConnection
         conn.Open()
@@ -228,7 +228,7 @@ Partial Class MSSQLDB
             Throw ex
         End Try
     End Sub
-    Sub DeleteStaticCarLatestFee(ByVal HouseID As ULong, ByVal Memo As String)
+    Sub DeleteStaticCarLatestFee(ByVal HouseID As ULong, ByVal Memo As String) Implements iDBStore.DeleteStaticCarLatestFee
         Dim sqltext As String
         sqltext = "Declare @ID bigint " & _
         " select top 1 @ID=ID from DetailFeeStaticCar where HouseID=" & HouseID.ToString & " and Flag=0 Order by AddDate DESC " & _
@@ -238,7 +238,7 @@ Partial Class MSSQLDB
         DBCommon.ExecuteScalar(sqltext)
         WriteLog("撤销车辆缴费", Memo)
     End Sub
-    Function GetLatestStaticCarFeeDetail(ByVal HouseID As ULong) As DBData.DetailFeeOwner
+    Function GetLatestStaticCarFeeDetail(ByVal HouseID As ULong) As DBData.DetailFeeOwner Implements iDBStore.GetLatestStaticCarFeeDetail
         Dim sqltext As String
         Dim dr As DataRow
         sqltext = "select top 1 * from DetailFeeStaticCar where HouseID=" & HouseID & " and Flag=0 order by AddDate DESC"
@@ -363,7 +363,7 @@ Partial Class MSSQLDB
 
     End Sub
 
-    Sub AddTempCarFee(ByVal En As DBData.DetailFeeTempCar)
+    Sub AddTempCarFee(ByVal En As DBData.DetailFeeTempCar) Implements iDBStore.AddTempCarFee
         Dim conn As DbConnection
         conn = DBFactory.CreateConnection
         conn.Open()
@@ -388,7 +388,7 @@ Partial Class MSSQLDB
             Throw ex
         End Try
     End Sub
-    Sub DeleteTempCarLatestFee(ByVal ID As ULong, ByVal CardNo As String)
+    Sub DeleteTempCarLatestFee(ByVal ID As ULong, ByVal CardNo As String) Implements iDBStore.DeleteTempCarLatestFee
         Dim sqltext As String
         sqltext = "Declare @ID bigint " & _
         " set @ID=" & ID.ToString & " insert into DetailFeeTempCar(CardNo,InTime,OutTime,Amount,FeeID,Memo,Operator,Flag,FeeState) " & _
@@ -397,7 +397,7 @@ Partial Class MSSQLDB
         DBCommon.ExecuteScalar(sqltext)
         WriteLog("撤销临时车辆缴费", "卡号:" & CardNo)
     End Sub
-    Function GetLatestTempCarFeeDetail(ByVal CardNo As String) As DBData.DetailFeeTempCar
+    Function GetLatestTempCarFeeDetail(ByVal CardNo As String) As DBData.DetailFeeTempCar Implements iDBStore.GetLatestTempCarFeeDetail
         Dim sqltext As String
         Dim dr As DataRow
         sqltext = "select top 1 * from DetailFeeTempCar where CardNo=N'" & Replace(CardNo, "'", "''") & "' and Flag=0 order by AddDate DESC"
@@ -468,7 +468,7 @@ Partial Class MSSQLDB
     End Sub
 
 
-    Function LoadAllCarFeePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable
+    Function LoadAllCarFeePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable Implements iDBStore.LoadAllCarFeePage
         Dim conn As DbConnection = DBFactory.CreateConnection()
         Dim sqlText As String = String.Empty
         sqlText = "SELECT TOP " & PageSize & "Fee.ID, HouseID,FeeStyle,FeeID,FeeValue,Amount,AmountLeft,RawAmount,BeginDate,ExpireDate,DiscountType,DiscountAmount,Memo,Fee.Note,Fee.Operator,Fee.Flag,Fee.DepType,Fee.AddDate,FeeCar.Note as FName,Persons.UserID,DepartmentHouse.Department, (case FeeStyle when 1 then '固定规则' when 2 then '自由缴费' else '' end) as FeeStyleString,(case DiscountType when 0 then '无'  when 1 then '按月' when 2 then '按金额' else '' end) as DiscountTypeString,  " & _
@@ -502,7 +502,7 @@ Partial Class MSSQLDB
         conn = Nothing
         Return ds.Tables(0)
     End Function
-    Function LoadAllOwnerFeePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable
+    Function LoadAllOwnerFeePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable Implements iDBStore.LoadAllOwnerFeePage
         Dim ds As New DataSet
         Dim conn As DbConnection = DBFactory.CreateConnection()
         Dim sqlText As String = String.Empty
@@ -536,7 +536,7 @@ Partial Class MSSQLDB
         conn = Nothing
         Return ds.Tables(0)
     End Function
-    Function LoadTempCarFeePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable
+    Function LoadTempCarFeePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable Implements iDBStore.LoadTempCarFeePage
         Dim ds As New DataSet
         Dim conn As DbConnection = DBFactory.CreateConnection()
         Dim sqlText As String = String.Empty

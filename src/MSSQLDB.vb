@@ -26,25 +26,25 @@ Partial Friend Class MSSQLDB
     ''' FID comes from the caller, not from an identity column. IsExistFeeRatioHouse checks it
     ''' beforehand. A repeated FID would give rows that the update and delete below treat as one.
     ''' </summary>
-    Public Sub AddFeeRatioHouse(En As DBData.FeeRatio)
+    Public Sub AddFeeRatioHouse(En As DBData.FeeRatio) Implements iDBStore.AddFeeRatioHouse
         DBCommon.ExecuteNonQuery("insert into FeeHouse(FID,FName,FValue,Note) values(" & En.FeeID & ",N'" & SqlStr(En.FeeName) & "'," & En.FeeValue & ",N'" & SqlStr(En.Note) & "')")
         WriteLog("新增物业费率", "费率:" & En.FeeValue)
     End Sub
-    Public Function IsExistFeeRatioHouse(ID As Integer) As Boolean
+    Public Function IsExistFeeRatioHouse(ID As Integer) As Boolean Implements iDBStore.IsExistFeeRatioHouse
         If DBCommon.ExecuteScalar("select count(*) from FeeHouse where FID=" & ID) > 0 Then
             Return True
         End If
         Return False
     End Function
-    Public Function LoadFeeRatioHouse() As DataTable
+    Public Function LoadFeeRatioHouse() As DataTable Implements iDBStore.LoadFeeRatioHouse
         Dim dt As DataTable = DBCommon.GetDatatable("select * from FeeHouse")
         Return dt
     End Function
-    Public Sub UpdateFeeRatioHouse(En As DBData.FeeRatio)
+    Public Sub UpdateFeeRatioHouse(En As DBData.FeeRatio) Implements iDBStore.UpdateFeeRatioHouse
         DBCommon.ExecuteNonQuery("update FeeHouse SET FValue=" & En.FeeValue & ",FName=N'" & SqlStr(En.FeeName) & "',Note=N'" & SqlStr(En.Note) & "' where FID=" & En.FeeID)
         WriteLog("修改物业费率", "费率:" & En.FeeValue & ",编号:" & En.FeeID.ToString)
     End Sub
-    Public Sub DeleteFeeRatioHouse(FID As Integer)
+    Public Sub DeleteFeeRatioHouse(FID As Integer) Implements iDBStore.DeleteFeeRatioHouse
         DBCommon.ExecuteNonQuery("delete from FeeHouse where FID=" & FID)
         WriteLog("删除物业费率", "成功。编号:" & FID.ToString)
     End Sub
@@ -52,53 +52,53 @@ Partial Friend Class MSSQLDB
 #End Region
 
 #Region "商铺费率"
-    Public Sub AddFeeRatioCompany(En As DBData.FeeRatio)
+    Public Sub AddFeeRatioCompany(En As DBData.FeeRatio) Implements iDBStore.AddFeeRatioCompany
         DBCommon.ExecuteNonQuery("insert into FeeCompany(FID,FName,FValue,Note) values(" & En.FeeID & ",N'" & SqlStr(En.FeeName) & "'," & En.FeeValue & ",N'" & SqlStr(En.Note) & "')")
         WriteLog("新增商铺费率", "费率:" & En.FeeValue)
     End Sub
-    Public Sub DeleteFeeRatioCompany(FID As Integer)
+    Public Sub DeleteFeeRatioCompany(FID As Integer) Implements iDBStore.DeleteFeeRatioCompany
         DBCommon.ExecuteNonQuery("delete from FeeCompany where FID=" & FID)
         WriteLog("删除商铺费率", "成功。编号:" & FID.ToString)
     End Sub
-    Public Function IsExistFeeRatioCompany(ID As Integer) As Boolean
+    Public Function IsExistFeeRatioCompany(ID As Integer) As Boolean Implements iDBStore.IsExistFeeRatioCompany
         If DBCommon.ExecuteScalar("select count(*) from FeeCompany where FID=" & ID) > 0 Then
             Return True
         End If
         Return False
     End Function
-    Public Function LoadFeeRatioCompany() As DataTable
+    Public Function LoadFeeRatioCompany() As DataTable Implements iDBStore.LoadFeeRatioCompany
         Dim dt As DataTable = DBCommon.GetDatatable("select * from FeeCompany")
         Return dt
     End Function
-    Public Sub UpdateFeeRatioCompany(En As DBData.FeeRatio)
+    Public Sub UpdateFeeRatioCompany(En As DBData.FeeRatio) Implements iDBStore.UpdateFeeRatioCompany
         DBCommon.ExecuteNonQuery("update FeeCompany SET FValue=" & En.FeeValue & ",FName=N'" & SqlStr(En.FeeName) & "',Note=N'" & SqlStr(En.Note) & "' where FID=" & En.FeeID)
         WriteLog("修改商铺费率", "费率:" & En.FeeValue & ",编号:" & En.FeeID.ToString)
     End Sub
 #End Region
 
 #Region "临时车辆费率"
-    Public Sub AddFeeRatioTempCar(En As DBData.FeeRatioTempCar)
+    Public Sub AddFeeRatioTempCar(En As DBData.FeeRatioTempCar) Implements iDBStore.AddFeeRatioTempCar
         ' StartTime and EndTime are written without quotes, so their text form must already be a
         ' valid bare SQL value such as a number.
         DBCommon.ExecuteNonQuery("insert into FeeTempCar(FID,FName,FValue,FStartTime,FEndTime) values(" & En.FeeID & ",N'" & SqlStr(En.FeeName) & "'," & En.FeeValue & "," & En.StartTime & "," & En.EndTime & ")")
         WriteLog("新增临时车辆费率", "费率:" & En.FeeValue)
     End Sub
 
-    Public Sub DeleteFeeRatioTempCar(FID As Integer)
+    Public Sub DeleteFeeRatioTempCar(FID As Integer) Implements iDBStore.DeleteFeeRatioTempCar
         DBCommon.ExecuteNonQuery("delete from FeeTempCar where FID=" & FID)
         WriteLog("删除临时车辆费率", "成功。编号:" & FID.ToString)
     End Sub
-    Public Function IsExistFeeRatioTempCar(ID As Integer) As Boolean
+    Public Function IsExistFeeRatioTempCar(ID As Integer) As Boolean Implements iDBStore.IsExistFeeRatioTempCar
         If DBCommon.ExecuteScalar("select count(*) from FeeTempCar where FID=" & ID) > 0 Then
             Return True
         End If
         Return False
     End Function
-    Public Function LoadFeeRatioTempCar() As DataTable
+    Public Function LoadFeeRatioTempCar() As DataTable Implements iDBStore.LoadFeeRatioTempCar
         Dim dt As DataTable = DBCommon.GetDatatable("select * from FeeTempCar")
         Return dt
     End Function
-    Public Sub UpdateFeeRatioTempCar(En As DBData.FeeRatioTempCar)
+    Public Sub UpdateFeeRatioTempCar(En As DBData.FeeRatioTempCar) Implements iDBStore.UpdateFeeRatioTempCar
         DBCommon.ExecuteNonQuery("update FeeTempCar SET FValue=" & En.FeeValue & ",FName=N'" & SqlStr(En.FeeName) & "',FStartTime=" & En.StartTime & ",FEndTime=" & En.EndTime & " where FID=" & En.FeeID)
         WriteLog("修改临时车辆费率", "费率:" & En.FeeValue & ",编号:" & En.FeeID.ToString)
     End Sub
@@ -106,23 +106,23 @@ Partial Friend Class MSSQLDB
 
 #Region "固定车辆费率"
 
-    Public Sub AddFeeRatioCar(En As FeeRatioCar)
+    Public Sub AddFeeRatioCar(En As FeeRatioCar) Implements iDBStore.AddFeeRatioCar
         ' CountUnit is stored as its integer value. LoadFeeRatioCar maps 0, 1 and 2 back to month,
         ' quarter and year.
         DBCommon.ExecuteNonQuery("insert into FeeCar(FID,FName,FValue,FCarType,FCountNumber,FCountUnit,Note) values(" & En.FeeID & ",N'" & SqlStr(En.FeeName) & "'," & En.FeeValue & "," & En.CarType & "," & En.CountNumber & "," & CInt(En.CountUnit) & ",N'" & SqlStr(En.Note) & "')")
         WriteLog("新增固定车辆费率", "费率:" & En.FeeValue)
     End Sub
-    Public Sub DeleteFeeRatioCar(FID As Integer)
+    Public Sub DeleteFeeRatioCar(FID As Integer) Implements iDBStore.DeleteFeeRatioCar
         DBCommon.ExecuteNonQuery("delete from FeeCar where FID=" & FID)
         WriteLog("删除固定车辆费率", "成功。编号:" & FID.ToString)
     End Sub
-    Public Function IsExistFeeRatioCar(ID As Integer) As Boolean
+    Public Function IsExistFeeRatioCar(ID As Integer) As Boolean Implements iDBStore.IsExistFeeRatioCar
         If DBCommon.ExecuteScalar("select count(*) from FeeCar where FID=" & ID) > 0 Then
             Return True
         End If
         Return False
     End Function
-    Public Function LoadFeeRatioCar() As DataTable
+    Public Function LoadFeeRatioCar() As DataTable Implements iDBStore.LoadFeeRatioCar
         ' The two empty columns are display placeholders filled row by row below. They are not
         ' stored in FeeCar.
         Dim dt As DataTable = DBCommon.GetDatatable("select *,'' as FCarTypeString,'' as FCountString from FeeCar")
@@ -155,11 +155,11 @@ Partial Friend Class MSSQLDB
         Next
         Return dt
     End Function
-    Public Sub UpdateFeeRatioCar(En As FeeRatioCar)
+    Public Sub UpdateFeeRatioCar(En As FeeRatioCar) Implements iDBStore.UpdateFeeRatioCar
         DBCommon.ExecuteNonQuery("update FeeCar SET FValue=" & En.FeeValue & ",FName=N'" & SqlStr(En.FeeName) & "',FCarType=" & En.CarType & ",FCountNumber=" & En.CountNumber & ",FCountUnit=" & CInt(En.CountUnit) & ",Note=N'" & SqlStr(En.Note) & "' where FID=" & En.FeeID)
         WriteLog("修改固定车辆费率", "费率:" & En.FeeValue & ",编号:" & En.FeeID.ToString)
     End Sub
-    Public Function GetFeeRatioCarByCarPlaceNo(PlaceNo As String) As FeeRatioCar
+    Public Function GetFeeRatioCarByCarPlaceNo(PlaceNo As String) As FeeRatioCar Implements iDBStore.GetFeeRatioCarByCarPlaceNo
         Dim En As FeeRatioCar = Nothing
         ' Resolves the fee through the parking place's HFeeRatio. If a PlaceNo repeats, only the
         ' first matching place is used. Returns Nothing when the place or its fee row is missing.
@@ -180,7 +180,7 @@ Partial Friend Class MSSQLDB
         Return En
     End Function
 
-    Public Function GetFeeRatioCarByCarFid(Fid As String) As FeeRatioCar
+    Public Function GetFeeRatioCarByCarFid(Fid As String) As FeeRatioCar Implements iDBStore.GetFeeRatioCarByCarFid
         Dim En As FeeRatioCar = Nothing
         ' The ID is compared as a quoted Unicode string, which leaves any type conversion to SQL
         ' Server. Returns Nothing when no row matches.
@@ -206,7 +206,7 @@ Partial Friend Class MSSQLDB
     ''' equipment 2, advertising 3. Department holds a node's full path, and branch queries select a
     ''' node with its descendants by matching that path as a prefix.
     ''' </summary>
-    Public Function AddOwnerDepartment(En As CommonDepartment) As String
+    Public Function AddOwnerDepartment(En As CommonDepartment) As String Implements iDBStore.AddOwnerDepartment
         ' Did is first set to a placeholder of the name plus the current time. The same batch then
         ' overwrites it with the new identity, so Did equals ID. Dependent tables refer to nodes
         ' through Did. The new ID is returned as text.
@@ -218,7 +218,7 @@ Partial Friend Class MSSQLDB
     ''' Removes the node, every descendant and their people and houses in one transaction, so either
     ''' all three deletes take effect or none does.
     ''' </summary>
-    Public Sub DeleteOwnerDepartment(En As CommonDepartment)
+    Public Sub DeleteOwnerDepartment(En As CommonDepartment) Implements iDBStore.DeleteOwnerDepartment
         Dim conn As DbConnection = DBFactory.CreateConnection()
         conn.Open()
         Dim tran As DbTransaction = conn.BeginTransaction
@@ -265,7 +265,7 @@ Partial Friend Class MSSQLDB
     ''' A user with IsHouseEnabled sees only the branch under their HouseName, matched as a path
     ''' prefix. In descending order each child path comes before its parent's.
     ''' </summary>
-    Public Function LoadOwnerDepartment() As DataTable
+    Public Function LoadOwnerDepartment() As DataTable Implements iDBStore.LoadOwnerDepartment
         Dim dt As DataTable
         Dim sql As String = "select * from DepartmentHouse where Flag=0 "
         If Para.LogonUser.IsHouseEnabled Then
@@ -280,7 +280,7 @@ Partial Friend Class MSSQLDB
     ''' Renames a branch by rewriting the old path text inside Department for the node and all its
     ''' descendants. Dependent rows link by Did, so they need no change.
     ''' </summary>
-    Public Sub UpdateOwnerDepartment(En As CommonDepartment, OldDep As String)
+    Public Sub UpdateOwnerDepartment(En As CommonDepartment, OldDep As String) Implements iDBStore.UpdateOwnerDepartment
         Dim conn As DbConnection = DBFactory.CreateConnection()
         conn.Open()
         Dim tran As DbTransaction = conn.BeginTransaction
@@ -321,12 +321,12 @@ Partial Friend Class MSSQLDB
 
 
 #Region "设备设施"
-    Public Function AddDevicesDepartment(En As CommonDepartment) As String
+    Public Function AddDevicesDepartment(En As CommonDepartment) As String Implements iDBStore.AddDevicesDepartment
         Dim num As String = DBCommon.ExecuteScalar("insert into DepartmentHouse(Department,DType,Did,Flag) values(N'" & SqlStr(En.Department) & "'," & CInt(En.DType) & ",N'" & SqlStr(En.Department & Now.ToString) & "',2) declare @ID numeric select @ID=SCOPE_IDENTITY()  Update DepartmentHouse set Did=@ID where ID=@ID select @ID")
         WriteLog("新增设备设施子级", En.Department)
         Return num
     End Function
-    Public Sub DeleteDevicesDepartment(En As CommonDepartment)
+    Public Sub DeleteDevicesDepartment(En As CommonDepartment) Implements iDBStore.DeleteDevicesDepartment
         Dim conn As DbConnection = DBFactory.CreateConnection()
         conn.Open()
         Dim tran As DbTransaction = conn.BeginTransaction
@@ -365,7 +365,7 @@ Partial Friend Class MSSQLDB
             conn = Nothing
         End Try
     End Sub
-    Public Function LoadDevicesDepartment() As DataTable
+    Public Function LoadDevicesDepartment() As DataTable Implements iDBStore.LoadDevicesDepartment
         Dim dt As DataTable
         Dim sql As String = "select * from DepartmentHouse where Flag=2 "
         If Para.LogonUser.IsHouseEnabled Then
@@ -375,7 +375,7 @@ Partial Friend Class MSSQLDB
         dt = DBCommon.GetDatatable(sql)
         Return dt
     End Function
-    Public Sub UpdateDevicesDepartment(En As CommonDepartment, OldDep As String)
+    Public Sub UpdateDevicesDepartment(En As CommonDepartment, OldDep As String) Implements iDBStore.UpdateDevicesDepartment
         Dim conn As DbConnection = DBFactory.CreateConnection()
         conn.Open()
         Dim tran As DbTransaction = conn.BeginTransaction
@@ -414,12 +414,12 @@ Partial Friend Class MSSQLDB
 
 
 #Region "广告设施"
-    Public Function AddGuanggaoDepartment(En As CommonDepartment) As String
+    Public Function AddGuanggaoDepartment(En As CommonDepartment) As String Implements iDBStore.AddGuanggaoDepartment
         Dim num As String = DBCommon.ExecuteScalar("insert into DepartmentHouse(Department,DType,Did,Flag) values(N'" & SqlStr(En.Department) & "'," & CInt(En.DType) & ",N'" & SqlStr(En.Department & Now.ToString) & "',3) declare @ID numeric select @ID=SCOPE_IDENTITY()  Update DepartmentHouse set Did=@ID where ID=@ID select @ID")
         WriteLog("新增广告设施子级", En.Department)
         Return num
     End Function
-    Public Sub DeleteGuanggaoDepartment(En As CommonDepartment)
+    Public Sub DeleteGuanggaoDepartment(En As CommonDepartment) Implements iDBStore.DeleteGuanggaoDepartment
         Dim conn As DbConnection = DBFactory.CreateConnection()
         conn.Open()
         Dim tran As DbTransaction = conn.BeginTransaction
@@ -457,7 +457,7 @@ Partial Friend Class MSSQLDB
             conn = Nothing
         End Try
     End Sub
-    Public Function LoadGuanggaoDepartment() As DataTable
+    Public Function LoadGuanggaoDepartment() As DataTable Implements iDBStore.LoadGuanggaoDepartment
         Dim dt As DataTable
         Dim sql As String = "select * from DepartmentHouse where Flag=3 "
         If Para.LogonUser.IsHouseEnabled Then
@@ -468,7 +468,7 @@ Partial Friend Class MSSQLDB
         Return dt
     End Function
 
-    Public Sub UpdateGuanggaoDepartment(En As CommonDepartment, OldDep As String)
+    Public Sub UpdateGuanggaoDepartment(En As CommonDepartment, OldDep As String) Implements iDBStore.UpdateGuanggaoDepartment
         Dim conn As DbConnection = DBFactory.CreateConnection()
         conn.Open()
         Dim tran As DbTransaction = conn.BeginTransaction
@@ -507,12 +507,12 @@ Partial Friend Class MSSQLDB
 
 
 #Region "商铺"
-    Public Function AddCompanyDepartment(En As CommonDepartment) As String
+    Public Function AddCompanyDepartment(En As CommonDepartment) As String Implements iDBStore.AddCompanyDepartment
         Dim num As String = DBCommon.ExecuteScalar("insert into DepartmentHouse(Department,DType,Did,Flag) values(N'" & SqlStr(En.Department) & "'," & CInt(En.DType) & ",N'" & SqlStr(En.Department & Now.ToString) & "',1) declare @ID numeric select @ID=SCOPE_IDENTITY()  Update DepartmentHouse set Did=@ID where ID=@ID select @ID")
         WriteLog("新增商铺子级", En.Department)
         Return num
     End Function
-    Public Sub DeleteCompanyDepartment(En As CommonDepartment)
+    Public Sub DeleteCompanyDepartment(En As CommonDepartment) Implements iDBStore.DeleteCompanyDepartment
         Dim conn As DbConnection = DBFactory.CreateConnection()
         conn.Open()
         Dim tran As DbTransaction = conn.BeginTransaction
@@ -553,7 +553,7 @@ Partial Friend Class MSSQLDB
     ''' The shop tree is filtered by the user's CompanyName and IsCompanyEnabled, not by the house
     ''' settings.
     ''' </summary>
-    Public Function LoadCompanyDepartment() As DataTable
+    Public Function LoadCompanyDepartment() As DataTable Implements iDBStore.LoadCompanyDepartment
         Dim dt As DataTable
         Dim sql As String = "select * from DepartmentHouse  where Flag=1 "
         If Para.LogonUser.IsCompanyEnabled Then
@@ -563,7 +563,7 @@ Partial Friend Class MSSQLDB
         dt = DBCommon.GetDatatable(sql)
         Return dt
     End Function
-    Public Sub UpdateCompanyDepartment(En As CommonDepartment, OldDep As String)
+    Public Sub UpdateCompanyDepartment(En As CommonDepartment, OldDep As String) Implements iDBStore.UpdateCompanyDepartment
         Dim conn As DbConnection = DBFactory.CreateConnection()
         conn.Open()
         Dim tran As DbTransaction = conn.BeginTransaction

@@ -74,6 +74,15 @@ Public Class Para
     Public Enum TypeOfFeeStyle
         Monthly = 1 '按月收费
         DirectCash = 2 '月租费
+        WaterFee = 3 '水费
+        ElectricFee = 4 '电费
+        WaterShareFee = 5 '公摊水费
+        ElectricShareFee = 6 '公摊电费
+        DefineFee = 7 '自定义费用
+        water = WaterFee : HouseWater = WaterFee
+        water2 = WaterShareFee : CommonFeeWater = WaterShareFee
+        power2 = ElectricShareFee : CommonFeePower = ElectricShareFee
+        other = DefineFee : CommonFeeOthers = DefineFee
     End Enum
     Public Enum TypeOfPerson
         House       '业主有房主
@@ -96,6 +105,8 @@ Public Class Para
         TerminalMacAddress = 4 '设备物理地址
         EmailNotify = 5
         SMSNotify = 6
+        doorState = 7
+        DBEType = 8
     End Enum
     Public Enum TypeOfDoor
         UserWay '人行通道

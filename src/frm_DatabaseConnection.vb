@@ -188,7 +188,7 @@ Public Class frm_DatabaseConnection
     ''' For SQL Server, the server and database names are always required. The account is required
     ''' only with password login, and the password may be empty.
     ''' </summary>
-    Public Function Verify() As Boolean Implements IForm.Verify
+    Public Function Verify() As Boolean
         Select Case DBType
             Case DatabaseType.Access, DatabaseType.SQLExpress
                 If Not Pool.Verify.IsNotEmptyInTextBox(txt_FilePath) Then Return False

@@ -144,9 +144,9 @@ Public Interface iDBStore
     '修改一个住户信息 
     Sub UpdateOwner(ByVal En As DBData.Owner, ByVal UpdatePhoto As Boolean)
     '分页载入所有住户信息 
-    Function LoadOwnerPage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable
+    Function LoadOwnerPage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, Optional ByVal Obj As Object = Nothing) As DataTable
     '分页载入所有住户车辆信息
-    Function LoadOwnerCarPage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable
+    Function LoadOwnerCarPage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, Optional ByVal Obj As Object = Nothing) As DataTable
     '分页载入所有公司员工信息
     Function LoadCompanyEmployeePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable
     '分页载入所有公司员工车辆信息
@@ -386,8 +386,10 @@ Public Interface iDBStore
     Sub AddHouse(ByVal En As DBData.House)
     '修改房屋信息实体 
     Sub UpdateHouse(ByVal En As DBData.House)
+    '获取指定部门的房屋信息实体
+    Function GetHouse(ByVal Department As String) As DBData.House
     '加载分页房屋信息实体
-    Function LoadHousePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable
+    Function LoadHousePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, Optional ByVal Obj As Object = Nothing) As DataTable
     ''' <summary>
     ''' It follows the same paging shape as LoadHousePage and the other *Page members. TotalCount is
     ''' ByRef, so the implementation writes a count into the caller's variable, and a literal or

@@ -1,0 +1,15 @@
+#!/usr/bin/env bash
+# Starts the program here: the SQL Server stand-in on 127.0.0.1:1433 (unless something already listens there),
+# creating the configured database empty on a first run, then Solledex under Mono (inside xvfb-run without a display).
+set -euo pipefail
+cd "$(dirname "$0")/.."
+[ -f src/bin/Debug/Solledex.exe ] || dotnet build Solledex.slnx -nologo -v q
+data=${SOLLEDEX_DATA:-$HOME/.solledex/data}
+db=$(python3 -c 'import sys, xml.etree.ElementTree as ET; print(ET.parse(sys.argv[1]).getroot().findtext("Connection/DatabaseName"))' src/bin/Debug/Config.xml)
+if ! (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; then
+  mkdir -p "$data"
+  dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll --port 1433 --data "$data" --create "$db" > "$data/sqlserver.log" 2>&1 &
+  for _ in $(seq 1 100); do grep -q listening "$data/sqlserver.log" && break; sleep 0.2; done
+fi
+export LANG=zh_CN.UTF-8 MONO_IOMAP=all
+if [ -n "${DISPLAY:-}" ]; then exec mono src/bin/Debug/Solledex.exe; else exec xvfb-run -a mono src/bin/Debug/Solledex.exe; fi

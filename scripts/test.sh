@@ -1,0 +1,23 @@
+#!/usr/bin/env bash
+# Builds everything, starts the SQL Server stand-in on a free loopback port, runs all tests under Mono
+# (inside xvfb-run, since the tests create forms) and stops the stand-in afterwards.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+dotnet build Solledex.slnx -nologo -v q
+work=$(mktemp -d)
+port=$(python3 -c 'import socket; s = socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
+dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll --port "$port" --data "$work/data" > "$work/sqlserver.log" 2>&1 &
+server=$!
+trap 'kill $server 2>/dev/null || true' EXIT
+for _ in $(seq 1 100); do grep -q listening "$work/sqlserver.log" && break; sleep 0.2; done
+grep -q listening "$work/sqlserver.log" || { cat "$work/sqlserver.log"; exit 1; }
+runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48" -name xunit.console.exe)
+status=0
+SQLSERVER_PORT=$port LANG=zh_CN.UTF-8 MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Debug/Solledex.Tests.dll \
+  -noshadow -parallel none -xml "$work/results.xml" || status=$?
+python3 - "$work/results.xml" <<'PY'
+import sys, xml.etree.ElementTree as ET
+a = ET.parse(sys.argv[1]).getroot().find('assembly')
+print(f"{a.get('passed')} passed, {int(a.get('failed')) + int(a.get('errors'))} failed, {a.get('skipped')} skipped")
+PY
+exit $status

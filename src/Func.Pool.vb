@@ -1,0 +1,17 @@
+''' <summary>
+''' Inside the Solledex namespace the name Func means this class, not Pool.Func, so the calls
+''' "Func.X" to Pool's config and log members land here and are passed on.
+''' </summary>
+Partial Public Class Func
+    Public Shared Function GetNodeValue(ByVal Path As String) As String
+        Return Pool.Func.GetNodeValue(Path)
+    End Function
+
+    Public Shared Sub WriteConfig(ByVal Path As String, ByVal Value As String)
+        Pool.Func.WriteConfig(Path, Value)
+    End Sub
+
+    Public Shared Sub WriteConfig(ByVal Values As Dictionary(Of String, String), ByVal ParentPath As String)
+        Pool.Func.WriteConfig(Values, ParentPath)
+    End Sub
+End Class
