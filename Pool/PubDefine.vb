@@ -13,5 +13,8 @@ Namespace Pool
         Public Shared ReadOnly NullDate As Date = New Date(1900, 1, 1)
         ''' <summary>The highest UserID an owner may get (visitors use the numbers above).</summary>
         Public Shared ReadOnly MaxUserID As UInteger = 95000
+        ''' <summary>In/out codes of a door log (InOutIndicationInt32) that count as entry and as exit.</summary>
+        Public Shared ReadOnly InDirectionList As New List(Of Integer) From {1}
+        Public Shared ReadOnly OutDirectionList As New List(Of Integer) From {2}
     End Class
 End Namespace

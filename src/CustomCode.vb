@@ -185,12 +185,12 @@ Public Class WelsarexEventCenter
                         End If
                     Next
                     If Not IsNothing(row) Then
-                        e.EmployeeID = CStr(row.Item("EmployeeID"))
-                        e.Department = CStr(row.Item("Department"))
+                        If ownerlist.Columns.Contains("EmployeeID") Then e.EmployeeID = CStr(row.Item("EmployeeID"))
+                        e.Department = row.Item("Department").ToString
                         If String.IsNullOrEmpty(e.CardNo) Then
-                            e.CardNo = CStr(row.Item("CardNo"))
+                            e.CardNo = row.Item("CardNo").ToString
                         End If
-                        e.UserName = CStr(row.Item("Name"))
+                        e.UserName = CStr(row.Item("UserName"))
                     End If
                 End If
                 e.InOutIndication = Pool.SemacDefine.GetInOutIndicationString(e.InOutIndicationInt32)

@@ -20,6 +20,7 @@ Public Class DoorTreeControl
     ''' their children.
     ''' </summary>
     Dim IsAuto As Boolean = True
+    Public Property SubTitle As String = "所有通道" ' 根节点的文字
     Public Sub New(ByVal T As TypeOfDoor)
         ' 此调用是设计器所必需的。
         InitializeComponent()
@@ -369,7 +370,7 @@ Public Class DoorTreeControl
                     ELst.Add(EA)
                 End If
             Next
-            Dim P As Executor = Executor.CreateForm(ELst, Nothing, "")
+            Dim P As Form = Executor.CreateForm(ELst, Nothing, "")
             P.ShowDialog()
 
             ' Saved after the dialog closes, whatever the terminals returned.

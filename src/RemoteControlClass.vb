@@ -71,7 +71,7 @@ Public Class RemoteControlClass
         If CmdList.Count = 0 Then
             Throw New System.Exception("终端机未连接")
         End If
-        Dim frmx As frm_AsyncExecuteCommand = Executor.CreateForm(CmdList, Nothing)
+        Dim frmx As frm_AsyncExecuteCommand = Executor.CreateForm(CmdList, CType(Nothing, List(Of String)))
         frmx.ShowDialog()
     End Sub
 

@@ -54,7 +54,7 @@ Public Class AsyncExecuteControl
 
         ' These events are shared, so every row receives replies for every terminal. The handlers
         ' filter by terminal ID, and DoRelease removes all five.
-        AddHandler frm_AsyncExecuteCommand.OnStopWork, AddressOf DoRelease
+        AddHandler frm_AsyncExecuteCommand.OnStopWorkEvent, AddressOf DoRelease
         AddHandler SemacV14.Service.Events.OnEntityListArrival, AddressOf HandleEntityList
         AddHandler SemacV14.Service.Events.OnSendError, AddressOf HandleCommand
         AddHandler SemacV14.Service.Events.OnEntityDataArrival, AddressOf HandleCommand
@@ -218,14 +218,14 @@ Public Class AsyncExecuteControl
     ''' </summary>
     Public Sub InvokeFinished(ByVal sender As Object, ByVal e As System.EventArgs)
         If Me.InvokeRequired Then
-            Me.BeginInvoke(New EventHandler(AddressOf InvokeFinished), Nothing)
+            Me.BeginInvoke(New EventHandler(AddressOf InvokeFinished), New Object() {Nothing, Nothing})
         Else
             Call AsyncExecuteHelp.Raise_ExecuteFinished(_TerminalID)
         End If
     End Sub
     Public Sub InvokeNoteString(ByVal sender As Object, ByVal e As System.EventArgs)
         If Me.InvokeRequired Then
-            Me.BeginInvoke(New EventHandler(AddressOf InvokeNoteString), New Object() {sender.ToString})
+            Me.BeginInvoke(New EventHandler(AddressOf InvokeNoteString), New Object() {sender.ToString, Nothing})
         Else
             SetNoteString(sender.ToString)
         End If
@@ -244,7 +244,7 @@ Public Class AsyncExecuteControl
     Public Sub InvokeProgressValue(ByVal sender As Object, ByVal e As System.EventArgs)
         If Me.InvokeRequired Then
             ' The value travels as a string and CInt converts it back.
-            Me.BeginInvoke(New EventHandler(AddressOf InvokeProgressValue), New Object() {sender.ToString})
+            Me.BeginInvoke(New EventHandler(AddressOf InvokeProgressValue), New Object() {sender.ToString, Nothing})
         Else
             SetProgress(CInt(sender))
         End If
@@ -278,7 +278,7 @@ Public Class AsyncExecuteControl
     End Sub
     Public Sub SetImageVisible(ByVal sender As Object, ByVal e As System.EventArgs)
         If Me.InvokeRequired Then
-            Me.BeginInvoke(New EventHandler(AddressOf SetImageVisible), Nothing)
+            Me.BeginInvoke(New EventHandler(AddressOf SetImageVisible), New Object() {Nothing, Nothing})
         Else
             pic_Image.Visible = True
             pro_Status.Visible = False
@@ -287,7 +287,7 @@ Public Class AsyncExecuteControl
     End Sub
     Public Sub SetProgressMaxValue(ByVal sender As Object, ByVal e As System.EventArgs)
         If Me.InvokeRequired Then
-            Me.BeginInvoke(New EventHandler(AddressOf SetProgressMaxValue), New Object() {sender})
+            Me.BeginInvoke(New EventHandler(AddressOf SetProgressMaxValue), New Object() {sender, Nothing})
         Else
             Dim str As String = sender.ToString
             ' A non-numeric value leaves the maximum unchanged.
@@ -310,7 +310,7 @@ Public Class AsyncExecuteControl
         RemoveHandler SemacV14.Service.Events.OnEntityListArrival, AddressOf HandleEntityList
         RemoveHandler SemacV14.Service.Events.OnEntityDataArrival, AddressOf HandleCommand
         RemoveHandler SemacV14.Service.Events.OnSendError, AddressOf HandleCommand
-        RemoveHandler frm_AsyncExecuteCommand.OnStopWork, AddressOf DoRelease
+        RemoveHandler frm_AsyncExecuteCommand.OnStopWorkEvent, AddressOf DoRelease
         RemoveHandler Pool.StatusBar.OnValueChanged, AddressOf SetSaveProgress
     End Sub
 
@@ -320,6 +320,7 @@ Public Class AsyncExecuteControl
     ''' </summary>
     Private Sub AsyncExecuteControl_ParentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ParentChanged
         If Not IsNothing(Me.Parent) Then
+            If Not IsHandleCreated Then CreateHandle()
             DoSend()
         Else
             DoRelease()
