@@ -14,7 +14,7 @@ grep -q listening "$work/sqlserver.log" || { cat "$work/sqlserver.log"; exit 1; 
 runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48" -name xunit.console.exe)
 status=0
 SQLSERVER_PORT=$port LANG=zh_CN.UTF-8 MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Debug/Solledex.Tests.dll \
-  -noshadow -parallel none -xml "$work/results.xml" || status=$?
+  -noshadow -parallel none -xml "$work/results.xml" "$@" || status=$?
 python3 - "$work/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
 a = ET.parse(sys.argv[1]).getroot().find('assembly')

@@ -7,19 +7,7 @@ Public Class DataLayerTests
     Private ReadOnly DB As iDBStore = Module1.DBStore
 
     Public Sub New()
-        Dim Name As String = "DL" & Guid.NewGuid().ToString("N")
-        Pool.Func.WriteConfig("Connection/ServerName", "127.0.0.1," & Environment.GetEnvironmentVariable("SQLSERVER_PORT"))
-        Pool.Func.WriteConfig("Connection/IsNT", "0")
-        Pool.Func.WriteConfig("Connection/Account", "sa")
-        Pool.Func.WriteConfig("Connection/DatabaseName", "master")
-        Using Conn = Pool.DBFactory.CreateConnection()
-            Conn.Open()
-            Dim Cmd = Conn.CreateCommand()
-            Cmd.CommandText = "CREATE DATABASE [" & Name & "]"
-            Cmd.ExecuteNonQuery()
-            Pool.DBFactory.CreateDatabase(Name, Cmd)
-        End Using
-        Pool.Func.WriteConfig("Connection/DatabaseName", Name)
+        NewDatabase()
         Para.LogonUser = New UserEntity With {.UserName = "admin", .RoleID = 9}
     End Sub
 

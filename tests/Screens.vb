@@ -2,30 +2,36 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Runs a screen's own event handler and answers each message box it shows, the way an operator
+''' Runs a screen's own event handler and answers each dialog it shows, the way an operator
 ''' would, collecting the messages. Under Mono a message box is a MessageBoxForm in
-''' Application.OpenForms; a Windows Forms timer ticks inside its modal loop and closes it with No.
+''' Application.OpenForms; a Windows Forms timer ticks inside its modal loop and closes it with
+''' Answer. An InputBox gets Input typed and is confirmed.
 ''' </summary>
 Public Module Screens
     Private ReadOnly BoxType As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.MessageBox+MessageBoxForm")
 
-    Public Function Click(ByVal Screen As Form, ByVal Handler As String) As List(Of String)
+    Public Function Click(ByVal Screen As Control, ByVal Handler As String, Optional ByVal Answer As DialogResult = DialogResult.No, Optional ByVal Input As String = Nothing) As List(Of String)
         Dim Messages As New List(Of String)
-        Using Answer As New Timer With {.Interval = 50}
-            AddHandler Answer.Tick,
+        Using Timer As New Timer With {.Interval = 50}
+            AddHandler Timer.Tick,
                 Sub()
-                    For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(F) F.GetType Is BoxType AndAlso F.DialogResult = DialogResult.None).ToList
-                        Messages.Add(CStr(BoxType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Box)))
-                        Box.DialogResult = DialogResult.No
+                    For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(F) F.DialogResult = DialogResult.None).ToList
+                        If Box.GetType Is BoxType Then
+                            Messages.Add(CStr(BoxType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Box)))
+                            Box.DialogResult = Answer
+                        ElseIf TypeOf Box Is Pool.InputBox Then
+                            Box.Controls("txtValue").Text = Input
+                            Box.DialogResult = DialogResult.OK
+                        End If
                     Next
                 End Sub
-            Answer.Start()
-            Screen.GetType.GetMethod(Handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Screen, {Screen, EventArgs.Empty})
+            Timer.Start()
+            Screen.GetType.GetMethod(Handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Screen, {Screen, Nothing})
         End Using
         Return Messages
     End Function
 
-    Public Function Find(Of T As Control)(ByVal Screen As Form, ByVal Name As String) As T
+    Public Function Find(Of T As Control)(ByVal Screen As Control, ByVal Name As String) As T
         Return CType(Screen.Controls.Find(Name, True)(0), T)
     End Function
 End Module
