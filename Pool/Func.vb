@@ -1,5 +1,4 @@
 Imports System.Data.Common
-Imports System.Xml
 
 Namespace Pool
     ''' <summary>
@@ -19,86 +18,46 @@ Namespace Pool
             End Get
         End Property
 
-        Private Function LoadConfig() As XmlDocument
-            Dim Doc As New XmlDocument
-            If IO.File.Exists(ConfigFileName) Then
-                Doc.Load(ConfigFileName)
-            Else
-                Doc.AppendChild(Doc.CreateXmlDeclaration("1.0", "utf-8", Nothing))
-            End If
-            If Doc.DocumentElement Is Nothing Then Doc.AppendChild(Doc.CreateElement("Configuration"))
-            Return Doc
+        Private Function LoadConfig() As XMLFunc
+            If IO.File.Exists(ConfigFileName) Then Return New XMLFunc(IO.File.ReadAllText(ConfigFileName))
+            Return New XMLFunc()
         End Function
 
-        ''' <summary>Finds the node, creating any missing ones on the way when Create is True.</summary>
-        Private Function FindNode(ByVal Doc As XmlDocument, ByVal Path As String, ByVal Create As Boolean) As XmlElement
-            Dim Node As XmlElement = Doc.DocumentElement
-            For Each Name As String In Path.Split(New Char() {"/"c}, StringSplitOptions.RemoveEmptyEntries)
-                Dim Child As XmlElement = Node.Item(Name)
-                If Child Is Nothing Then
-                    If Not Create Then Return Nothing
-                    Child = Doc.CreateElement(Name)
-                    Node.AppendChild(Child)
-                End If
-                Node = Child
-            Next
-            Return Node
-        End Function
+        ''' <summary>Loads the file, changes it and saves it, under the lock.</summary>
+        Private Sub ChangeConfig(ByVal Change As Action(Of XMLFunc))
+            SyncLock ConfigLock
+                Dim Config As XMLFunc = LoadConfig()
+                Change(Config)
+                IO.File.WriteAllBytes(ConfigFileName, Config.ToByteArray())
+            End SyncLock
+        End Sub
 
         ''' <summary>A missing node gives "".</summary>
         Public Function GetNodeValue(ByVal Path As String) As String
             SyncLock ConfigLock
-                Dim Node As XmlElement = FindNode(LoadConfig(), Path, False)
-                If Node Is Nothing Then Return String.Empty
-                Return Node.InnerText
+                Return LoadConfig().GetNodeValue(Path)
             End SyncLock
         End Function
 
         ''' <summary>The text of every child element of Path in document order; a missing node gives an empty list.</summary>
         Public Function GetNodeChildrenValues(ByVal Path As String) As List(Of String)
-            Dim Values As New List(Of String)
             SyncLock ConfigLock
-                Dim Node As XmlElement = FindNode(LoadConfig(), Path, False)
-                If Node IsNot Nothing Then
-                    For Each Child As XmlNode In Node.ChildNodes
-                        If TypeOf Child Is XmlElement Then Values.Add(Child.InnerText)
-                    Next
-                End If
+                Return LoadConfig().GetNodeChildrenValues(Path)
             End SyncLock
-            Return Values
         End Function
 
         Public Sub WriteConfig(ByVal Path As String, ByVal Value As String)
-            SyncLock ConfigLock
-                Dim Doc As XmlDocument = LoadConfig()
-                FindNode(Doc, Path, True).InnerText = Value
-                Doc.Save(ConfigFileName)
-            End SyncLock
+            ChangeConfig(Sub(Config) Config.WriteConfig(Path, Value))
         End Sub
 
         ''' <summary>Writes each key as ParentPath/key; nodes not in Values stay as they are.</summary>
         Public Sub WriteConfig(ByVal Values As Dictionary(Of String, String), ByVal ParentPath As String)
-            SyncLock ConfigLock
-                Dim Doc As XmlDocument = LoadConfig()
-                FindNode(Doc, ParentPath, True)
-                For Each Item As KeyValuePair(Of String, String) In Values
-                    FindNode(Doc, ParentPath & "/" & Item.Key, True).InnerText = Item.Value
-                Next
-                Doc.Save(ConfigFileName)
-            End SyncLock
+            ChangeConfig(Sub(Config) Config.WriteConfig(Values, ParentPath))
         End Sub
 
         ''' <summary>Replaces all children of Path with one element per entry.</summary>
         Public Sub WriteConfigChildrenValue(ByVal Values As Dictionary(Of String, String), ByVal Path As String)
-            SyncLock ConfigLock
-                Dim Doc As XmlDocument = LoadConfig()
-                Dim Node As XmlElement = FindNode(Doc, Path, True)
-                Node.RemoveAll()
-                For Each Item As KeyValuePair(Of String, String) In Values
-                    Node.AppendChild(Doc.CreateElement(Item.Key)).InnerText = Item.Value
-                Next
-                Doc.Save(ConfigFileName)
-            End SyncLock
+            ChangeConfig(Sub(Config) Config.WriteConfigChildrenValue(Values, Path))
         End Sub
 
         ''' <summary>
