@@ -5,12 +5,9 @@ Namespace Pool
     ''' </summary>
     Public Module Verify
         Public Function IsNotEmptyInTextBox(ByVal Txt As TextBox) As Boolean
-            If String.IsNullOrEmpty(Txt.Text.Trim) Then
-                MessageBox.Show("请输入内容,此项不能为空!", PubDefine.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Txt.Focus()
-                Return False
-            End If
-            Return True
+            If Not String.IsNullOrEmpty(Txt.Text.Trim) Then Return True
+            Warn(Txt, "请输入内容,此项不能为空!")
+            Return False
         End Function
         ' TextBox/grid checks show a message, focus the control and return False; String checks are silent.
         ' "Pure number" means digits only (no sign, point or spaces).

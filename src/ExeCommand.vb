@@ -30,25 +30,17 @@ Public Module ExeCommand
     ''' </summary>
     Public Function OpenDoor(ByVal DoorID As Integer) As Boolean
         Try
-            Dim dt As New DataTable
-            Using Adapter As Common.DbDataAdapter = Pool.DBFactory.CreateDataAdapter("select top 1 TerminalID,DoorIndex from Door where DoorID=@DoorID", Pool.DBFactory.CreateConnection())
-                Dim P As Common.DbParameter = Adapter.SelectCommand.CreateParameter
-                P.ParameterName = "@DoorID"
-                P.Value = DoorID
-                Adapter.SelectCommand.Parameters.Add(P)
-                Adapter.Fill(dt)
-            End Using
-            If dt.Rows.Count <= 0 Then
+            Dim Door As DBData.Door = DBStore.GetOneDoorByDoorID(DoorID)
+            If IsNothing(Door) Then
                 Pool.Func.WriteLog("开门", "通道不存在:" & DoorID)
                 Return False
             End If
-            Dim TerminalID As Integer = CInt(dt.Rows(0)("TerminalID"))
             Dim ChannelID As String = String.Empty
-            If Not Terminal.GetChannelID(ChannelID, TerminalID) Then
-                Pool.Func.WriteLog("开门", "终端机未连接:" & TerminalID)
+            If Not Terminal.GetChannelID(ChannelID, Door.TerminalID) Then
+                Pool.Func.WriteLog("开门", "终端机未连接:" & Door.TerminalID)
                 Return False
             End If
-            Dim Request As New SemacV14.Request.PulseOpenDoorRequest(TerminalID, New List(Of SemacV14.Define.DoorNo) From {CType(CInt(dt.Rows(0)("DoorIndex")), SemacV14.Define.DoorNo)})
+            Dim Request As New SemacV14.Request.PulseOpenDoorRequest(Door.TerminalID, New List(Of SemacV14.Define.DoorNo) From {CType(Door.DoorIndex, SemacV14.Define.DoorNo)})
             Dim Cmd As New ExecuteOneCommand(New ExecuteArgz(ChannelID, Request))
             AddHandler Cmd.OnExecuteArgzArrival, Sub(Ea As ExecuteArgz) Pool.Func.WriteLog("开门", "通道:" & DoorID & IIf(Ea.IsCompleted, ",成功", ",失败:" & Ea.ErrorMessage))
             Cmd.Send()

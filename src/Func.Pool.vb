@@ -14,4 +14,17 @@ Partial Public Class Func
     Public Shared Sub WriteConfig(ByVal Values As Dictionary(Of String, String), ByVal ParentPath As String)
         Pool.Func.WriteConfig(Values, ParentPath)
     End Sub
+
+    Public Shared Sub WriteLog(ByVal Action As String, ByVal Detail As String)
+        Pool.Func.WriteLog(Action, Detail)
+    End Sub
+
+    Public Shared Property UserName As String
+        Get
+            Return Pool.Func.UserName
+        End Get
+        Set(ByVal Value As String)
+            Pool.Func.UserName = Value
+        End Set
+    End Property
 End Class

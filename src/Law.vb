@@ -1,4 +1,3 @@
-Imports System.Text
 Imports System.Xml
 ''' <summary>
 ''' 授权：试用期、注册、以及"系统参数"导入的卡号清单和控制器清单。
@@ -137,7 +136,7 @@ Public Class Law
         For Each Row As DataRow In DBStore.LoadSysPara().Rows
             If CInt(Row("Flag")) <> CInt(Flag) OrElse IsDBNull(Row("Data")) Then Continue For
             Try
-                Lst.Add(Crypto.Decrypt(Encoding.UTF8.GetString(CType(Row("Data"), Byte())).Trim(Chr(0))))
+                Lst.Add(Crypto.Decrypt(Pool.Tools.GetStringFromBytes(CType(Row("Data"), Byte()))))
             Catch ex As Exception
             End Try
         Next

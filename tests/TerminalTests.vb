@@ -16,7 +16,7 @@ Public Class TerminalTests
     End Sub
 
     Private Shared Sub AddDoor(ByVal DoorID As Integer, ByVal Tid As Integer, ByVal Index As Integer, Optional ByVal Camera As String = "")
-        DBCommon.ExecuteNonQuery(String.Format("insert into Door(DoorID,DoorName,TerminalID,DoorIndex,DoorType,CameraIN,CameraOut,DefaultCamera) values({0},N'东门',{1},{2},0,'{3}','',0)", DoorID, Tid, Index, Camera))
+        DBCommon.ExecuteNonQuery(String.Format("insert into Door(DoorID,DoorName,TerminalID,DoorIndex,DoorType,CameraIN,CameraOut,Note,DefaultCamera) values({0},N'东门',{1},{2},0,'{3}','','',0)", DoorID, Tid, Index, Camera))
     End Sub
 
     Private Shared Sub AddPerson(ByVal UserID As Integer, ByVal Card As String, ByVal DoorID As Integer)
