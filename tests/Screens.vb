@@ -31,6 +31,25 @@ Public Module Screens
         Return Messages
     End Function
 
+    ''' <summary>
+    ''' Hosts a screen as MainForm.AddForm does: the role's rights through Pool.IForm (an
+    ''' administrator's screens get none), then borderless and docked in a main window, shown.
+    ''' Disposing Screen.Parent closes both.
+    ''' </summary>
+    Public Function Host(Of T As Form)(ByVal Screen As T, Optional ByVal Right As Pool.AppAccession = Nothing) As T
+        If Right IsNot Nothing AndAlso TypeOf Screen Is Pool.IForm Then CType(Screen, Pool.IForm).SetRight(Right)
+        Dim Main As New Form With {.Size = New Drawing.Size(1024, 700)}
+        Screen.ShowIcon = False
+        Screen.TopLevel = False
+        Screen.Dock = DockStyle.Fill
+        Screen.FormBorderStyle = FormBorderStyle.None
+        Main.Controls.Add(Screen)
+        Main.Show()
+        Screen.Show()
+        Application.DoEvents()
+        Return Screen
+    End Function
+
     Public Function Find(Of T As Control)(ByVal Screen As Control, ByVal Name As String) As T
         Return CType(Screen.Controls.Find(Name, True)(0), T)
     End Function
