@@ -56,7 +56,7 @@ Public Class frm_Ratio
                 .FeeName = Me.txtNameHouse.Text.Trim
                 ' The text is converted to Double and kept to two decimals, for example 3.456
                 ' becomes 3.46. The note below uses this rounded value.
-                .FeeValue = Round(Me.txtFeeHouse.Text.Trim, 2)
+                .FeeValue = Round(CDbl(Me.txtFeeHouse.Text.Trim), 2)
                 ' Example: a name of 标准 with a fee of 1.5 gives the note "标准 1.5元/㎡".
                 .Note = .FeeName & " " & .FeeValue & "元/㎡"
             End With
@@ -157,7 +157,7 @@ Public Class frm_Ratio
             With FeeRatio
                 .FeeID = Me.txtIDCompany.Text.Trim
                 .FeeName = Me.txtNameCompany.Text.Trim
-                .FeeValue = Round(Me.txtFeeCompany.Text.Trim, 2)
+                .FeeValue = Round(CDbl(Me.txtFeeCompany.Text.Trim), 2)
                 .Note = .FeeName & " " & .FeeValue & "元/㎡"
             End With
             If IsAdd Then
@@ -249,7 +249,7 @@ Public Class frm_Ratio
             Dim FeeRatio As New DBData.FeeRatioTempCar
             FeeRatio.FeeID = Me.txtIDTempCar.Text.Trim
             FeeRatio.FeeName = Me.txtNameTempCar.Text.Trim
-            FeeRatio.FeeValue = Round(Me.txtFeeTempCar.Text.Trim, 2)
+            FeeRatio.FeeValue = Round(CDbl(Me.txtFeeTempCar.Text.Trim), 2)
             FeeRatio.StartTime = Me.txtStartTimeTempCar.Text
             FeeRatio.EndTime = Me.txtEndTimeTempCar.Text
 
@@ -344,7 +344,7 @@ Public Class frm_Ratio
             With FeeRatio
                 .FeeID = Me.txtIDCar.Text.Trim
                 .FeeName = Me.txtNameCar.Text.Trim
-                .FeeValue = Round(Me.txtFeeCar.Text.Trim, 2)
+                .FeeValue = Round(CDbl(Me.txtFeeCar.Text.Trim), 2)
                 .CountNumber = Me.txtNumberCar.Text
                 ' The combo indexes are stored, not their text, so the item order in the designer
                 ' defines the stored codes: unit 0 月, 1 季度, 2 年; car type 0 小型车 to 4 电动车/摩托车 in
