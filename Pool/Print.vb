@@ -33,12 +33,33 @@ Namespace Pool
                 Preview.Text = "打印预览 - " & Title
                 Preview.WindowState = FormWindowState.Maximized
                 Try
-                    Preview.ShowDialog()
+                    ShowPreview(Preview)
                 Catch ex As InvalidPrinterException
                     MessageBox.Show("没有安装打印机,无法打印预览", Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End Try
             End Using
         End Sub
+
+        ''' <summary>
+        ''' Shows a print preview whose printer button prints the document to the default printer.
+        ''' Mono's preview has that button do nothing and leaves its own preview controller on the
+        ''' document, so the click is handled here with the standard controller.
+        ''' </summary>
+        Public Shared Function ShowPreview(ByVal Preview As PrintPreviewDialog) As DialogResult
+            For Each Bar As ToolBar In Preview.Controls.OfType(Of ToolBar)()
+                AddHandler Bar.ButtonClick,
+                    Sub(sender, e)
+                        If Not Equals(e.Button.Tag, 0) Then Exit Sub
+                        Try
+                            Preview.Document.PrintController = New StandardPrintController
+                            Preview.Document.Print()
+                        Catch ex As InvalidPrinterException
+                            MessageBox.Show("没有安装打印机,无法打印", Preview.Document.DocumentName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        End Try
+                    End Sub
+            Next
+            Return Preview.ShowDialog()
+        End Function
 
         Private Sub BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs)
             NextRow = 0

@@ -11,5 +11,8 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; then
   dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll --port 1433 --data "$data" --create "$db" > "$data/sqlserver.log" 2>&1 &
   for _ in $(seq 1 100); do grep -q listening "$data/sqlserver.log" && break; sleep 0.2; done
 fi
+# --- Printing: CUPS with its PDF printer as the default (scripts/printer.sh).
+bash scripts/printer.sh
+# ---
 export LANG=zh_CN.UTF-8 MONO_IOMAP=all
 if [ -n "${DISPLAY:-}" ]; then exec mono src/bin/Debug/Solledex.exe; else exec xvfb-run -a mono src/bin/Debug/Solledex.exe; fi

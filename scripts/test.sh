@@ -4,6 +4,9 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build Solledex.slnx -nologo -v q
+# --- Printing: CUPS with its PDF printer as the default (scripts/printer.sh).
+bash scripts/printer.sh
+# ---
 work=$(mktemp -d)
 port=$(python3 -c 'import socket; s = socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
 dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll --port "$port" --data "$work/data" > "$work/sqlserver.log" 2>&1 &
