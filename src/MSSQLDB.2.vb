@@ -236,7 +236,7 @@ Partial Class MSSQLDB
             Case 0, 1
                 sql += " WHERE DepType=" & DepType & FindStr & " ORDER BY House.ID ASC"
             Case Else
-                sql += " WHERE DepType=" & DepType & " AND House.ID>(SELECT MAX(ID) FROM  (SELECT TOP " & (CurrentPage - 1) * PageSize & " ID FROM House WHERE DepType=" & DepType & FindStr & " ORDER BY ID ASC) as T) " & FindStr & " ORDER BY House.ID ASC"
+                sql += " WHERE DepType=" & DepType & " AND House.ID>(SELECT MAX(ID) FROM  (SELECT TOP " & (CurrentPage - 1) * PageSize & " ID FROM House left join (select HouseID,MAX(ExpireDate) as endDate from DetailFeeOwner group by HouseID) df on House.ID=df.HouseID WHERE DepType=" & DepType & FindStr & " ORDER BY ID ASC) as T) " & FindStr & " ORDER BY House.ID ASC"
         End Select
         Dim coms As Common.DbCommand = conn.CreateCommand
         coms.CommandText = "SELECT COUNT(*) From House left join (select HouseID,MAX(ExpireDate) as endDate from DetailFeeOwner group by HouseID) df on House.ID=df.HouseID where DepType=" & DepType & FindStr
@@ -466,7 +466,7 @@ Partial Class MSSQLDB
             Case 0, 1
                 sql += " WHERE  1=1 " & FindStr & " ORDER BY CarPlace.ID ASC"
             Case Else
-                sql += " WHERE 1=1 AND CarPlace.ID>(SELECT MAX(ID) FROM  (SELECT TOP " & (CurrentPage - 1) * PageSize & " ID FROM CarPlace WHERE 1=1 " & FindStr & " ORDER BY ID ASC) as T) " & FindStr & " ORDER BY CarPlace.ID ASC"
+                sql += " WHERE 1=1 AND CarPlace.ID>(SELECT MAX(ID) FROM  (SELECT TOP " & (CurrentPage - 1) * PageSize & " CarPlace.ID FROM CarPlace left join Persons ON Persons.CarPlaceNo=CarPlace.PlaceNo left join (select HouseID,MAX(ExpireDate) as endDate from DetailFeeStaticCar group by HouseID) df on df.HouseID=Persons.id and Persons.CarPlaceNo=CarPlace.PlaceNo WHERE 1=1 " & FindStr & " ORDER BY ID ASC) as T) " & FindStr & " ORDER BY CarPlace.ID ASC"
         End Select
         Dim coms As Common.DbCommand = conn.CreateCommand
         coms.CommandText = "SELECT COUNT(*) From CarPlace left join Persons ON Persons.CarPlaceNo=CarPlace.PlaceNo left join (select HouseID,MAX(ExpireDate) as endDate from DetailFeeStaticCar group by HouseID) df on df.HouseID=Persons.id and Persons.CarPlaceNo=CarPlace.PlaceNo Where 1=1 " & FindStr

@@ -62,7 +62,7 @@ Partial Class MSSQLDB
                 SqlStr = SqlStr & " WHERE DepType IN " & InStr & FindStr & " ORDER BY Persons.ID ASC"
             Case Else
                 SqlStr = SqlStr & " WHERE DepType IN " & InStr & " AND Persons.ID>(SELECT MAX(ID) FROM " & _
-                    " (SELECT TOP " & ((CurrentPage - 1) * PageSize) & " ID FROM Persons WHERE DepType IN " & InStr & FindStr & " ORDER BY ID ASC) as T) " & _
+                    " (SELECT TOP " & ((CurrentPage - 1) * PageSize) & " ID FROM Persons left join (select HouseID,MAX(ExpireDate) as endDate from DetailFeeStaticCar group by HouseID) df on df.HouseID=Persons.id WHERE DepType IN " & InStr & FindStr & " ORDER BY ID ASC) as T) " & _
                     FindStr & " ORDER BY Persons.ID ASC"
         End Select
         cmd = con.CreateCommand

@@ -32,7 +32,7 @@ Partial Friend Class MSSQLDB
                                            " union select '公摊电费',count(*) as Count,Sum(fcFee) as Amount,Max(AddDate) as MaxDate,Max(fcFee) as MaxOne" & _
                                            " from VDetaiFeeCommon where feeStyle='1' and " & Stradd & _
                                            " union select feeStyle,count(*) as Count,Sum(fcFee) as Amount,Max(AddDate) as MaxDate,Max(fcFee) as MaxOne" & _
-                                           " from VDetaiFeeCommon where feeStyle!='1' and feeStyle!='2' and " & Stradd & _
+                                           " from VDetaiFeeCommon where feeStyle!='0' and feeStyle!='1' and " & Stradd & _
                                            " group by feeStyle")
         Dim dbName As Double = 0
         Dim row As DataRow

@@ -103,7 +103,7 @@ Public Class frm_SMSLog
      
     End Sub
 
-    Public Sub LoadData(Optional ByVal FindStr As String = "") Implements Pool.IForm.LoadData
+    Public Sub LoadData(Optional ByVal FindStr As String = "")
 
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -229,7 +229,7 @@ Public Class frm_SMSLog
 
     End Sub
 
-    Public Sub SetRight(ByVal Smc As AppAccession)
+    Public Sub SetRight(ByVal Smc As AppAccession) Implements Pool.IForm.SetRight
         ' Without read access, the whole toolbar and the query button are disabled.
         If Smc.Read = False Then
             ToolStrip1.Enabled = False

@@ -68,7 +68,7 @@ Public Class frm_SystemLog : Implements IForm
         End Try
     End Sub
 
-    Public Sub LoadData(Optional ByVal FindStr As String = "") Implements IForm.LoadData
+    Public Sub LoadData(Optional ByVal FindStr As String = "")
         Try
             Cursor = Cursors.WaitCursor
             ' Lets the wait cursor show before the page load blocks the UI thread.
@@ -102,7 +102,7 @@ Public Class frm_SystemLog : Implements IForm
             txt_ClientIP.Text = CType(Drv.Cells("ClientIP").Value, String)
             txt_Date.Text = CType(Drv.Cells("LogDate").FormattedValue, String)
             txt_Time.Text = CType(Drv.Cells("LogTime").FormattedValue, String)
-            txt_Action.Text = CType(Drv.Cells("Action").Value, String)
+            txt_Action.Text = CType(Drv.Cells("Operation").Value, String)
             txt_Detail.Text = CType(Drv.Cells("Detail").Value, String)
         End If
     End Sub
