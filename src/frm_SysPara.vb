@@ -256,12 +256,12 @@ Public Class frm_SysPara
     End Function
 
     Private Sub btnViewCardNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnViewCardNo.Click
-        Dim f As New frm_SysPara_View(SysParaType.CardNo)
+        Dim f As New frm_SysPara_View(1)
         f.ShowDialog()
     End Sub
 
     Private Sub btnViewTerminal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnViewTerminal.Click
-        Dim f As New frm_SysPara_View(SysParaType.TerminalMacAddress)
+        Dim f As New frm_SysPara_View(0)
         f.ShowDialog()
     End Sub
 
