@@ -187,6 +187,7 @@ Public Class frm_Sync
     End Sub
 
     Private Sub btnExecuteSyncNow_Click(sender As System.Object, e As System.EventArgs) Handles btnExecuteSyncNow.Click
+        AutoSyncPersonControl.ExecuteAtOnce()
     End Sub
 
 End Class

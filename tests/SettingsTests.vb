@@ -1,0 +1,212 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Pool
+Imports Solledex
+Imports Solledex.DBData
+
+''' <summary>
+''' The 基本设置 screens as MainForm opens them (operators, roles, system parameters, options, sync,
+''' about), each test on a fresh database; the dialogs they open are filled in and confirmed the way
+''' an operator would.
+''' </summary>
+Public Class SettingsTests
+    Implements IDisposable
+
+    Public Sub New()
+        Dim Started = Ports.Value
+        NewDatabase()
+    End Sub
+
+    ''' <summary>Para keeps the logged-on role's rights for the life of the process, as one logon does; each logon here starts afresh.</summary>
+    Private Shared Sub LogOn(ByVal User As UserEntity)
+        Para.LogonUser = User
+        GetType(Para).GetField("_UserAccessionTable", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
+        GetType(Para).GetField("_AccessionDic", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, New Dictionary(Of Integer, AppAccession))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        LogOn(New UserEntity With {.UserName = "admin"})
+    End Sub
+
+    ''' <summary>Runs Handler on Screen; the dialog of type T it opens gets Fill, and is cancelled if Fill leaves it open.</summary>
+    Private Shared Function ClickWith(Of T As Form)(ByVal Screen As Control, ByVal Handler As String, ByVal Fill As Action(Of T), Optional ByVal Answer As DialogResult = DialogResult.Yes) As List(Of String)
+        Dim Filled As Boolean = False
+        Using Timer As New Timer With {.Interval = 50}
+            AddHandler Timer.Tick,
+                Sub()
+                    Dim Dialog = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(F) F.Visible)
+                    If Filled OrElse Dialog Is Nothing Then Return
+                    Filled = True
+                    Fill(Dialog)
+                    If Dialog.DialogResult = DialogResult.None Then Dialog.Close()
+                End Sub
+            Timer.Start()
+            Return Click(Screen, Handler, Answer)
+        End Using
+    End Function
+
+    Private Shared Sub SelectRow(ByVal Screen As Control, ByVal Column As String, ByVal Value As Object)
+        Dim Grid = Find(Of DataGridView)(Screen, "DataGridView1")
+        Grid.ClearSelection()
+        Grid.Rows.Cast(Of DataGridViewRow).First(Function(R) R.Cells(Column).Value.ToString = Value.ToString).Selected = True
+    End Sub
+
+    Private Shared Sub FillUser(ByVal D As Form, ByVal Name As String, ByVal Password As String, ByVal Confirm As String)
+        Find(Of TextBox)(D, "txt_UserName").Text = Name
+        Find(Of TextBox)(D, "txt_Password").Text = Password
+        Find(Of TextBox)(D, "txt_PasswordConfirm").Text = Confirm
+        Find(Of ComboBox)(D, "cbo_Roles").SelectedValue = 1
+        Find(Of Button)(D, "btn_OK").PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub OperatorsAreAddedEditedWithTheirPasswordShownAndDeletedWithTheirDoorBindings()
+        DBCommon.ExecuteNonQuery("insert into Door(DoorID,DoorName,TerminalID,DoorIndex,DoorType,BindInfo) values(101,N'东门',1,1,0,N'op1')")
+        Using Screen = Host(New frm_Users)
+            Assert.Empty(ClickWith(Of frm_Users_Add)(Screen, "btn_add_Click", Sub(D) FillUser(D, "op1", "密码1", "密码1")))
+            Assert.Equal(2, Find(Of DataGridView)(Screen, "DataGridView1").Rows.Count)
+            Assert.Equal(Encrypt.EncryptString("密码1"), DBCommon.ExecuteScalar("select Password from Users where UserName='op1' and RoleID=1"))
+            SelectRow(Screen, "UserName", "op1")
+            Dim Shown As String = Nothing
+            ClickWith(Of frm_Users_Add)(Screen, "btn_edit_Click",
+                Sub(D)
+                    Shown = Find(Of TextBox)(D, "txt_Password").Text & "," & Find(Of ComboBox)(D, "cbo_Roles").Text
+                    Find(Of TextBox)(D, "txt_NickName").Text = "小王"
+                    Find(Of Button)(D, "btn_OK").PerformClick()
+                End Sub)
+            Assert.Equal("密码1,默认角色", Shown)
+            Assert.Equal("小王", DBCommon.ExecuteScalar("select NickName from Users where UserName='op1'"))
+            SelectRow(Screen, "UserName", "admin")
+            Assert.Equal({"确定删除选定的记录吗", "系统预设用户,不可删除"}, Click(Screen, "btn_delete_Click", DialogResult.Yes))
+            Dim Grid = Find(Of DataGridView)(Screen, "DataGridView1")
+            Grid.SelectAll()
+            Click(Screen, "btn_delete_Click", DialogResult.Yes)
+            Assert.Equal(1, Grid.Rows.Count)
+        End Using
+        Assert.Equal("admin", DBCommon.ExecuteScalar("select UserName from Users"))
+        Assert.Equal(1, Count("Door where BindInfo is null"))
+    End Sub
+
+    <Fact>
+    Public Sub AnOperatorNameInUseAndPasswordsThatDifferAreRefused()
+        Using Screen = Host(New frm_Users)
+            Assert.Equal({"用户名已存在"}, ClickWith(Of frm_Users_Add)(Screen, "btn_add_Click", Sub(D) FillUser(D, "admin", "", "")))
+            Assert.Equal({"两次输入的密码不一致"}, ClickWith(Of frm_Users_Add)(Screen, "btn_add_Click", Sub(D) FillUser(D, "op2", "a", "b")))
+        End Using
+        Assert.Equal(1, Count("Users"))
+    End Sub
+    Private Shared Sub Tick(ByVal D As Form, ByVal ModuleName As String, ParamArray Rights As String())
+        Dim Grid = Find(Of DataGridView)(Find(Of RolesModuleAccessionControl)(D, "RolesModuleAccessionControl1"), "DataGridView1")
+        Dim Row = Grid.Rows.Cast(Of DataGridViewRow).First(Function(R) CStr(R.Cells("ModuleName").Value) = ModuleName)
+        For Each Name In Rights
+            Row.Cells(Name).Value = True
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ARoleSavedInTheEditorGivesItsOperatorExactlyThoseRightsAndThatScope()
+        Dim House = Module1.DBStore.AddOwnerDepartment(New CommonDepartment With {.Department = "阳光小区", .DType = Para.DepartmentLevel.Department})
+        Using T = LineClient.Connect(47), Screen = Host(New frm_Roles)
+            Assert.Empty(ClickWith(Of frm_Roles_Add)(Screen, "btn_add_Click",
+                Sub(D)
+                    Find(Of TextBox)(D, "txt_RoleID").Text = "5"
+                    Find(Of TextBox)(D, "txt_Name").Text = "保安"
+                    Tick(D, "用户管理", "Read")
+                    Tick(D, "操作日志", "Read", "Print")
+                    Find(Of TabControl)(D, "TabControl1").SelectedIndex = 1
+                    Find(Of CheckBox)(D, "chkHouse").Checked = True
+                    Find(Of ComboBox)(D, "cmbHouse").SelectedValue = CInt(House)
+                    Find(Of CheckBox)(D, "chk_EnableTerminal").Checked = True
+                    Dim Available = Find(Of ListBox)(D, "lst_TerminalAvailable")
+                    Available.SelectedIndex = Available.FindString("47_")
+                    Find(Of Button)(D, "btn_ToRight").PerformClick()
+                    Find(Of Button)(D, "btn_OK").PerformClick()
+                End Sub))
+            Assert.Equal(2, Find(Of DataGridView)(Screen, "DataGridView1").Rows.Count)
+            SelectRow(Screen, "RoleID", 5)
+            Dim Shown As New List(Of Object)
+            ClickWith(Of frm_Roles_Add)(Screen, "btn_edit_Click",
+                Sub(D)
+                    Dim Rights As New RoleEntity
+                    Find(Of RolesModuleAccessionControl)(D, "RolesModuleAccessionControl1").GetValue(Rights)
+                    Shown.AddRange(Rights.AccessionList.Select(Function(A) A.ModuleID & ":" & A.Accession))
+                    Shown.Add(Find(Of ComboBox)(D, "cmbHouse").Text)
+                    Shown.Add(Find(Of ListBox)(D, "lst_TerminalSelected").Items(0))
+                End Sub)
+            Assert.Equal({"719:9", "107:1", "阳光小区", "47_" & Terminal.GetTerminalName(47)}, Shown)
+        End Using
+        LogOn(New UserEntity With {.UserName = "op", .RoleID = 5})
+        Assert.Equal({True, False, False}, {Para.GetAccession(107).Read, Para.GetAccession(107).WriteDatabase, Para.GetAccession(108).Read})
+        Assert.True(Para.GetAccession(719).Print)
+        Using Screen = Host(New frm_Users, Para.GetAccession(107))
+            Assert.False(Find(Of ToolStrip)(Screen, "ToolStrip1").Items("btn_add").Enabled)
+        End Using
+        Dim Scope = Module1.DBStore.Get_RoleEntityByID(5)
+        Assert.Equal({"阳光小区", "47"}, {Scope.HouseName, String.Join(",", Scope.TerminalList)})
+    End Sub
+
+    <Fact>
+    Public Sub ARoleIDInUseAndTheDefaultRoleAreRefusedAndADeletedRoleLeavesItsOperatorsWithout()
+        Module1.DBStore.AddRole(New RoleEntity With {.RoleID = 6, .RoleName = "收费员"})
+        Module1.DBStore.AddUser(New UserEntity With {.UserName = "op6", .RoleID = 6})
+        Using Screen = Host(New frm_Roles)
+            Assert.Equal({"角色编号已存在"}, ClickWith(Of frm_Roles_Add)(Screen, "btn_add_Click",
+                Sub(D)
+                    Find(Of TextBox)(D, "txt_RoleID").Text = "6"
+                    Find(Of TextBox)(D, "txt_Name").Text = "保洁"
+                    Find(Of Button)(D, "btn_OK").PerformClick()
+                End Sub))
+            SelectRow(Screen, "RoleID", 1)
+            Assert.Equal({"默认权限不能修改"}, Click(Screen, "btn_edit_Click"))
+            Assert.Equal({"确定删除选定记录吗", "默认权限不能删除"}, Click(Screen, "btn_delete_Click", DialogResult.Yes))
+            SelectRow(Screen, "RoleID", 6)
+            Click(Screen, "btn_delete_Click", DialogResult.Yes)
+        End Using
+        Assert.Equal({"1"}, DBCommon.GetDatatable("select RoleID from Roles").Rows.Cast(Of DataRow).Select(Function(R) R(0).ToString))
+        LogOn(Module1.DBStore.LoadUserByUserName("op6"))
+        Assert.False(Para.GetAccession(202).Read)
+    End Sub
+    <Fact>
+    Public Sub OptionsAreSavedToTheConfigAndReadAgainAtTheNextStart()
+        Using Screen As New frm_Option
+            Screen.Show()
+            Find(Of TextBox)(Screen, "txtCompany").Text = "阳光花园"
+            Find(Of CheckBox)(Screen, "chkListenIPMode").Checked = True
+            Find(Of TextBox)(Screen, "txtListenIP").Text = "127.0.0.1"
+            Find(Of TextBox)(Screen, "txtClientPortSDK").Text = "3001"
+            Find(Of CheckBox)(Screen, "chk_dtgl").Checked = True
+            Find(Of CheckBox)(Screen, "chk_fkgl").Checked = False
+            Find(Of CheckBox)(Screen, "chkEnableGroundFloor").Checked = True
+            Find(Of TextBox)(Screen, "txtListenPort").Text = "70000"
+            Assert.Equal({"请输入 1 至 65535 之间的整数!"}, Click(Screen, "btnOK_Click"))
+            Find(Of TextBox)(Screen, "txtListenPort").Text = "3000"
+            Assert.Equal({"保存成功,重新启动软件后生效"}, Click(Screen, "btnOK_Click"))
+        End Using
+        Assert.Equal({"1", "127.0.0.1", "3000", "3001", "1", "0", "1"}, {"ListenIPMode", "ListenIP", "ListenPort", "ClientPortSDK", "dtgl", "fkgl"}.Select(Function(K) Func.GetNodeValue("Option/" & K)).Concat({Func.GetNodeValue("Lift/Option/EnableGroundFloor")}))
+        Using Tree As New DepartmentTreeControl(Para.TypeOfDepartment.Owner, True), Again As New frm_Option
+            Tree.LoadData()
+            Assert.Equal("阳光花园", Tree.Nodes(0).Text)
+            Again.Show()
+            Assert.Equal({"3000", "True", "False"}, {Find(Of TextBox)(Again, "txtListenPort").Text, Find(Of TextBox)(Again, "txtListenIP").Enabled.ToString, Find(Of CheckBox)(Again, "chk_fkgl").Checked.ToString})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SyncNowRegistersThePersonsOnTheOnlineTerminals()
+        DBCommon.ExecuteNonQuery("insert into Persons(UserID,UserName,CardNo,CheckExpire,CardExpireFrom,CardExpireDate,CardState,PersonalPassword,LiftGroup,Department,DepType) values(61,N'张三','6161',0,'20200101','20990101',1,'',0,'3',1)")
+        Using Main As New Form, T = LineClient.Connect(48), Screen As New frm_Sync
+            Main.Controls.Add(New AutoSyncPersonControl)
+            Screen.Show()
+            Click(Screen, "btnExecuteSyncNow_Click")
+            T.WaitFor("CMD RegisterModifyUserData OK User 61 registered")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheAboutBoxShowsTheTitleVersionAndCopyright()
+        Using Box As New frm_About
+            Box.Show()
+            Assert.Equal({"关于 Solledex", "Solledex 物业管理系统", "版本 1.0.0.0", "Copyright © 2026"}, {Box.Text, Find(Of Label)(Box, "lblTitle").Text, Find(Of Label)(Box, "lblVersion").Text, Find(Of Label)(Box, "lblCopyright").Text})
+        End Using
+    End Sub
+End Class
