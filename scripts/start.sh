@@ -11,5 +11,17 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; then
   dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll --port 1433 --data "$data" --create "$db" > "$data/sqlserver.log" 2>&1 &
   for _ in $(seq 1 100); do grep -q listening "$data/sqlserver.log" && break; sleep 0.2; done
 fi
+# The desktop devices' stand-ins (README: Cards on the desktop readers): the card reader's and the ID-card reader's
+# folders, and the serial card writer on /dev/ttyUSB-solledex (unless it runs already), its card in $SERIALCARD_FILE.
+export CARDREADER_DIR=${CARDREADER_DIR:-$HOME/.solledex/cards} IDCARD_DIR=${IDCARD_DIR:-$HOME/.solledex/idcard}
+export SERIALCARD_FILE=${SERIALCARD_FILE:-$HOME/.solledex/serialcard.txt}
+mkdir -p "$HOME/.solledex" "$CARDREADER_DIR" "$IDCARD_DIR" stubs/SerialCardWriter/bin
+[ -f stubs/SerialCardWriter/bin/modemlines.so ] || gcc -shared -fPIC -O2 -o stubs/SerialCardWriter/bin/modemlines.so stubs/SerialCardWriter/modemlines.c -ldl
+if [ ! -e /dev/ttyUSB-solledex ]; then
+  rm -f /dev/ttyUSB-solledex
+  socat pty,link=/dev/ttyUSB-solledex,raw,echo=0 EXEC:"dotnet stubs/SerialCardWriter/bin/Debug/net10.0/SerialCardWriter.dll $SERIALCARD_FILE" 2> "$HOME/.solledex/serialcard.log" &
+  for _ in $(seq 1 50); do [ -e /dev/ttyUSB-solledex ] && break; sleep 0.1; done
+fi
+export LD_PRELOAD=$PWD/stubs/SerialCardWriter/bin/modemlines.so
 export LANG=zh_CN.UTF-8 MONO_IOMAP=all
 if [ -n "${DISPLAY:-}" ]; then exec mono src/bin/Debug/Solledex.exe; else exec xvfb-run -a mono src/bin/Debug/Solledex.exe; fi

@@ -11,9 +11,17 @@ server=$!
 trap 'kill $server 2>/dev/null || true' EXIT
 for _ in $(seq 1 100); do grep -q listening "$work/sqlserver.log" && break; sleep 0.2; done
 grep -q listening "$work/sqlserver.log" || { cat "$work/sqlserver.log"; exit 1; }
+# The serial card writer stand-in: a pseudo-terminal linked under /dev/ttyUSB… (Mono lists it as a serial port) whose
+# frames stubs/SerialCardWriter answers, the card on it in $SERIALCARD_FILE; the preloaded modemlines.so lets Mono open it.
+gcc -shared -fPIC -O2 -o stubs/SerialCardWriter/bin/modemlines.so stubs/SerialCardWriter/modemlines.c -ldl
+export SERIALCARD_PORT=/dev/ttyUSB-test-$$ SERIALCARD_FILE=$work/serialcard.txt
+socat pty,link="$SERIALCARD_PORT",raw,echo=0 EXEC:"dotnet stubs/SerialCardWriter/bin/Debug/net10.0/SerialCardWriter.dll $SERIALCARD_FILE" 2> "$work/serialcard.log" &
+writer=$!
+trap 'kill $server $writer 2>/dev/null || true' EXIT
+for _ in $(seq 1 50); do [ -e "$SERIALCARD_PORT" ] && break; sleep 0.1; done
 runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48" -name xunit.console.exe)
 status=0
-SQLSERVER_PORT=$port LANG=zh_CN.UTF-8 MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Debug/Solledex.Tests.dll \
+SQLSERVER_PORT=$port LANG=zh_CN.UTF-8 MONO_IOMAP=all LD_PRELOAD=$PWD/stubs/SerialCardWriter/bin/modemlines.so xvfb-run -a mono "$runner" tests/bin/Debug/Solledex.Tests.dll \
   -noshadow -parallel none -xml "$work/results.xml" "$@" || status=$?
 python3 - "$work/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET

@@ -115,4 +115,54 @@ Public Class DeviceTests
             Assert.Equal(New Drawing.Size(640, 480), Grab.Image.Size)
         End Using
     End Sub
+    ''' <summary>
+    ''' Sends a frame to the serial card writer as frm_Fee_CarStatic and frm_SysPara build it (the hex bytes, then
+    ''' the low byte of their sum) and returns what arrived within their wait.
+    ''' </summary>
+    Private Function Send(ByVal Hex As String) As Byte()
+        Using Port As New IO.Ports.SerialPort(Environment.GetEnvironmentVariable("SERIALCARD_PORT"), 9600, IO.Ports.Parity.None, 8, IO.Ports.StopBits.One) With {.ReadTimeout = 5000, .WriteTimeout = 5000}
+            Port.Open()
+            Dim Frame = Enumerable.Range(0, Hex.Length \ 2).Select(Function(i) Convert.ToByte(Hex.Substring(i * 2, 2), 16)).ToList()
+            Frame.Add(CByte(Frame.Sum(Function(b) CInt(b)) Mod 256))
+            Port.Write(Frame.ToArray(), 0, Frame.Count)
+            Threading.Thread.Sleep(400)
+            Dim Answer(Port.BytesToRead - 1) As Byte
+            Port.Read(Answer, 0, Answer.Length)
+            Return Answer
+        End Using
+    End Function
+
+    ''' <summary>The status byte where both forms look for it.</summary>
+    Private Function Status(ByVal Answer As Byte()) As Byte
+        Return Answer(Answer(2) + 2)
+    End Function
+
+    <Fact>
+    Public Sub TheSerialCardWriterIsFoundByThePortScanItsCardIsReadAndAWrittenExpiryIsOnTheCard()
+        Assert.Contains(Environment.GetEnvironmentVariable("SERIALCARD_PORT"), IO.Ports.SerialPort.GetPortNames())
+        Dim CardFile = Environment.GetEnvironmentVariable("SERIALCARD_FILE")
+        IO.File.WriteAllText(CardFile, "card 197121" & vbLf)
+        Assert.Equal(0, Status(Send("F01006" & Now.ToString("yyMMddHHmmss"))))
+        ' Card 197121 (030201) expires 2027-12-31, as setBuletoothCardInfo writes them.
+        Assert.Equal(0, Status(Send("F01E0801" & "01020300" & "1B0C1F")))
+        Dim A = Send("F02100")
+        Assert.Equal(12, A.Length)
+        Assert.Equal(197121, Convert.ToInt32(String.Format("{0:X2}{1:X2}{2:X2}", A(A(2) - 2), A(A(2) - 3), A(A(2) - 4)), 16))
+        Assert.Equal({&H1B, &HC, &H1F}, A.Skip(8).Take(3).Select(Function(b) CInt(b)))
+        ' The time-set card of frm_SysPara: 2026-12-15 10:30:00.
+        Assert.Equal(0, Status(Send("F0200805" & "1A0C0F0A1E00" & "00")))
+        Assert.Equal({"card 197121", "expiry 2027-12-31", "timecard 2026-12-15 10:30:00"}, IO.File.ReadAllLines(CardFile))
+    End Sub
+
+    <Fact>
+    Public Sub TheSerialCardWriterWithoutACardReadsNumberZeroAndWritesOnlyTheCardNamed()
+        Dim CardFile = Environment.GetEnvironmentVariable("SERIALCARD_FILE")
+        IO.File.Delete(CardFile)
+        Dim A = Send("F02100")
+        Assert.Equal({0, 0, 0}, {A(A(2) - 2), A(A(2) - 3), A(A(2) - 4)})
+        Assert.NotEqual(0, Status(Send("F01E0801" & "01020300" & "1B0C1F")))
+        IO.File.WriteAllText(CardFile, "card 5" & vbLf)
+        Assert.NotEqual(0, Status(Send("F01E0801" & "01020300" & "1B0C1F")))
+        Assert.Equal({"card 5"}, IO.File.ReadAllLines(CardFile))
+    End Sub
 End Class
