@@ -5,12 +5,12 @@ Imports System.Windows.Forms
 ''' Runs a screen's own event handler and answers each dialog it shows, the way an operator
 ''' would, collecting the messages. Under Mono a message box is a MessageBoxForm in
 ''' Application.OpenForms; a Windows Forms timer ticks inside its modal loop and closes it with
-''' Answer. An InputBox gets Input typed and is confirmed.
+''' Answer (or with Answers in turn, then Answer). An InputBox gets Input typed and is confirmed.
 ''' </summary>
 Public Module Screens
     Private ReadOnly BoxType As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.MessageBox+MessageBoxForm")
 
-    Public Function Click(ByVal Screen As Control, ByVal Handler As String, Optional ByVal Answer As DialogResult = DialogResult.No, Optional ByVal Input As String = Nothing) As List(Of String)
+    Public Function Click(ByVal Screen As Control, ByVal Handler As String, Optional ByVal Answer As DialogResult = DialogResult.No, Optional ByVal Input As String = Nothing, Optional ByVal Answers As DialogResult() = Nothing) As List(Of String)
         Dim Messages As New List(Of String)
         Using Timer As New Timer With {.Interval = 50}
             AddHandler Timer.Tick,
@@ -18,7 +18,7 @@ Public Module Screens
                     For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(F) F.DialogResult = DialogResult.None).ToList
                         If Box.GetType Is BoxType Then
                             Messages.Add(CStr(BoxType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Box)))
-                            Box.DialogResult = Answer
+                            Box.DialogResult = If(Answers IsNot Nothing AndAlso Messages.Count <= Answers.Length, Answers(Messages.Count - 1), Answer)
                         ElseIf TypeOf Box Is Pool.InputBox Then
                             Box.Controls("txtValue").Text = Input
                             Box.DialogResult = DialogResult.OK

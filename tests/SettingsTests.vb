@@ -209,4 +209,108 @@ Public Class SettingsTests
             Assert.Equal({"关于 Solledex", "Solledex 物业管理系统", "版本 1.0.0.0", "Copyright © 2026"}, {Box.Text, Find(Of Label)(Box, "lblTitle").Text, Find(Of Label)(Box, "lblVersion").Text, Find(Of Label)(Box, "lblCopyright").Text})
         End Using
     End Sub
+
+    ''' <summary>Runs Handler on Screen, typing Path into the file dialog it opens and confirming it.</summary>
+    Private Shared Function ChooseFile(ByVal Screen As Control, ByVal Handler As String, ByVal Path As String) As List(Of String)
+        Using Timer As New Timer With {.Interval = 50}
+            AddHandler Timer.Tick,
+                Sub()
+                    Dim Box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Visible AndAlso F.GetType.Name = "DialogForm")
+                    If Box Is Nothing Then Return
+                    Dim Dialog = Box.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Box)
+                    Dim Field = Function(Name As String) CType(GetType(FileDialog).GetField(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dialog), Control)
+                    Field("fileNameComboBox").Text = Path
+                    CType(Field("openSaveButton"), Button).PerformClick()
+                End Sub
+            Timer.Start()
+            Return Click(Screen, Handler)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub AFileThatIsNotAVendorFileIsRefusedByEachImportAndTheViewsShowTheirLists()
+        Dim File As String = IO.Path.Combine(IO.Path.GetTempPath, "卡号.txt")
+        IO.File.WriteAllText(File, "10000001" & vbCrLf & "10000002" & vbCrLf)
+        Using Screen As New frm_SysPara
+            Screen.Show()
+            For Each Import In {"btnReadCardNo_Click", "btnReadTerminal_Click", "btnReadSysSetting_Click"}
+                Assert.Equal({"数据不完整"}, ChooseFile(Screen, Import, File))
+            Next
+            Dim Shown As New List(Of String)
+            For Each View In {"btnViewCardNo_Click", "btnViewTerminal_Click"}
+                ClickWith(Of frm_SysPara_View)(Screen, View,
+                    Sub(D)
+                        Find(Of TextBox)(D, "txtFind").Text = "1000"
+                        Find(Of Button)(D, "btnFind").PerformClick()
+                        Shown.Add(Find(Of Label)(D, "lblDes").Text & " " & Find(Of Label)(D, "lblCount").Text)
+                    End Sub)
+            Next
+            Assert.Equal({"卡号列表 数量:0", "控制器MAC地址列表 数量:0"}, Shown)
+        End Using
+        Assert.Equal(1, Count("sysPara"))
+        Assert.False(Law.IsCardNoInLaw("10000001"))
+    End Sub
+
+    <Fact>
+    Public Sub TheChosenCardTypesAreSavedOnCloseAndShownAgain()
+        Using Screen As New frm_SysPara
+            Screen.Show()
+            Find(Of ComboBox)(Screen, "cmbCar").SelectedIndex = 1
+            Assert.True(Find(Of GroupBox)(Screen, "gbtime").Visible)
+            Screen.Close()
+        End Using
+        Assert.Equal(1, CInt(DBCommon.ExecuteScalar("select carCardType from sysPara")))
+        Using Screen As New frm_SysPara
+            Screen.Show()
+            Assert.Equal("蓝牙卡", Find(Of ComboBox)(Screen, "cmbCar").Text)
+        End Using
+    End Sub
+
+    Private Shared Function FactoryData() As String
+        Return String.Join(",", {"Persons", "Terminal", "Roles", "RoleAccession", "Users", "Users where Password=''"}.Select(Function(T) Count(T)))
+    End Function
+
+    <Fact>
+    Public Sub AFactoryResetCancelledAtEitherConfirmationLeavesTheData()
+        DBCommon.ExecuteNonQuery("insert into Persons(UserID,UserName) values(1,N'张三') insert into Users(UserName,Password,RoleID) values('op','x',1) update Users set Password='x'")
+        Using Screen As New frm_SysPara
+            Screen.Show()
+            Assert.Single(Click(Screen, "btnSetDefault_Click", DialogResult.No))
+            Assert.Equal({"确定恢复出厂设置吗?" & vbCrLf & vbCrLf & "注意:此操作将清空所有资料!", "是否仍要继续?此操作将清空所有资料!"}, Click(Screen, "btnSetDefault_Click", Answers:={DialogResult.Yes, DialogResult.No}))
+        End Using
+        Assert.Equal("1,0,1,0,2,0", FactoryData)
+    End Sub
+
+    ''' <summary>
+    ''' The program restarts after the wipe. In the tests' application domain there is no entry
+    ''' assembly, so Application.Restart refuses where it would start the runner again.
+    ''' </summary>
+    <Fact>
+    Public Sub AFactoryResetAfterBothConfirmationsWipesTheDataKeepsAdminAndRestarts()
+        Assert.Null(Assembly.GetEntryAssembly())
+        DBCommon.ExecuteNonQuery("insert into Persons(UserID,UserName) values(1,N'张三') insert into Users(UserName,Password,RoleID) values('op','x',1) update Users set Password='x' insert into Terminal(TerminalID,TerminalName) values(9,'T9') insert into RoleAccession(RoleID,ModuleID,Accession) values(1,201,1)")
+        Using Screen As New frm_SysPara
+            Screen.Show()
+            Dim Shown = Click(Screen, "btnSetDefault_Click", DialogResult.Yes)
+            Assert.Equal({"软件将重新启动", "The method 'Restart' is not supported by this application type."}, Shown.Skip(2))
+        End Using
+        Assert.Equal("0,0,0,0,1,1", FactoryData)
+        Assert.Equal("admin", DBCommon.ExecuteScalar("select UserName from Users"))
+    End Sub
+
+    <Fact>
+    Public Sub ATimeSetCardIsWrittenOnTheSerialCardWriterAndNoCardFails()
+        Dim CardFile = Environment.GetEnvironmentVariable("SERIALCARD_FILE")
+        IO.File.WriteAllText(CardFile, "card 197121" & vbLf)
+        Using Screen As New frm_SysPara
+            Screen.Show()
+            Find(Of ComboBox)(Screen, "cmbCar").SelectedIndex = 1
+            Find(Of DateTimePicker)(Screen, "dtp_date").Value = New Date(2027, 3, 4)
+            Find(Of DateTimePicker)(Screen, "dtp_time").Value = New Date(2000, 1, 1, 5, 6, 7)
+            Assert.Equal({"请在发卡器上放好蓝牙管理卡", "写校时卡成功"}, Click(Screen, "btn_writeblue_Click", DialogResult.Yes))
+            Assert.Equal({"card 197121", "timecard 2027-03-04 05:06:07"}, IO.File.ReadAllLines(CardFile))
+            IO.File.Delete(CardFile)
+            Assert.Equal({"请在发卡器上放好蓝牙管理卡", "写校时卡失败"}, Click(Screen, "btn_writeblue_Click", DialogResult.Yes))
+        End Using
+    End Sub
 End Class
