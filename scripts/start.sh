@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Starts the program here: the SQL Server stand-in on 127.0.0.1:1433 (unless something already listens there),
-# creating the configured database empty on a first run, then Solledex under Mono (inside xvfb-run without a display).
+# creating the configured database empty on a first run (the program builds its schema), the other hosts the program
+# reaches, then Solledex under Mono (inside xvfb-run without a display).
 set -euo pipefail
 cd "$(dirname "$0")/.."
 [ -f src/bin/Debug/Solledex.exe ] || dotnet build Solledex.slnx -nologo -v q
@@ -25,6 +26,15 @@ if [ ! -e /dev/ttyUSB-solledex ]; then
   socat pty,link=/dev/ttyUSB-solledex,raw,echo=0 EXEC:"dotnet stubs/SerialCardWriter/bin/Debug/net10.0/SerialCardWriter.dll $SERIALCARD_FILE" 2> "$HOME/.solledex/serialcard.log" &
   for _ in $(seq 1 50); do [ -e /dev/ttyUSB-solledex ] && break; sleep 0.1; done
 fi
+# --- The parking module stand-in on 127.0.0.1:10001 (unless something listens there); the commands it receives are
+# printed into ~/.solledex/parking.log.
+if ! (exec 3<>/dev/tcp/127.0.0.1/10001) 2>/dev/null; then
+  dotnet stubs/ParkingModule/bin/Debug/net10.0/ParkingModule.dll 10001 >> "$HOME/.solledex/parking.log" 2>&1 &
+fi
+# A Chinese locale the machine really has, and a CJK font (both made or installed only when missing; needs root).
+locale -a | grep -qix 'zh_CN.utf8' || localedef -i zh_CN -f UTF-8 zh_CN.UTF-8
+fc-list :lang=zh | grep -q . || apt-get install -y --no-install-recommends fonts-wqy-zenhei
+# ---
 export LD_PRELOAD=$PWD/stubs/SerialCardWriter/bin/modemlines.so
 export LANG=zh_CN.UTF-8 MONO_IOMAP=all
 if [ -n "${DISPLAY:-}" ]; then exec mono src/bin/Debug/Solledex.exe; else exec xvfb-run -a mono src/bin/Debug/Solledex.exe; fi

@@ -175,6 +175,8 @@ Public Class frm_SysPara
                                                   "delete from Users where Username<>'admin' " + _
                                                   "truncate table VisitorCardNoStatus " + _
                                                   "update Users set Password='' ")
+                    ' The restart's DBHelp.ini puts the seed rows back (the default role 1).
+                    Func.WriteConfig("Application/IsDatabaseUpdated", "0")
                     MessageBox.Show("软件将重新启动", "操作成功", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' The restart happens only after the batch returns without error. On failure
                     ' the message is shown and the application keeps running.
