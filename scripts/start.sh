@@ -34,6 +34,9 @@ fi
 # A Chinese locale the machine really has, and a CJK font (both made or installed only when missing; needs root).
 locale -a | grep -qix 'zh_CN.utf8' || localedef -i zh_CN -f UTF-8 zh_CN.UTF-8
 fc-list :lang=zh | grep -q . || apt-get install -y --no-install-recommends fonts-wqy-zenhei
+# The fingerprint scanner's folder: its newest image is the finger on the scanner.
+export SUPREMA_FINGER_DIR=${SUPREMA_FINGER_DIR:-$HOME/.solledex/finger}
+mkdir -p "$SUPREMA_FINGER_DIR"
 # ---
 export LD_PRELOAD=$PWD/stubs/SerialCardWriter/bin/modemlines.so
 export LANG=zh_CN.UTF-8 MONO_IOMAP=all
