@@ -19,6 +19,10 @@ Partial Public Class Func
         Pool.Func.WriteLog(Action, Detail)
     End Sub
 
+    Public Shared Function strToDoubleDef(ByVal S As String, ByVal Def As Double) As Double
+        Return Pool.Func.strToDoubleDef(S, Def)
+    End Function
+
     Public Shared Property UserName As String
         Get
             Return Pool.Func.UserName
