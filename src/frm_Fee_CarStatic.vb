@@ -457,6 +457,7 @@ Public Class frm_Fee_CarStatic
             With dtl
                 .HouseID = CarID
                 .OwnerDep = txtDepartment.Text
+                .BeginDate = dtpStartDate.Value
                 ' FeeEn is set only by the month calculation. In free mode without a prior
                 ' calculation, FeeID and FeeValue keep their defaults.
                 If Not IsNothing(FeeEn) Then

@@ -300,6 +300,7 @@ Partial Public Class frm_Fee_Company
                 .HouseID = HouseID
                 .OwnerDep = CurrentDep
                 .FeeID = cmbHouseFeeRatio.SelectedValue
+                .BeginDate = dtpStartDate.Value
                 For Each row As DataRow In FeeRatioTbl.Rows
                     If row.Item("FID") = .FeeID Then
                         .FeeValue = row.Item("FValue")

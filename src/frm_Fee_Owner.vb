@@ -263,6 +263,7 @@ Public Class frm_Fee_Owner
                     .HouseID = HouseID
                     .OwnerDep = CurrentDep '部门ID
                     .FeeID = cmbHouseFeeRatio.SelectedValue
+                    .BeginDate = dtpStartDate.Value
                     Dim r As DataRow
                     ' The rate value is copied from the rate table onto the record, matched by
                     ' FID.

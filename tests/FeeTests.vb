@@ -1,6 +1,7 @@
 Imports System.Windows.Forms
 Imports Pool
 Imports Solledex
+Imports Solledex.DBData
 
 ''' <summary>
 ''' The fee screens (rates, house, shop, fixed-car and temporary-car payments, receipts) as MainForm
@@ -56,6 +57,70 @@ Public Class FeeTests
             Type(Screen, "TextBox1", "0.9", "TextBox3", "")
             Assert.Equal({"可以为零，不能为空"}, Click(Screen, "Button1_Click_1"))
             Assert.Equal(1, Count("wx_option where fee='0.9' and water='2.5'"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A unit with house (or shop) 101 of 100 ㎡ at rate 1 (2.5 a ㎡ and month) and its resident, as
+    ''' the property screens store them. Returns the house node's Did.
+    ''' </summary>
+    Private Shared Function NewHouse(Optional ByVal Shop As Boolean = False) As String
+        Dim Store = Module1.DBStore
+        Dim AddNode As Func(Of CommonDepartment, String) = AddressOf Store.AddOwnerDepartment
+        If Shop Then AddNode = AddressOf Store.AddCompanyDepartment
+        AddNode(New CommonDepartment With {.Department = "阳光小区", .DType = Para.DepartmentLevel.Department})
+        Dim Did = AddNode(New CommonDepartment With {.Department = "阳光小区\101", .DType = Para.DepartmentLevel.Level1})
+        Store.AddHouse(New House With {.HouseNo = "101", .Department = Did, .DepType = If(Shop, Para.TypeOfDepartment.Company, Para.TypeOfDepartment.Owner), .HouseSize = 100, .FeeRatio = 1, .OwnerName = "张三"})
+        Store.AddOwner(New Owner With {.UserID = 1, .UserName = "张三", .Department = Did, .DepType = If(Shop, Para.TypeOfPerson.Company, Para.TypeOfPerson.House)})
+        Dim Rate As New FeeRatio With {.FeeID = 1, .FeeName = "标准", .FeeValue = 2.5, .Note = "标准 2.5元/㎡"}
+        If Shop Then Store.AddFeeRatioCompany(Rate) Else Store.AddFeeRatioHouse(Rate)
+        Return Did
+    End Function
+
+    ''' <summary>Selects house 101 in the screen's tree, as the operator's click does.</summary>
+    Private Shared Sub PickHouse(ByVal Screen As Form)
+        Dim Tree = CType(Find(Of Panel)(Screen, "pnlLeft").Controls(0), DepartmentTreeControl)
+        Tree.SelectedNode = Tree.Nodes(0).Nodes(0).Nodes(0)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>While Body runs, does Act once to each form of type T it opens (a dialog of the screen).</summary>
+    Private Shared Function Answer(Of T As Form)(ByVal Act As Action(Of T), ByVal Body As Func(Of List(Of String))) As List(Of String)
+        Dim Seen As New HashSet(Of Form)
+        Using Timer As New Timer With {.Interval = 50}
+            AddHandler Timer.Tick, Sub()
+                                       For Each F In Application.OpenForms.OfType(Of T).Where(Function(x) x.Visible AndAlso Seen.Add(x)).ToList
+                                           Act(F)
+                                       Next
+                                   End Sub
+            Timer.Start()
+            Return Body()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub AHousesFeeIsComputedWithDiscountsPaidIntoTheResidentsCardExpiryAndTheLatestUndone()
+        Dim Did = NewHouse()
+        Dim Screen = Host(New frm_Fee_Owner)
+        Using Screen.Parent
+            PickHouse(Screen)
+            Assert.Equal("101", Find(Of TextBox)(Screen, "txtHouseNo").Text)
+            Find(Of DateTimePicker)(Screen, "dtpStartDate").Value = #1/31/2026#
+            Type(Screen, "txtMonthCount", "12")
+            Assert.Equal({"3000.00", "3000", "2027/1/31"}, {Find(Of TextBox)(Screen, "txtShouldFee").Text, Find(Of TextBox)(Screen, "txtFeeValue1").Text, Find(Of TextBox)(Screen, "txtExpireDate").Text})
+            Find(Of ComboBox)(Screen, "cmbDiscountUnit").SelectedIndex = 0
+            Type(Screen, "txtDiscountValue", "2")
+            Assert.Equal("2500.0", Find(Of TextBox)(Screen, "txtFeeValue1").Text)
+            Assert.Equal({"缴费成功！"}, Click(Screen, "btnFee_Click"))
+            Assert.Equal(1, Count("DetailFeeOwner where Amount=2500 and Memo='优惠2个月' and ExpireDate='2027-01-31' and Flag=0"))
+            Assert.Equal(#1/31/2027#, CDate(DBCommon.ExecuteScalar("select CardExpireDate from Persons")))
+            Find(Of ComboBox)(Screen, "cmbDiscountUnit").SelectedIndex = 1
+            Type(Screen, "txtDiscountValue", "50", "txtMonthCount", "1")
+            Assert.Equal({"200", "2027/2/28"}, {Find(Of TextBox)(Screen, "txtFeeValue1").Text, Find(Of TextBox)(Screen, "txtExpireDate").Text})
+            Click(Screen, "btnFee_Click")
+            Assert.Equal({"只能撤销最后一次的缴费记录，确定撤销最后一次缴费吗?" & vbCrLf & vbCrLf & "阳光小区\101", "撤销成功"}, Click(Screen, "btnUnFee_Click", DialogResult.Yes))
+            Assert.Equal("2027/1/31", Find(Of TextBox)(Screen, "txtHouseExpireDate").Text)
+            Assert.Equal(1, Count("DetailFeeOwner where Amount=-200 and Flag=2"))
         End Using
     End Sub
 End Class
