@@ -8,10 +8,33 @@ Imports Solledex.DBData
 ''' opens them, each test on a fresh database.
 ''' </summary>
 Public Class FeeTests
+    Implements IDisposable
+
+    Private ReadOnly Cards As String = IO.Path.Combine(IO.Path.GetTempPath(), "fees-" & Guid.NewGuid.ToString("N"))
+
     Public Sub New()
         Dim Started = Ports.Value
         NewDatabase()
+        IO.Directory.CreateDirectory(Cards)
+        Environment.SetEnvironmentVariable("CARDREADER_DIR", Cards)
     End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        IO.Directory.Delete(Cards, True)
+    End Sub
+
+    ''' <summary>Runs Body as Screens.Click runs a handler: the messages it shows answered and returned.</summary>
+    Private Shared Function Doing(ByVal Body As Action, Optional ByVal Answer As DialogResult = DialogResult.No) As List(Of String)
+        Return Click(New Act With {.Body = Body}, "Run", Answer)
+    End Function
+
+    Private Class Act
+        Inherits Control
+        Public Body As Action
+        Private Sub Run(ByVal sender As Object, ByVal e As EventArgs)
+            Body()
+        End Sub
+    End Class
 
     Private Shared Sub Type(ByVal Screen As Control, ByVal ParamArray BoxAndText As String())
         For i As Integer = 0 To BoxAndText.Length - 1 Step 2
@@ -121,6 +144,53 @@ Public Class FeeTests
             Assert.Equal({"只能撤销最后一次的缴费记录，确定撤销最后一次缴费吗?" & vbCrLf & vbCrLf & "阳光小区\101", "撤销成功"}, Click(Screen, "btnUnFee_Click", DialogResult.Yes))
             Assert.Equal("2027/1/31", Find(Of TextBox)(Screen, "txtHouseExpireDate").Text)
             Assert.Equal(1, Count("DetailFeeOwner where Amount=-200 and Flag=2"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AHouseFeeRefusesAMonthCountOutOfRangeAWholeDiscountAnUndoWithNoPaymentAndAPaidDate()
+        NewHouse()
+        Dim Screen = Host(New frm_Fee_Owner)
+        Using Screen.Parent
+            Assert.Equal({"请先选择要缴费的物业!"}, Click(Screen, "btnFee_Click"))
+            PickHouse(Screen)
+            Assert.Equal({"无缴费记录"}, Click(Screen, "btnUnFee_Click"))
+            Dim Months = Find(Of TextBox)(Screen, "txtMonthCount")
+            Assert.Equal({"请输入 1 至 255 之间的数字!"}, Doing(Sub() Months.Text = "256"))
+            Assert.Equal("", Find(Of TextBox)(Screen, "txtFeeValue1").Text)
+            Months.Text = "241"
+            Assert.Equal({"请输入 1 至 240 之间的整数!"}, Click(Screen, "btnFee_Click"))
+            Months.Text = "1"
+            Find(Of ComboBox)(Screen, "cmbDiscountUnit").SelectedIndex = 1
+            Assert.Equal({"折扣不正确"}, Doing(Sub() Find(Of TextBox)(Screen, "txtDiscountValue").Text = "250"))
+            Assert.Equal("250.00", Find(Of TextBox)(Screen, "txtFeeValue1").Text)
+            Find(Of RadioButton)(Screen, "radFee2").Checked = True
+            Type(Screen, "txtFeeValue2", "100")
+            Find(Of DateTimePicker)(Screen, "dtpExpireDate").Value = #6/30/2027#
+            Assert.Equal({"缴费成功！"}, Click(Screen, "btnFee_Click"))
+            Type(Screen, "txtFeeValue2", "100")
+            Assert.Equal({"该日期已缴费"}, Click(Screen, "btnFee_Click"))
+            Assert.Equal(1, Count("DetailFeeOwner where FeeStyle=2 and Amount=100 and ExpireDate='2027-06-30'"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AHouseIsFoundBySearchAndByCardWhereNoHolderOfTheCardFindsNothing()
+        NewHouse()
+        Dim Screen = Host(New frm_Fee_Owner)
+        Using Screen.Parent
+            Answer(Of frmFindHouse)(Sub(Dialog)
+                                        Find(Of ComboBox)(Dialog, "cmbBox").SelectedValue = "HNo"
+                                        Type(Dialog, "txtValue", "10")
+                                        Click(Dialog, "btnFind_Click")
+                                        Find(Of DataGridView)(Dialog, "DataGridView1").Rows(0).Selected = True
+                                        Click(Dialog, "btnOK_Click")
+                                    End Sub, Function() Click(Screen, "btnFind_Click"))
+            Assert.Equal({"101", "张三", "标准 2.5元/㎡"}, {Find(Of TextBox)(Screen, "txtHouseNo").Text, Find(Of TextBox)(Screen, "txtHouseUsername").Text, Find(Of TextBox)(Screen, "txtHouseFeeRatio").Text})
+            Assert.Equal({"读卡器上没有卡，请放卡"}, Click(Screen, "btnReadCard_Click"))
+            IO.File.WriteAllText(IO.Path.Combine(Cards, "1001.card"), "serial 1001")
+            Assert.Equal({"未找到相关信息"}, Click(Screen, "btnReadCard_Click"))
+            Assert.Equal({"请先选择要缴费的物业!"}, Click(Screen, "btnFee_Click"))
         End Using
     End Sub
 End Class
