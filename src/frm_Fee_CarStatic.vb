@@ -809,11 +809,9 @@ Public Class frm_Fee_CarStatic
         Dim gettop1 As String = String.Empty
         '取top1记录，可以撤销
         If rbtn_water.Checked Then
-            ' The query does not filter on flag, so it takes the newest row of that type in any
-            ' state.
-            gettop1 = "select top 1 * from DetaiFeeCommonStaticCar where HouseID=" & CarID & " and feeStyle=0 order by AddDate DESC"
+            gettop1 = "select top 1 * from DetaiFeeCommonStaticCar where HouseID=" & CarID & " and feeStyle=0 and flag=0 order by AddDate DESC"
         Else
-            gettop1 = "select top 1 * from DetaiFeeCommonStaticCar where HouseID=" & CarID & " and feeStyle=1 order by AddDate DESC"
+            gettop1 = "select top 1 * from DetaiFeeCommonStaticCar where HouseID=" & CarID & " and feeStyle=1 and flag=0 order by AddDate DESC"
         End If
 
         Dim dt1 As DataTable = DBCommon.GetDatatable(gettop1)
@@ -835,9 +833,9 @@ Public Class frm_Fee_CarStatic
         Dim gettop1 As String = String.Empty
         '取top1记录，可以撤销
         If rbtn_water.Checked = True Then
-            gettop1 = "select top 1 * from DetaiFeeCommonStaticCar where HouseID=" & CarID & " and feeStyle=0 order by AddDate DESC"
+            gettop1 = "select top 1 * from DetaiFeeCommonStaticCar where HouseID=" & CarID & " and feeStyle=0 and flag=0 order by AddDate DESC"
         Else
-            gettop1 = "select top 1 * from DetaiFeeCommonStaticCar where HouseID=" & CarID & " and feeStyle=1 order by AddDate DESC"
+            gettop1 = "select top 1 * from DetaiFeeCommonStaticCar where HouseID=" & CarID & " and feeStyle=1 and flag=0 order by AddDate DESC"
         End If
         Dim dt1 As DataTable = DBCommon.GetDatatable(gettop1)
         If dt1.Rows.Count <= 0 Then

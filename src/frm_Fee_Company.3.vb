@@ -433,12 +433,12 @@ Partial Public Class frm_Fee_Company
     Private Sub btn_feeGongtanUn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feeGongtanUn.Click
         Dim sql As String = String.Empty
         If rbtn_others.Checked Then
-            sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & cbx_feeStyle.Text & "' order by AddDate DESC"
+            sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & cbx_feeStyle.Text & "' and flag=0 order by AddDate DESC"
         Else
             If rbtn_water.Checked Then
-                sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "0" & "' order by AddDate DESC"
+                sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "0" & "' and flag=0 order by AddDate DESC"
             Else
-                sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "1" & "' order by AddDate DESC"
+                sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "1" & "' and flag=0 order by AddDate DESC"
             End If
         End If
         Dim tbl As DataTable = Pool.DBCommon.GetDatatable(sql)
@@ -468,12 +468,12 @@ Partial Public Class frm_Fee_Company
     Private Sub btn_feeGongtanPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feeGongtanPrint.Click
         Dim getSQL As String = String.Empty
         If rbtn_others.Checked Then
-            getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & cbx_feeStyle.Text & "' order by AddDate DESC"
+            getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & cbx_feeStyle.Text & "' and flag=0 order by AddDate DESC"
         Else
             If rbtn_water.Checked Then
-                getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "0" & "' order by AddDate DESC"
+                getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "0" & "' and flag=0 order by AddDate DESC"
             Else
-                getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "1" & "' order by AddDate DESC"
+                getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "1" & "' and flag=0 order by AddDate DESC"
             End If
         End If
 

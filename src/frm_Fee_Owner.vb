@@ -845,12 +845,12 @@ Public Class frm_Fee_Owner
         ' The record is chosen by the type the radios select, so the reversal matches the selected
         ' fee kind.
         If rbtn_others.Checked Then
-            sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & SqlText(cbx_feeStyle.Text) & "' order by AddDate DESC"
+            sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & SqlText(cbx_feeStyle.Text) & "' and flag=0 order by AddDate DESC"
         Else
             If rbtn_water.Checked Then '公摊水电
-                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='0' order by AddDate DESC"
+                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='0' and flag=0 order by AddDate DESC"
             Else
-                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='1' order by AddDate DESC"
+                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='1' and flag=0 order by AddDate DESC"
             End If
         End If
         Dim dt As DataTable = Pool.DBCommon.GetDatatable(sqlstr)
@@ -875,12 +875,12 @@ Public Class frm_Fee_Owner
 
 
         If rbtn_others.Checked Then
-            sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & SqlText(cbx_feeStyle.Text) & "' order by AddDate DESC"
+            sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & SqlText(cbx_feeStyle.Text) & "' and flag=0 order by AddDate DESC"
         Else
             If rbtn_water.Checked Then '公摊水电
-                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='0' order by AddDate DESC"
+                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='0' and flag=0 order by AddDate DESC"
             Else
-                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='1' order by AddDate DESC"
+                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='1' and flag=0 order by AddDate DESC"
             End If
         End If
         Dim dt As DataTable = Pool.DBCommon.GetDatatable(sqlstr)

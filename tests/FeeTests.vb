@@ -193,4 +193,71 @@ Public Class FeeTests
             Assert.Equal({"请先选择要缴费的物业!"}, Click(Screen, "btnFee_Click"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub HouseWaterWrapsPast10000AndPowerAddsPeakAndValleyEachRecordedUndoneAndPrinted()
+        NewHouse()
+        Dim Screen = Host(New frm_Fee_Owner)
+        Using Screen.Parent
+            PickHouse(Screen)
+            Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 1
+            Type(Screen, "edtFeeValue", "9950", "edtAmount", "1")
+            Click(Screen, "btn_feeWater_Click", DialogResult.Yes)
+            Dim Tree = CType(Find(Of Panel)(Screen, "pnlLeft").Controls(0), DepartmentTreeControl)
+            Tree.SelectedNode = Tree.Nodes(0).Nodes(0)
+            PickHouse(Screen)
+            Assert.Equal("9950", Find(Of TextBox)(Screen, "edtscFeeValue").Text)
+            Type(Screen, "edtFeeValue", "30", "edtAmount", "2")
+            Assert.Equal({"80", "160.00"}, {Find(Of TextBox)(Screen, "edtFeeWaterValue").Text, Find(Of TextBox)(Screen, "edtAmountTotal").Text})
+            Assert.Equal({"请确认输入的数据是否正确，真的开始缴费吗?" & vbCrLf & vbCrLf & "阳光小区\101", "缴费成功"}, Click(Screen, "btn_feeWater_Click", DialogResult.Yes))
+            Assert.Equal({"只能撤销最后一次缴费记录，真的撤销缴费吗?" & vbCrLf & vbCrLf & "阳光小区\101", "撤销成功"}, Click(Screen, "btn_feeWaterUn_Click", DialogResult.Yes))
+            Assert.Equal(1, Count("DetailFeeOwnerWater where AmountTotal=-160 and Flag=2"))
+            Assert.Equal(1, Count("DetailFeeOwnerWater where AmountTotal=160 and Flag=1"))
+            Assert.Empty(Printed(Screen, "btnPrintWater_Click"))
+            Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 2
+            Type(Screen, "edtFeeValuePower", "120", "edtAmountPower", "0.6", "edtFeeValueGuPower", "50", "edtAmountGuPower", "0.3")
+            Assert.Equal({"120", "50", "87.00"}, {Find(Of TextBox)(Screen, "edtFeePowerValue").Text, Find(Of TextBox)(Screen, "edtFeePowerValueGu").Text, Find(Of TextBox)(Screen, "edtAmountTotalPower").Text})
+            Assert.Equal(2, Click(Screen, "btn_feePower_Click", DialogResult.Yes).Count)
+            Assert.Equal(1, Count("DetailFeeOwnerPower where FeePowerValue=120 and FeePowerValueGu=50 and AmountTotal=87 and Flag=0"))
+            Assert.Empty(Printed(Screen, "btnPrintPower_Click"))
+            Assert.Equal(2, Click(Screen, "btn_feePowerUn_Click", DialogResult.Yes).Count)
+            Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feePowerUn_Click"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SharedWaterAndANamedFeeAreRecordedUndoneOnceAndPrinted()
+        NewHouse()
+        Dim Screen = Host(New frm_Fee_Owner)
+        Using Screen.Parent
+            PickHouse(Screen)
+            Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 3
+            Find(Of DateTimePicker)(Screen, "edtfcIndate").Value = #9/1/2026#
+            Find(Of DateTimePicker)(Screen, "edtfcoutdate").Value = #9/1/2026#
+            Type(Screen, "edtfcFee", "30")
+            Assert.Equal({"请确认输入的数据是否正确，真的开始缴费吗?" & vbCrLf & vbCrLf & "阳光小区\101", "起缴日期不能大于等于截至日期"}, Click(Screen, "btn_feeGongtan_Click", DialogResult.Yes))
+            Find(Of DateTimePicker)(Screen, "edtfcoutdate").Value = #10/31/2026#
+            Find(Of RadioButton)(Screen, "rbtn_water").Checked = True
+            Assert.Equal("缴费成功", Click(Screen, "btn_feeGongtan_Click", DialogResult.Yes)(1))
+            Find(Of RadioButton)(Screen, "rbtn_others").Checked = True
+            Type(Screen, "cbx_feeStyle", "取暖费", "edtfcFee", "500")
+            Assert.Equal("缴费成功", Click(Screen, "btn_feeGongtan_Click", DialogResult.Yes)(1))
+            Assert.Equal(1, Count("DetaiFeeCommon where feeStyle='0' and fcFee=30 and fcIndate='2026-09-01' and fcOutdate='2026-10-31' and flag=0"))
+            Assert.Equal("撤销成功", Click(Screen, "btn_feeGongtanUn_Click", DialogResult.Yes)(1))
+            Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feeGongtanUn_Click", DialogResult.Yes))
+            Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feeGongtanPrint_Click"))
+            Assert.Equal(1, Count("DetaiFeeCommon where feeStyle='取暖费' and fcFee=-500 and flag=2"))
+            Find(Of RadioButton)(Screen, "rbtn_water").Checked = True
+            Assert.Empty(Printed(Screen, "btn_feeGongtanPrint_Click"))
+        End Using
+    End Sub
+    ''' <summary>Runs a print handler and closes the receipt's print preview; Nothing when no preview opened.</summary>
+    Private Shared Function Printed(ByVal Screen As Form, ByVal Handler As String) As List(Of String)
+        Dim Shown As Boolean
+        Dim Messages = Answer(Of PrintPreviewDialog)(Sub(Dialog)
+                                                         Shown = True
+                                                         Dialog.Close()
+                                                     End Sub, Function() Click(Screen, Handler))
+        Return If(Shown, Messages, Nothing)
+    End Function
 End Class
