@@ -269,12 +269,12 @@ Partial Public Class frm_Fee_Company
                      edtscFeeValuePower.Text & "," & _
                      edtscFeeValueGuPower.Text & "," & _
                      "'" & edtchaobiaoDatePower.Text & "'," & _
-                     edtFeeValuePower.Text & "," & _
-                     edtFeeValueGuPower.Text & "," & _
+                     Pool.Func.strToDoubleDef(edtFeeValuePower.Text, 0) & "," & _
+                     Pool.Func.strToDoubleDef(edtFeeValueGuPower.Text, 0) & "," & _
                      edtFeePowerValue.Text & "," & _
                      edtFeePowerValueGu.Text & "," & _
-                     edtAmountPower.Text & "," & _
-                     edtAmountGuPower.Text & "," & _
+                     Pool.Func.strToDoubleDef(edtAmountPower.Text, 0) & "," & _
+                     Pool.Func.strToDoubleDef(edtAmountGuPower.Text, 0) & "," & _
                      edtAmountTotalPower.Text & "," & _
                      "getdate()" & "," & _
                     "0" & ",'" & _
@@ -287,12 +287,12 @@ Partial Public Class frm_Fee_Company
                     edtscFeeValuePower.Text & "," & _
                     edtscFeeValueGuPower.Text & "," & _
                    "'" & edtchaobiaoDatePower.Text & "'," & _
-                   edtFeeValuePower.Text & "," & _
-                   edtFeeValueGuPower.Text & "," & _
+                   Pool.Func.strToDoubleDef(edtFeeValuePower.Text, 0) & "," & _
+                   Pool.Func.strToDoubleDef(edtFeeValueGuPower.Text, 0) & "," & _
                      edtFeePowerValue.Text & "," & _
                      edtFeePowerValueGu.Text & "," & _
-                     edtAmountPower.Text & "," & _
-                     edtAmountGuPower.Text & "," & _
+                     Pool.Func.strToDoubleDef(edtAmountPower.Text, 0) & "," & _
+                     Pool.Func.strToDoubleDef(edtAmountGuPower.Text, 0) & "," & _
                     edtAmountTotalPower.Text & "," & _
                      "getdate()" & "," & _
                     "0" & ",'" & _
@@ -370,7 +370,7 @@ Partial Public Class frm_Fee_Company
         Dim confirm As DialogResult = MessageBox.Show("请确认输入的数据是否正确，真的开始缴费吗?" + vbCrLf + vbCrLf + CurrentDep, "确认", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
         If confirm = Windows.Forms.DialogResult.Yes Then
-            If edtfcIndate.Text >= edtfcoutdate.Text Then
+            If edtfcIndate.Value.Date >= edtfcoutdate.Value.Date Then
                 MsgBox("起缴日期不能大于等于截至日期")
                 Exit Sub
             End If

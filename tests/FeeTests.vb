@@ -251,6 +251,45 @@ Public Class FeeTests
             Assert.Empty(Printed(Screen, "btn_feeGongtanPrint_Click"))
         End Using
     End Sub
+    <Fact>
+    Public Sub AShopsFeesArePaidUndoneAndPrintedThroughTheThreeScreenPieces()
+        NewHouse(Shop:=True)
+        Dim Screen = Host(New frm_Fee_Company)
+        Using Screen.Parent
+            PickHouse(Screen)
+            Assert.Equal("101", Find(Of TextBox)(Screen, "txtHouseNo").Text)
+            Find(Of DateTimePicker)(Screen, "dtpStartDate").Value = #1/1/2026#
+            Find(Of ComboBox)(Screen, "cmbDiscountUnit").SelectedIndex = 0
+            Type(Screen, "txtDiscountValue", "1", "txtMonthCount", "3")
+            Assert.Equal({"750.00", "500", "2026/4/1"}, {Find(Of TextBox)(Screen, "txtShouldFee").Text, Find(Of TextBox)(Screen, "txtFeeValue1").Text, Find(Of TextBox)(Screen, "txtExpireDate").Text})
+            Assert.Equal({"缴费成功！"}, Click(Screen, "btnFee_Click"))
+            Assert.Equal(1, Count("DetailFeeOwner where DepType=1 and Amount=500 and Memo='优惠1个月' and ExpireDate='2026-04-01'"))
+            Assert.Equal(#4/1/2026#, CDate(DBCommon.ExecuteScalar("select CardExpireDate from Persons")))
+            Assert.Empty(Printed(Screen, "btnPrint_Click"))
+            Assert.Equal("撤销成功", Click(Screen, "btnUnFee_Click", DialogResult.Yes)(1))
+            Assert.Equal({"无缴费记录"}, Click(Screen, "btnUnFee_Click"))
+            Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 1
+            Type(Screen, "edtFeeValue", "12", "edtAmount", "3")
+            Assert.Equal("缴费成功", Click(Screen, "btn_feeWater_Click", DialogResult.Yes)(1))
+            Assert.Equal("撤销成功", Click(Screen, "btn_feeWaterUn_Click", DialogResult.Yes)(1))
+            Assert.Equal(1, Count("DetailFeeOwnerWater where AmountTotal=-36 and Flag=2"))
+            Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 2
+            Type(Screen, "edtFeeValuePower", "100", "edtAmountPower", "1")
+            Assert.Equal("缴费成功", Click(Screen, "btn_feePower_Click", DialogResult.Yes)(1))
+            Assert.Empty(Printed(Screen, "btnPrintPower_Click"))
+            Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 3
+            Find(Of DateTimePicker)(Screen, "edtfcIndate").Value = #9/1/2026#
+            Find(Of DateTimePicker)(Screen, "edtfcoutdate").Value = #10/31/2026#
+            Find(Of RadioButton)(Screen, "rbtn_power").Checked = True
+            Type(Screen, "edtfcFee", "40")
+            Assert.Equal("缴费成功", Click(Screen, "btn_feeGongtan_Click", DialogResult.Yes)(1))
+            Assert.Equal(1, Count("DetaiFeeCommon where feeStyle='1' and fcFee=40 and flag=0"))
+            Assert.Empty(Printed(Screen, "btn_feeGongtanPrint_Click"))
+            Assert.Equal("撤销成功", Click(Screen, "btn_feeGongtanUn_Click", DialogResult.Yes)(1))
+            Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feeGongtanUn_Click"))
+        End Using
+    End Sub
+
     ''' <summary>Runs a print handler and closes the receipt's print preview; Nothing when no preview opened.</summary>
     Private Shared Function Printed(ByVal Screen As Form, ByVal Handler As String) As List(Of String)
         Dim Shown As Boolean
