@@ -290,6 +290,73 @@ Public Class FeeTests
         End Using
     End Sub
 
+    ''' <summary>Fixed car 粤A12345 of 李四 on place A01 at rate 1 (1000 a year), card expiry checked, as the car screens store them.</summary>
+    Private Shared Sub NewCar()
+        Module1.DBStore.AddFeeRatioCar(New FeeRatioCar With {.FeeID = 1, .FeeName = "年租", .FeeValue = 1000, .CountNumber = 1, .CountUnit = FeeRatioCar.UnitDefine.Year, .Note = "年租 每1年应缴1000元"})
+        Module1.DBStore.AddCarPlace(New CarPlace With {.PlaceNo = "A01", .CarNo = "粤A12345", .FeeRatio = 1})
+        Module1.DBStore.AddOwner(New Owner With {.UserID = 2, .UserName = "李四", .DepType = Para.TypeOfPerson.HouseCar, .CarNo = "粤A12345", .CarPlaceNo = "A01", .CheckExpire = True, .CardExpireDate = #1/1/2026#})
+    End Sub
+
+    ''' <summary>Finds the car through the screen's search dialog, as the operator does.</summary>
+    Private Shared Sub FindCar(ByVal Screen As Form)
+        Answer(Of frmFindOwner)(Sub(Dialog)
+                                    Find(Of ComboBox)(Dialog, "cmbBox").SelectedValue = "CarNo"
+                                    Type(Dialog, "txtValue", "粤A")
+                                    Click(Dialog, "btnFind_Click")
+                                    Find(Of DataGridView)(Dialog, "DataGridView1").Rows(0).Selected = True
+                                    Click(Dialog, "btnOK_Click")
+                                End Sub, Function() Click(Screen, "btnFind_Click"))
+    End Sub
+
+    <Fact>
+    Public Sub AFixedCarsFeeComesFromItsPlacesRateIsPaidIntoItsCardExpiryUndoneAndPrintedWithThePlacesSharedFees()
+        NewCar()
+        Dim Screen = Host(New frm_Fee_CarStatic)
+        Using Screen.Parent
+            FindCar(Screen)
+            Assert.Equal({"A01", "年租 每1年应缴1000元"}, {Find(Of TextBox)(Screen, "txtCarPlaceNo").Text, Find(Of Label)(Screen, "txtFee").Text})
+            Find(Of DateTimePicker)(Screen, "dtpStartDate").Value = #1/1/2026#
+            Type(Screen, "txtMonthCount", "6")
+            Assert.Equal({"498.00", "498", "2026/7/1"}, {Find(Of TextBox)(Screen, "txtShouldFee").Text, Find(Of TextBox)(Screen, "txtFeeValue1").Text, Find(Of TextBox)(Screen, "txtExpireDate").Text})
+            Type(Screen, "txtMonthCount", "12")
+            Find(Of ComboBox)(Screen, "cmbDiscountUnit").SelectedIndex = 0
+            Type(Screen, "txtDiscountValue", "2")
+            Assert.Equal({"1000.00", "830", "2027/1/1"}, {Find(Of TextBox)(Screen, "txtShouldFee").Text, Find(Of TextBox)(Screen, "txtFeeValue1").Text, Find(Of TextBox)(Screen, "txtExpireDate").Text})
+            Assert.Equal({"缴费成功！"}, Click(Screen, "btnFee_Click"))
+            Assert.Equal(1, Count("DetailFeeStaticCar where Amount=830 and FeeID=1 and ExpireDate='2027-01-01' and Memo='优惠2个月'"))
+            Assert.Equal(#1/1/2027#, CDate(DBCommon.ExecuteScalar("select CardExpireDate from Persons")))
+            Assert.Empty(Printed(Screen, "btnPrint_Click"))
+            Assert.Equal("撤销成功", Click(Screen, "btnUnFee_Click", DialogResult.Yes)(1))
+            Assert.Equal({"无缴费记录"}, Click(Screen, "btnUnFee_Click"))
+            Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 1
+            Find(Of DateTimePicker)(Screen, "edtfcIndate").Value = #1/1/2026#
+            Find(Of DateTimePicker)(Screen, "edtfcoutdate").Value = #12/31/2026#
+            Find(Of RadioButton)(Screen, "rbtn_water").Checked = True
+            Type(Screen, "edtfcFee", "60")
+            Assert.Equal("缴费成功", Click(Screen, "btn_feeGongtan_Click", DialogResult.Yes)(1))
+            Assert.Equal(1, Count("DetaiFeeCommonStaticCar where HouseID=1 and feeStyle=0 and fcFee=60 and flag=0"))
+            Assert.Empty(Printed(Screen, "btn_feeGongtanPrint_Click"))
+            Assert.Equal("撤销成功", Click(Screen, "btn_feeGongtanUn_Click", DialogResult.Yes)(1))
+            Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feeGongtanUn_Click"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WithTheSerialCardWriterTheCardIsReadFromItAndTheExpiryWriteIsOfferedAfterPayment()
+        NewCar()
+        Module1.DBStore.AddSysParaCardType(New SysParaCardType With {.carCardType = 1})
+        Dim CardFile = Environment.GetEnvironmentVariable("SERIALCARD_FILE")
+        IO.File.WriteAllText(CardFile, "card 197121" & vbLf)
+        Dim Screen = Host(New frm_Fee_CarStatic)
+        Using Screen.Parent
+            Assert.Equal({"未找到相关信息"}, Click(Screen, "btnReadCard_Click"))
+            FindCar(Screen)
+            Type(Screen, "txtMonthCount", "12")
+            Assert.Equal({"缴费成功！", "请在发卡器上放好蓝牙卡"}, Click(Screen, "btnFee_Click"))
+            Assert.Equal({"card 197121"}, IO.File.ReadAllLines(CardFile))
+        End Using
+    End Sub
+
     ''' <summary>Runs a print handler and closes the receipt's print preview; Nothing when no preview opened.</summary>
     Private Shared Function Printed(ByVal Screen As Form, ByVal Handler As String) As List(Of String)
         Dim Shown As Boolean
