@@ -357,6 +357,79 @@ Public Class FeeTests
         End Using
     End Sub
 
+    ''' <summary>The tariff 0–30 minutes 5, 31–120 minutes 10, 121–1440 minutes 20.</summary>
+    Private Shared Sub NewTariff()
+        For Each Band In {({1, 0, 30, 5}), ({2, 31, 120, 10}), ({3, 121, 1440, 20})}
+            Module1.DBStore.AddFeeRatioTempCar(New FeeRatioTempCar With {.FeeID = Band(0), .FeeName = "时段" & Band(0), .StartTime = Band(1), .EndTime = Band(2), .FeeValue = Band(3)})
+        Next
+    End Sub
+
+    ''' <summary>A temporary card issued at the entry gate and put on the reader, read back as the gate monitor reads it at the exit.</summary>
+    Private Function TempCard(ByVal Serial As Integer) As Mifare.TempCar
+        IO.File.WriteAllText(IO.Path.Combine(Cards, Serial & ".card"), "serial " & Serial)
+        Dim Car As Mifare.TempCar = Nothing, Msg As String = ""
+        Assert.True(MifareCenter.SetTempCarIn(Msg) AndAlso MifareCenter.ReadTempCarOut(Car, Msg), Msg)
+        Return Car
+    End Function
+
+    <Fact>
+    Public Sub TheGateMonitorsExitPaymentChargesTheTariffTakesThePaymentAndClearsTheCard()
+        NewTariff()
+        Dim Car = TempCard(1001)
+        Using Screen As New frm_Fee_TempCar(Car, True)
+            Screen.ReadCard(Car.CardNo, Car.InTime)
+            Screen.Show()
+            Assert.Equal({"1001", "5"}, {Find(Of TextBox)(Screen, "txtCardNo").Text, Find(Of TextBox)(Screen, "txtFee").Text})
+            Assert.Equal({"缴费成功!"}, Click(Screen, "btnFee_Click"))
+            Assert.Equal(DialogResult.OK, Screen.DialogResult)
+        End Using
+        Assert.Equal(1, Count("DetailFeeTempCar where CardNo='1001' and Amount=5 and Flag=0"))
+        Dim Msg As String = ""
+        Assert.False(MifareCenter.ReadTempCarOut(Car, Msg))
+        Assert.Equal("此卡没有入场记录", Msg)
+    End Sub
+
+    <Fact>
+    Public Sub ATariffBandHoldsBothItsEdgesAndALongerStayPaysTheLastBand()
+        NewTariff()
+        Using Screen As New frm_Fee_TempCar
+            For Each Stay In {({0, 5}), ({30, 5}), ({31, 10}), ({120, 10}), ({121, 20}), ({2000, 20})}
+                Screen.ReadCard("", Now.AddMinutes(-Stay(0)).AddSeconds(-1))
+                Assert.Equal(CStr(Stay(1)), Find(Of TextBox)(Screen, "txtFee").Text)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnUnlistedCardIsRefusedTheLatestPaymentIsUndoneAndAFailedCardWriteTakesThePaymentBack()
+        NewTariff()
+        Dim Screen = Host(New frm_Fee_TempCar)
+        Using Screen.Parent
+            TempCard(1002)
+            Assert.Equal({"卡号不能识别。请先通过""系统参数-读入卡资料""导入该卡号"}, Click(Screen, "btnReadCard_Click"))
+            Assert.Equal({"请读卡"}, Click(Screen, "btnFee_Click"))
+        End Using
+        Dim Car = TempCard(1003)
+        Using Paying As New frm_Fee_TempCar(Car, False)
+            Paying.ReadCard(Car.CardNo, Car.InTime)
+            Paying.Show()
+            Assert.Equal({"无缴费记录"}, Click(Paying, "btnUnFee_Click"))
+            Click(Paying, "btnFee_Click")
+            Assert.Equal({"确定撤销最近一次缴费吗?", "撤销成功!"}, Click(Paying, "btnUnFee_Click", DialogResult.Yes))
+            Assert.Equal(1, Count("DetailFeeTempCar where CardNo='1003' and Flag=1"))
+            Assert.Equal(1, Count("DetailFeeTempCar where CardNo='1003' and Flag=2"))
+        End Using
+        Car = TempCard(1004)
+        Using Paying As New frm_Fee_TempCar(Car, True)
+            Paying.ReadCard(Car.CardNo, Car.InTime)
+            Paying.Show()
+            IO.File.Delete(IO.Path.Combine(Cards, "1004.card"))
+            Assert.Equal({"读卡器上的卡不是刚才读取的卡"}, Click(Paying, "btnFee_Click"))
+            Assert.NotEqual(DialogResult.OK, Paying.DialogResult)
+        End Using
+        Assert.Equal(0, Count("DetailFeeTempCar where CardNo='1004'"))
+    End Sub
+
     ''' <summary>Runs a print handler and closes the receipt's print preview; Nothing when no preview opened.</summary>
     Private Shared Function Printed(ByVal Screen As Form, ByVal Handler As String) As List(Of String)
         Dim Shown As Boolean
