@@ -30,7 +30,7 @@ Class PrintOwnerFee
             AddHandler printDoc.BeginPrint, AddressOf PrintDoc_BeginPrint
             AddHandler printDoc.PrintPage, AddressOf PrintDoc_PrintPage
             ' Any result other than OK prints nothing further and detaches the handlers.
-            If PrintPreview.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+            If Pool.Print.ShowPreview(PrintPreview) <> Windows.Forms.DialogResult.OK Then
                 RemoveHandler printDoc.BeginPrint, AddressOf PrintDoc_BeginPrint
                 RemoveHandler printDoc.PrintPage, AddressOf PrintDoc_PrintPage
                 Exit Sub
@@ -72,9 +72,9 @@ Class PrintOwnerFee
             ' A fee style not listed below leaves Type as Nothing and its cell blank.
             Dim Type As String = Nothing
             If En.FeeStyle = Para.TypeOfFeeStyle.Monthly Then
-                Type = "自由缴费"
-            ElseIf En.FeeStyle = Para.TypeOfFeeStyle.DirectCash Then
                 Type = "固定规则"
+            ElseIf En.FeeStyle = Para.TypeOfFeeStyle.DirectCash Then
+                Type = "自由缴费"
             ElseIf En.FeeStyle = Para.TypeOfFeeStyle.WaterFee Then
                 Type = "水费"
             ElseIf En.FeeStyle = Para.TypeOfFeeStyle.ElectricFee Then

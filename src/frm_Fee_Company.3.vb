@@ -349,7 +349,7 @@ Partial Public Class frm_Fee_Company
             Dim fee As New DBData.DetailFeeOwner
             fee.AddDate = tbl.Rows(0)("AddDate").ToString
             fee.Amount = tbl.Rows(0)("AmountTotal").ToString
-            fee.FeeStyle = Para.TypeOfFeeStyle.water
+            fee.FeeStyle = Para.TypeOfFeeStyle.ElectricFee
             fee.ExpireDate = tbl.Rows(0)("chaobiaoDate").ToString
             fee.UserName = txtHouseUsername.Text.Trim
             fee.OwnerDep = CurrentDep

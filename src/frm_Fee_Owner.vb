@@ -798,7 +798,7 @@ Public Class frm_Fee_Owner
             Dim Fee As New DBData.DetailFeeOwner
             Fee.AddDate = dt.Rows(0)("AddDate").ToString
             Fee.Amount = dt.Rows(0)("AmountTotal").ToString
-            Fee.FeeStyle = Para.TypeOfFeeStyle.HouseWater
+            Fee.FeeStyle = Para.TypeOfFeeStyle.ElectricFee
             Fee.ExpireDate = dt.Rows(0)("chaobiaoDate").ToString
             Fee.UserName = txtHouseUsername.Text.Trim
             Fee.OwnerDep = CurrentDep

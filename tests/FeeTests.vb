@@ -144,6 +144,7 @@ Public Class FeeTests
             Assert.Equal({"只能撤销最后一次的缴费记录，确定撤销最后一次缴费吗?" & vbCrLf & vbCrLf & "阳光小区\101", "撤销成功"}, Click(Screen, "btnUnFee_Click", DialogResult.Yes))
             Assert.Equal("2027/1/31", Find(Of TextBox)(Screen, "txtHouseExpireDate").Text)
             Assert.Equal(1, Count("DetailFeeOwner where Amount=-200 and Flag=2"))
+            Assert.Matches("^住宅物业缴费凭条 物业地址: 阳光小区\\101\\张三 .* 2500.00 固定规则 ", Receipt(Screen, "btnPrint_Click"))
         End Using
     End Sub
 
@@ -213,13 +214,13 @@ Public Class FeeTests
             Assert.Equal({"只能撤销最后一次缴费记录，真的撤销缴费吗?" & vbCrLf & vbCrLf & "阳光小区\101", "撤销成功"}, Click(Screen, "btn_feeWaterUn_Click", DialogResult.Yes))
             Assert.Equal(1, Count("DetailFeeOwnerWater where AmountTotal=-160 and Flag=2"))
             Assert.Equal(1, Count("DetailFeeOwnerWater where AmountTotal=160 and Flag=1"))
-            Assert.Empty(Printed(Screen, "btnPrintWater_Click"))
+            Assert.Matches("^住宅水费缴费凭条 物业地址:.* 9950.00 水费 ", Receipt(Screen, "btnPrintWater_Click"))
             Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 2
             Type(Screen, "edtFeeValuePower", "120", "edtAmountPower", "0.6", "edtFeeValueGuPower", "50", "edtAmountGuPower", "0.3")
             Assert.Equal({"120", "50", "87.00"}, {Find(Of TextBox)(Screen, "edtFeePowerValue").Text, Find(Of TextBox)(Screen, "edtFeePowerValueGu").Text, Find(Of TextBox)(Screen, "edtAmountTotalPower").Text})
             Assert.Equal(2, Click(Screen, "btn_feePower_Click", DialogResult.Yes).Count)
             Assert.Equal(1, Count("DetailFeeOwnerPower where FeePowerValue=120 and FeePowerValueGu=50 and AmountTotal=87 and Flag=0"))
-            Assert.Empty(Printed(Screen, "btnPrintPower_Click"))
+            Assert.Matches("^住宅电费缴费凭条 物业地址:.* 87.00 电费 ", Receipt(Screen, "btnPrintPower_Click"))
             Assert.Equal(2, Click(Screen, "btn_feePowerUn_Click", DialogResult.Yes).Count)
             Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feePowerUn_Click"))
         End Using
@@ -248,7 +249,7 @@ Public Class FeeTests
             Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feeGongtanPrint_Click"))
             Assert.Equal(1, Count("DetaiFeeCommon where feeStyle='取暖费' and fcFee=-500 and flag=2"))
             Find(Of RadioButton)(Screen, "rbtn_water").Checked = True
-            Assert.Empty(Printed(Screen, "btn_feeGongtanPrint_Click"))
+            Assert.Matches("^住宅缴费凭条 物业地址:.* 30.00 公摊水费 ", Receipt(Screen, "btn_feeGongtanPrint_Click"))
         End Using
     End Sub
     <Fact>
@@ -265,7 +266,7 @@ Public Class FeeTests
             Assert.Equal({"缴费成功！"}, Click(Screen, "btnFee_Click"))
             Assert.Equal(1, Count("DetailFeeOwner where DepType=1 and Amount=500 and Memo='优惠1个月' and ExpireDate='2026-04-01'"))
             Assert.Equal(#4/1/2026#, CDate(DBCommon.ExecuteScalar("select CardExpireDate from Persons")))
-            Assert.Empty(Printed(Screen, "btnPrint_Click"))
+            Assert.Matches("^商铺物业缴费凭条 物业地址:.* 500.00 固定规则 ", Receipt(Screen, "btnPrint_Click"))
             Assert.Equal("撤销成功", Click(Screen, "btnUnFee_Click", DialogResult.Yes)(1))
             Assert.Equal({"无缴费记录"}, Click(Screen, "btnUnFee_Click"))
             Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 1
@@ -276,7 +277,7 @@ Public Class FeeTests
             Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 2
             Type(Screen, "edtFeeValuePower", "100", "edtAmountPower", "1")
             Assert.Equal("缴费成功", Click(Screen, "btn_feePower_Click", DialogResult.Yes)(1))
-            Assert.Empty(Printed(Screen, "btnPrintPower_Click"))
+            Assert.Matches("^商铺电费缴费凭条 物业地址:.* 100.00 电费 ", Receipt(Screen, "btnPrintPower_Click"))
             Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 3
             Find(Of DateTimePicker)(Screen, "edtfcIndate").Value = #9/1/2026#
             Find(Of DateTimePicker)(Screen, "edtfcoutdate").Value = #10/31/2026#
@@ -284,7 +285,7 @@ Public Class FeeTests
             Type(Screen, "edtfcFee", "40")
             Assert.Equal("缴费成功", Click(Screen, "btn_feeGongtan_Click", DialogResult.Yes)(1))
             Assert.Equal(1, Count("DetaiFeeCommon where feeStyle='1' and fcFee=40 and flag=0"))
-            Assert.Empty(Printed(Screen, "btn_feeGongtanPrint_Click"))
+            Assert.Matches("^商铺缴费凭条 物业地址:.* 40.00 公摊电费 ", Receipt(Screen, "btn_feeGongtanPrint_Click"))
             Assert.Equal("撤销成功", Click(Screen, "btn_feeGongtanUn_Click", DialogResult.Yes)(1))
             Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feeGongtanUn_Click"))
         End Using
@@ -325,7 +326,7 @@ Public Class FeeTests
             Assert.Equal({"缴费成功！"}, Click(Screen, "btnFee_Click"))
             Assert.Equal(1, Count("DetailFeeStaticCar where Amount=830 and FeeID=1 and ExpireDate='2027-01-01' and Memo='优惠2个月'"))
             Assert.Equal(#1/1/2027#, CDate(DBCommon.ExecuteScalar("select CardExpireDate from Persons")))
-            Assert.Empty(Printed(Screen, "btnPrint_Click"))
+            Assert.Matches("^固定车辆物业缴费凭条 物业地址:.* 830.00 固定规则 ", Receipt(Screen, "btnPrint_Click"))
             Assert.Equal("撤销成功", Click(Screen, "btnUnFee_Click", DialogResult.Yes)(1))
             Assert.Equal({"无缴费记录"}, Click(Screen, "btnUnFee_Click"))
             Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 1
@@ -335,7 +336,7 @@ Public Class FeeTests
             Type(Screen, "edtfcFee", "60")
             Assert.Equal("缴费成功", Click(Screen, "btn_feeGongtan_Click", DialogResult.Yes)(1))
             Assert.Equal(1, Count("DetaiFeeCommonStaticCar where HouseID=1 and feeStyle=0 and fcFee=60 and flag=0"))
-            Assert.Empty(Printed(Screen, "btn_feeGongtanPrint_Click"))
+            Assert.Matches("^车位公摊费缴费凭条 物业地址:.* 60.00 公摊水费 ", Receipt(Screen, "btn_feeGongtanPrint_Click"))
             Assert.Equal("撤销成功", Click(Screen, "btn_feeGongtanUn_Click", DialogResult.Yes)(1))
             Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feeGongtanUn_Click"))
         End Using
@@ -430,13 +431,33 @@ Public Class FeeTests
         Assert.Equal(0, Count("DetailFeeTempCar where CardNo='1004'"))
     End Sub
 
-    ''' <summary>Runs a print handler and closes the receipt's print preview; Nothing when no preview opened.</summary>
-    Private Shared Function Printed(ByVal Screen As Form, ByVal Handler As String) As List(Of String)
-        Dim Shown As Boolean
-        Dim Messages = Answer(Of PrintPreviewDialog)(Sub(Dialog)
-                                                         Shown = True
-                                                         Dialog.Close()
-                                                     End Sub, Function() Click(Screen, Handler))
-        Return If(Shown, Messages, Nothing)
+    ''' <summary>
+    ''' Runs a print handler, presses the print preview's printer button and closes it, as the
+    ''' operator does, and returns the text of the receipt the PDF printer wrote (pdftotext).
+    ''' </summary>
+    Private Shared Function Receipt(ByVal Screen As Form, ByVal Handler As String) As String
+        Dim PdfDir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim Before = If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir), {})
+        Assert.Empty(Answer(Of PrintPreviewDialog)(Sub(Dialog)
+                                                       Dim Preview = Dialog.PrintPreviewControl
+                                                       Assert.True(Until(Function()
+                                                                             Application.DoEvents()
+                                                                             Dim Pages = CType(Preview.GetType.GetField("page_infos", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Preview), Array)
+                                                                             Return Pages IsNot Nothing AndAlso Pages.Length = 1
+                                                                         End Function), "No page in the preview")
+                                                       Dim Bar = Dialog.Controls.OfType(Of ToolBar).First
+                                                       GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Bar, {New ToolBarButtonClickEventArgs(Bar.Buttons(0))})
+                                                       Dialog.Close()
+                                                   End Sub, Function() Click(Screen, Handler)))
+        Dim Pdf As String = Nothing
+        Assert.True(Until(Function()
+                              Pdf = If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir, "*.pdf").Except(Before).FirstOrDefault, Nothing)
+                              Return Pdf IsNot Nothing AndAlso IO.File.ReadAllText(Pdf).TrimEnd.EndsWith("%%EOF")
+                          End Function), "No PDF in " & PdfDir)
+        Using P = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+            Receipt = String.Join(" ", P.StandardOutput.ReadToEnd.Split({" "c, vbLf(0), vbCr(0), vbFormFeed(0)}, StringSplitOptions.RemoveEmptyEntries))
+            P.WaitForExit()
+        End Using
+        IO.File.Delete(Pdf)
     End Function
 End Class
