@@ -36,6 +36,10 @@ Public Class FeeTests
         End Sub
     End Class
 
+    Private Shared Function Texts(ByVal Screen As Control, ByVal ParamArray Boxes As String()) As String()
+        Return Boxes.Select(Function(Name) Find(Of Control)(Screen, Name).Text).ToArray
+    End Function
+
     Private Shared Sub Type(ByVal Screen As Control, ByVal ParamArray BoxAndText As String())
         For i As Integer = 0 To BoxAndText.Length - 1 Step 2
             Find(Of Control)(Screen, BoxAndText(i)).Text = BoxAndText(i + 1)
@@ -85,9 +89,9 @@ Public Class FeeTests
 
     ''' <summary>
     ''' A unit with house (or shop) 101 of 100 ㎡ at rate 1 (2.5 a ㎡ and month) and its resident, as
-    ''' the property screens store them. Returns the house node's Did.
+    ''' the property screens store them.
     ''' </summary>
-    Private Shared Function NewHouse(Optional ByVal Shop As Boolean = False) As String
+    Private Shared Sub NewHouse(Optional ByVal Shop As Boolean = False)
         Dim Store = Module1.DBStore
         Dim AddNode As Func(Of CommonDepartment, String) = AddressOf Store.AddOwnerDepartment
         If Shop Then AddNode = AddressOf Store.AddCompanyDepartment
@@ -97,8 +101,7 @@ Public Class FeeTests
         Store.AddOwner(New Owner With {.UserID = 1, .UserName = "张三", .Department = Did, .DepType = If(Shop, Para.TypeOfPerson.Company, Para.TypeOfPerson.House)})
         Dim Rate As New FeeRatio With {.FeeID = 1, .FeeName = "标准", .FeeValue = 2.5, .Note = "标准 2.5元/㎡"}
         If Shop Then Store.AddFeeRatioCompany(Rate) Else Store.AddFeeRatioHouse(Rate)
-        Return Did
-    End Function
+    End Sub
 
     ''' <summary>Selects house 101 in the screen's tree, as the operator's click does.</summary>
     Private Shared Sub PickHouse(ByVal Screen As Form)
@@ -123,14 +126,14 @@ Public Class FeeTests
 
     <Fact>
     Public Sub AHousesFeeIsComputedWithDiscountsPaidIntoTheResidentsCardExpiryAndTheLatestUndone()
-        Dim Did = NewHouse()
+        NewHouse()
         Dim Screen = Host(New frm_Fee_Owner)
         Using Screen.Parent
             PickHouse(Screen)
             Assert.Equal("101", Find(Of TextBox)(Screen, "txtHouseNo").Text)
             Find(Of DateTimePicker)(Screen, "dtpStartDate").Value = #1/31/2026#
             Type(Screen, "txtMonthCount", "12")
-            Assert.Equal({"3000.00", "3000", "2027/1/31"}, {Find(Of TextBox)(Screen, "txtShouldFee").Text, Find(Of TextBox)(Screen, "txtFeeValue1").Text, Find(Of TextBox)(Screen, "txtExpireDate").Text})
+            Assert.Equal({"3000.00", "3000", "2027/1/31"}, Texts(Screen, "txtShouldFee", "txtFeeValue1", "txtExpireDate"))
             Find(Of ComboBox)(Screen, "cmbDiscountUnit").SelectedIndex = 0
             Type(Screen, "txtDiscountValue", "2")
             Assert.Equal("2500.0", Find(Of TextBox)(Screen, "txtFeeValue1").Text)
@@ -139,7 +142,7 @@ Public Class FeeTests
             Assert.Equal(#1/31/2027#, CDate(DBCommon.ExecuteScalar("select CardExpireDate from Persons")))
             Find(Of ComboBox)(Screen, "cmbDiscountUnit").SelectedIndex = 1
             Type(Screen, "txtDiscountValue", "50", "txtMonthCount", "1")
-            Assert.Equal({"200", "2027/2/28"}, {Find(Of TextBox)(Screen, "txtFeeValue1").Text, Find(Of TextBox)(Screen, "txtExpireDate").Text})
+            Assert.Equal({"200", "2027/2/28"}, Texts(Screen, "txtFeeValue1", "txtExpireDate"))
             Click(Screen, "btnFee_Click")
             Assert.Equal({"只能撤销最后一次的缴费记录，确定撤销最后一次缴费吗?" & vbCrLf & vbCrLf & "阳光小区\101", "撤销成功"}, Click(Screen, "btnUnFee_Click", DialogResult.Yes))
             Assert.Equal("2027/1/31", Find(Of TextBox)(Screen, "txtHouseExpireDate").Text)
@@ -187,7 +190,7 @@ Public Class FeeTests
                                         Find(Of DataGridView)(Dialog, "DataGridView1").Rows(0).Selected = True
                                         Click(Dialog, "btnOK_Click")
                                     End Sub, Function() Click(Screen, "btnFind_Click"))
-            Assert.Equal({"101", "张三", "标准 2.5元/㎡"}, {Find(Of TextBox)(Screen, "txtHouseNo").Text, Find(Of TextBox)(Screen, "txtHouseUsername").Text, Find(Of TextBox)(Screen, "txtHouseFeeRatio").Text})
+            Assert.Equal({"101", "张三", "标准 2.5元/㎡"}, Texts(Screen, "txtHouseNo", "txtHouseUsername", "txtHouseFeeRatio"))
             Assert.Equal({"读卡器上没有卡，请放卡"}, Click(Screen, "btnReadCard_Click"))
             IO.File.WriteAllText(IO.Path.Combine(Cards, "1001.card"), "serial 1001")
             Assert.Equal({"未找到相关信息"}, Click(Screen, "btnReadCard_Click"))
@@ -209,7 +212,7 @@ Public Class FeeTests
             PickHouse(Screen)
             Assert.Equal("9950", Find(Of TextBox)(Screen, "edtscFeeValue").Text)
             Type(Screen, "edtFeeValue", "30", "edtAmount", "2")
-            Assert.Equal({"80", "160.00"}, {Find(Of TextBox)(Screen, "edtFeeWaterValue").Text, Find(Of TextBox)(Screen, "edtAmountTotal").Text})
+            Assert.Equal({"80", "160.00"}, Texts(Screen, "edtFeeWaterValue", "edtAmountTotal"))
             Assert.Equal({"请确认输入的数据是否正确，真的开始缴费吗?" & vbCrLf & vbCrLf & "阳光小区\101", "缴费成功"}, Click(Screen, "btn_feeWater_Click", DialogResult.Yes))
             Assert.Equal({"只能撤销最后一次缴费记录，真的撤销缴费吗?" & vbCrLf & vbCrLf & "阳光小区\101", "撤销成功"}, Click(Screen, "btn_feeWaterUn_Click", DialogResult.Yes))
             Assert.Equal(1, Count("DetailFeeOwnerWater where AmountTotal=-160 and Flag=2"))
@@ -217,7 +220,7 @@ Public Class FeeTests
             Assert.Matches("^住宅水费缴费凭条 物业地址:.* 9950.00 水费 ", Receipt(Screen, "btnPrintWater_Click"))
             Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 2
             Type(Screen, "edtFeeValuePower", "120", "edtAmountPower", "0.6", "edtFeeValueGuPower", "50", "edtAmountGuPower", "0.3")
-            Assert.Equal({"120", "50", "87.00"}, {Find(Of TextBox)(Screen, "edtFeePowerValue").Text, Find(Of TextBox)(Screen, "edtFeePowerValueGu").Text, Find(Of TextBox)(Screen, "edtAmountTotalPower").Text})
+            Assert.Equal({"120", "50", "87.00"}, Texts(Screen, "edtFeePowerValue", "edtFeePowerValueGu", "edtAmountTotalPower"))
             Assert.Equal(2, Click(Screen, "btn_feePower_Click", DialogResult.Yes).Count)
             Assert.Equal(1, Count("DetailFeeOwnerPower where FeePowerValue=120 and FeePowerValueGu=50 and AmountTotal=87 and Flag=0"))
             Assert.Matches("^住宅电费缴费凭条 物业地址:.* 87.00 电费 ", Receipt(Screen, "btnPrintPower_Click"))
@@ -262,7 +265,7 @@ Public Class FeeTests
             Find(Of DateTimePicker)(Screen, "dtpStartDate").Value = #1/1/2026#
             Find(Of ComboBox)(Screen, "cmbDiscountUnit").SelectedIndex = 0
             Type(Screen, "txtDiscountValue", "1", "txtMonthCount", "3")
-            Assert.Equal({"750.00", "500", "2026/4/1"}, {Find(Of TextBox)(Screen, "txtShouldFee").Text, Find(Of TextBox)(Screen, "txtFeeValue1").Text, Find(Of TextBox)(Screen, "txtExpireDate").Text})
+            Assert.Equal({"750.00", "500", "2026/4/1"}, Texts(Screen, "txtShouldFee", "txtFeeValue1", "txtExpireDate"))
             Assert.Equal({"缴费成功！"}, Click(Screen, "btnFee_Click"))
             Assert.Equal(1, Count("DetailFeeOwner where DepType=1 and Amount=500 and Memo='优惠1个月' and ExpireDate='2026-04-01'"))
             Assert.Equal(#4/1/2026#, CDate(DBCommon.ExecuteScalar("select CardExpireDate from Persons")))
@@ -315,14 +318,14 @@ Public Class FeeTests
         Dim Screen = Host(New frm_Fee_CarStatic)
         Using Screen.Parent
             FindCar(Screen)
-            Assert.Equal({"A01", "年租 每1年应缴1000元"}, {Find(Of TextBox)(Screen, "txtCarPlaceNo").Text, Find(Of Label)(Screen, "txtFee").Text})
+            Assert.Equal({"A01", "年租 每1年应缴1000元"}, Texts(Screen, "txtCarPlaceNo", "txtFee"))
             Find(Of DateTimePicker)(Screen, "dtpStartDate").Value = #1/1/2026#
             Type(Screen, "txtMonthCount", "6")
-            Assert.Equal({"498.00", "498", "2026/7/1"}, {Find(Of TextBox)(Screen, "txtShouldFee").Text, Find(Of TextBox)(Screen, "txtFeeValue1").Text, Find(Of TextBox)(Screen, "txtExpireDate").Text})
+            Assert.Equal({"498.00", "498", "2026/7/1"}, Texts(Screen, "txtShouldFee", "txtFeeValue1", "txtExpireDate"))
             Type(Screen, "txtMonthCount", "12")
             Find(Of ComboBox)(Screen, "cmbDiscountUnit").SelectedIndex = 0
             Type(Screen, "txtDiscountValue", "2")
-            Assert.Equal({"1000.00", "830", "2027/1/1"}, {Find(Of TextBox)(Screen, "txtShouldFee").Text, Find(Of TextBox)(Screen, "txtFeeValue1").Text, Find(Of TextBox)(Screen, "txtExpireDate").Text})
+            Assert.Equal({"1000.00", "830", "2027/1/1"}, Texts(Screen, "txtShouldFee", "txtFeeValue1", "txtExpireDate"))
             Assert.Equal({"缴费成功！"}, Click(Screen, "btnFee_Click"))
             Assert.Equal(1, Count("DetailFeeStaticCar where Amount=830 and FeeID=1 and ExpireDate='2027-01-01' and Memo='优惠2个月'"))
             Assert.Equal(#1/1/2027#, CDate(DBCommon.ExecuteScalar("select CardExpireDate from Persons")))
@@ -380,7 +383,7 @@ Public Class FeeTests
         Using Screen As New frm_Fee_TempCar(Car, True)
             Screen.ReadCard(Car.CardNo, Car.InTime)
             Screen.Show()
-            Assert.Equal({"1001", "5"}, {Find(Of TextBox)(Screen, "txtCardNo").Text, Find(Of TextBox)(Screen, "txtFee").Text})
+            Assert.Equal({"1001", "5"}, Texts(Screen, "txtCardNo", "txtFee"))
             Assert.Equal({"缴费成功!"}, Click(Screen, "btnFee_Click"))
             Assert.Equal(DialogResult.OK, Screen.DialogResult)
         End Using
