@@ -452,15 +452,18 @@ Public Class FeeTests
                                                        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Bar, {New ToolBarButtonClickEventArgs(Bar.Buttons(0))})
                                                        Dialog.Close()
                                                    End Sub, Function() Click(Screen, Handler)))
-        Dim Pdf As String = Nothing
+        Dim Found As String = Nothing
         Assert.True(Until(Function()
-                              Pdf = If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir, "*.pdf").Except(Before).FirstOrDefault, Nothing)
-                              Return Pdf IsNot Nothing AndAlso IO.File.ReadAllText(Pdf).TrimEnd.EndsWith("%%EOF")
-                          End Function), "No PDF in " & PdfDir)
-        Using P = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
-            Receipt = String.Join(" ", P.StandardOutput.ReadToEnd.Split({" "c, vbLf(0), vbCr(0), vbFormFeed(0)}, StringSplitOptions.RemoveEmptyEntries))
-            P.WaitForExit()
-        End Using
-        IO.File.Delete(Pdf)
+                              For Each Pdf In If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir, "*.pdf"), {}).Except(Before)
+                                  Using P = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+                                      Found = String.Join(" ", P.StandardOutput.ReadToEnd.Split({" "c, vbLf(0), vbCr(0), vbFormFeed(0)}, StringSplitOptions.RemoveEmptyEntries))
+                                      P.WaitForExit()
+                                  End Using
+                                  ' Other runs on this machine print to the same folder: a receipt is the file with 凭条.
+                                  If Found.Contains("凭条") Then IO.File.Delete(Pdf) : Return True
+                              Next
+                              Return False
+                          End Function), "No receipt in " & PdfDir)
+        Return Found
     End Function
 End Class
