@@ -263,6 +263,7 @@ Public Class frm_Fee_Owner
                     .HouseID = HouseID
                     .OwnerDep = CurrentDep '部门ID
                     .FeeID = cmbHouseFeeRatio.SelectedValue
+                    .BeginDate = dtpStartDate.Value
                     Dim r As DataRow
                     ' The rate value is copied from the rate table onto the record, matched by
                     ' FID.
@@ -797,7 +798,7 @@ Public Class frm_Fee_Owner
             Dim Fee As New DBData.DetailFeeOwner
             Fee.AddDate = dt.Rows(0)("AddDate").ToString
             Fee.Amount = dt.Rows(0)("AmountTotal").ToString
-            Fee.FeeStyle = Para.TypeOfFeeStyle.HouseWater
+            Fee.FeeStyle = Para.TypeOfFeeStyle.ElectricFee
             Fee.ExpireDate = dt.Rows(0)("chaobiaoDate").ToString
             Fee.UserName = txtHouseUsername.Text.Trim
             Fee.OwnerDep = CurrentDep
@@ -844,12 +845,12 @@ Public Class frm_Fee_Owner
         ' The record is chosen by the type the radios select, so the reversal matches the selected
         ' fee kind.
         If rbtn_others.Checked Then
-            sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & SqlText(cbx_feeStyle.Text) & "' order by AddDate DESC"
+            sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & SqlText(cbx_feeStyle.Text) & "' and flag=0 order by AddDate DESC"
         Else
             If rbtn_water.Checked Then '公摊水电
-                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='0' order by AddDate DESC"
+                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='0' and flag=0 order by AddDate DESC"
             Else
-                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='1' order by AddDate DESC"
+                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='1' and flag=0 order by AddDate DESC"
             End If
         End If
         Dim dt As DataTable = Pool.DBCommon.GetDatatable(sqlstr)
@@ -874,12 +875,12 @@ Public Class frm_Fee_Owner
 
 
         If rbtn_others.Checked Then
-            sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & SqlText(cbx_feeStyle.Text) & "' order by AddDate DESC"
+            sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & SqlText(cbx_feeStyle.Text) & "' and flag=0 order by AddDate DESC"
         Else
             If rbtn_water.Checked Then '公摊水电
-                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='0' order by AddDate DESC"
+                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='0' and flag=0 order by AddDate DESC"
             Else
-                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='1' order by AddDate DESC"
+                sqlstr = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='1' and flag=0 order by AddDate DESC"
             End If
         End If
         Dim dt As DataTable = Pool.DBCommon.GetDatatable(sqlstr)
