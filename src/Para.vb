@@ -52,6 +52,8 @@ Public Class Para
     Public Delegate Sub EmptyHandler()
 #End Region
 #Region "常量定义"
+    Public Const LastPrice As String = "现价" '交房日期已到，按现价（frm_HouseAndOwner）
+    Public Const NoLastPrice As String = "原价"
     Public Enum DepartmentLevel
         Department = 0  '部门为父节点
         Level1 = 1      '一级栏目

@@ -367,9 +367,9 @@ Public Class frm_HouseAndOwner
 
                 Dim lastprice As String
                 If Ow.IsLastPrice(Me.txtHouseJFDate.Text.Trim) Then
-                    lastprice = Para.Para.LastPrice
+                    lastprice = Para.LastPrice
                 Else
-                    lastprice = Para.Para.NoLastPrice
+                    lastprice = Para.NoLastPrice
                 End If
 
                 ' The stored rate is read before UpdateHouse so the memo can record the change.

@@ -20,7 +20,7 @@ Public Class frm_OwnerAdd
 
     ''' <summary>
     ''' These are Shared, so they belong to the class rather than to one open form. Fp01 and Fp02
-    ''' are saved and uploaded whenever they are not Nothing.
+    ''' are cleared by New and saved and uploaded whenever they are not Nothing.
     ''' </summary>
     Public Shared m_ScannerManager As UFScannerManager
     Public Shared m_Scanner As UFScanner
@@ -40,6 +40,7 @@ Public Class frm_OwnerAdd
         InitializeComponent()
 
         PType = PersonType
+        Fp01 = Nothing : Fp02 = Nothing '不带上一个人员的指纹
 
         ini()
 
