@@ -24,4 +24,8 @@ if [ ! -e /dev/ttyUSB-solledex ]; then
 fi
 export LD_PRELOAD=$PWD/stubs/SerialCardWriter/bin/modemlines.so
 export LANG=zh_CN.UTF-8 MONO_IOMAP=all
-if [ -n "${DISPLAY:-}" ]; then exec mono src/bin/Debug/Solledex.exe; else exec xvfb-run -a mono src/bin/Debug/Solledex.exe; fi
+# The program's folder is its working directory, as when started on Windows (frm_InputExcel's help folder);
+# stubs/Explorer stands in for the Windows file browser.
+export PATH=$PWD/stubs/Explorer:$PATH
+cd src/bin/Debug
+if [ -n "${DISPLAY:-}" ]; then exec mono Solledex.exe; else exec xvfb-run -a mono Solledex.exe; fi

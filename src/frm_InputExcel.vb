@@ -96,7 +96,7 @@ Public Class frm_InputExcel
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' The help folder is resolved against the current directory, which can differ from the
         ' program folder.
-        Dim path As String = System.Environment.CurrentDirectory & "\help"
+        Dim path As String = IO.Path.Combine(System.Environment.CurrentDirectory, "help")
         System.Diagnostics.Process.Start("explorer.exe", path)
     End Sub
     '开始导入
