@@ -209,7 +209,7 @@ Public Class PropertyScreenTests
     End Sub
 
     <Fact>
-    Public Sub ACardIsReportedLostRestoredAndClosedOnTheTerminalsAndACardNotInTheImportedListIsRefused()
+    Public Sub ACardIsReportedLostRestoredAndClosedOnTheTerminalsAndACardNotInTheImportedListOrAnIdInUseIsRefused()
         Const Refused As String = "卡号不能识别。请先通过""系统参数-读入卡资料""导入该卡号"
         Using T41 = Door(41, Para.TypeOfDoor.UserWay), S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
             Dim Did = House101(S)
@@ -222,6 +222,11 @@ Public Class PropertyScreenTests
                                                                          Run(F, "btnOK_Click")
                                                                      End Sub))
             Module1.DBStore.AddOwner(New Owner With {.UserID = 7, .UserName = "李四", .Department = Did, .DoorList = New List(Of Integer) From {4101}})
+            Assert.Equal({"编号已存在"}, ClickWith(S, "btnAddUser_Click", Sub(F)
+                                                                      Find(Of TextBox)(F, "txtUserID").Text = "7"
+                                                                      Find(Of TextBox)(F, "txtUserName").Text = "周八"
+                                                                      Run(F, "btnOK_Click")
+                                                                  End Sub))
             Tree(S, "阳光小区", "101")
             Dim Edit = Function(Button As String) As List(Of String)
                            SelectRow(S, "dgvOwner")
