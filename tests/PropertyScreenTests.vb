@@ -25,7 +25,8 @@ Public Class PropertyScreenTests
     ''' <summary>
     ''' Screens.Click; each form the handler opens is handed once to Operate, which works in it
     ''' (clicks through Run, its message boxes answered by Click) and is closed if Operate leaves it
-    ''' open. The forms are disposed afterwards (the program leaves its dialogs to the finalizer).
+    ''' open. They are disposed afterwards (the program leaves its dialogs to the finalizer); the
+    ''' progress windows close themselves and are left as the program leaves them.
     ''' </summary>
     Private Shared Function ClickWith(ByVal Screen As Control, ByVal Handler As String, ByVal Operate As Action(Of Form), Optional ByVal Answer As DialogResult = DialogResult.No) As List(Of String)
         Dim Done As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
@@ -33,8 +34,7 @@ Public Class PropertyScreenTests
         Dim Failed As Exception = Nothing
         Using Timer As New Timer With {.Interval = 50}
             AddHandler Timer.Tick, Sub()
-                                       For Each F In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso Not TypeOf x Is InputBox AndAlso x.GetType.Name <> "MessageBoxForm" AndAlso Done.Add(x)).ToList
-                                           If TypeOf F Is frm_AsyncExecuteCommand Then Continue For
+                                       For Each F In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso Not TypeOf x Is InputBox AndAlso Not TypeOf x Is frm_AsyncExecuteCommand AndAlso x.GetType.Name <> "MessageBoxForm" AndAlso Done.Add(x)).ToList
                                            F.BeginInvoke(New MethodInvoker(Sub()
                                                                                Try
                                                                                    Operate(F)
@@ -424,5 +424,30 @@ Public Class PropertyScreenTests
             End Using
             NewDatabase()
         Next
+    End Sub
+
+    <Fact>
+    Public Sub AFinishedRowOfTheUploadProgressWindowStaysFinishedPastTheTimeout()
+        Using T = LineClient.Connect(43, False)
+            For i = 1 To 5
+                Dim Request As New SemacV14.Request.RegisterModifyUserDataRequest(43) With {.UserID = 7, .CardNo = "7"}
+                Dim Batch As New List(Of SemacV14.Service.ExecuteArgz) From {New SemacV14.Service.ExecuteArgz(Terminal.GetChannelID(43), Request)}
+                Using Progress = CType(Executor.CreateForm(Batch, Sub()
+                                                                  End Sub), frm_AsyncExecuteCommand)
+                    Progress.TimeOutMiniSecond = 200
+                    Progress.Show()
+                    Dim Note = Find(Of Label)(Progress, "lbl_Note")
+                    Assert.True(Until(Function()
+                                          Application.DoEvents()
+                                          Return Note.Text.StartsWith("执行成功")
+                                      End Function))
+                    For Wait = 1 To 10
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(50)
+                    Next
+                    Assert.StartsWith("执行成功", Note.Text)
+                End Using
+            Next
+        End Using
     End Sub
 End Class
