@@ -446,6 +446,7 @@ Public Class PropertyScreenTests
                         Threading.Thread.Sleep(50)
                     Next
                     Assert.StartsWith("执行成功", Note.Text)
+                    Progress.Close()
                 End Using
             Next
         End Using
