@@ -97,6 +97,9 @@ Public Class Para
         Text = 0
         CapturedImage = 1
     End Enum
+    Public Enum eCAPTURED_IMAGE_MONITOR_TYPE
+        realtime = CapturedImageMonitorType.Text
+    End Enum
     Public Enum SysParaType
         SysSettings = 0 '系统参数
         TrialInfo = 1 '起始试用

@@ -141,7 +141,7 @@ Public Class frm_Monitor_Map
         AddHandler SemacV14.Service.CurrentService.OnDisconnected, AddressOf HandleOnTerminalDisconnected
     End Sub
 
-    Sub LoadData() Implements IForm.LoadData
+    Sub LoadData()
         Application.DoEvents()
 
         Tree_MapName.Nodes.Clear()
@@ -191,7 +191,7 @@ Public Class frm_Monitor_Map
         If Tree_MapName.Nodes.Count > 0 Then Tree_MapName.SelectedNode = Tree_MapName.Nodes(0)
     End Sub
 
-    Sub ApplyConfig() Implements IForm.ApplyConfig
+    Sub ApplyConfig()
         Try
             Dim str As String = String.Empty
             Dim temp As List(Of String)
@@ -521,7 +521,7 @@ Public Class frm_Monitor_Map
     Sub handleApplyDoorStatus(ByVal TerminalID As Integer)
         Try
             If Me.IsHandleCreated Then
-                BeginInvoke(New EventHandler(AddressOf ApplyDoorStatus), TerminalID)
+                BeginInvoke(New EventHandler(AddressOf ApplyDoorStatus), New Object() {TerminalID, Nothing})
             End If
         Catch ex As Exception
             Pool.Func.WriteLog("Monitor_Map.HandleApplyDoorStatus", ex.Message)
