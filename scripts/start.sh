@@ -11,6 +11,9 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; then
   dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll --port 1433 --data "$data" --create "$db" > "$data/sqlserver.log" 2>&1 &
   for _ in $(seq 1 100); do grep -q listening "$data/sqlserver.log" && break; sleep 0.2; done
 fi
+# --- Printing: CUPS with its PDF printer as the default (scripts/printer.sh).
+bash scripts/printer.sh
+# ---
 # The desktop devices' stand-ins (README: Cards on the desktop readers): the card reader's and the ID-card reader's
 # folders, and the serial card writer on /dev/ttyUSB-solledex (unless it runs already), its card in $SERIALCARD_FILE.
 export CARDREADER_DIR=${CARDREADER_DIR:-$HOME/.solledex/cards} IDCARD_DIR=${IDCARD_DIR:-$HOME/.solledex/idcard}
@@ -24,4 +27,8 @@ if [ ! -e /dev/ttyUSB-solledex ]; then
 fi
 export LD_PRELOAD=$PWD/stubs/SerialCardWriter/bin/modemlines.so
 export LANG=zh_CN.UTF-8 MONO_IOMAP=all
-if [ -n "${DISPLAY:-}" ]; then exec mono src/bin/Debug/Solledex.exe; else exec xvfb-run -a mono src/bin/Debug/Solledex.exe; fi
+# The program's folder is its working directory, as when started on Windows (frm_InputExcel's help folder);
+# stubs/Explorer stands in for the Windows file browser.
+export PATH=$PWD/stubs/Explorer:$PATH
+cd src/bin/Debug
+if [ -n "${DISPLAY:-}" ]; then exec mono Solledex.exe; else exec xvfb-run -a mono Solledex.exe; fi
