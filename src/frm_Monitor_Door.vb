@@ -3,7 +3,7 @@ Imports SemacV14.Entity
 Imports SemacV14.Service
 Imports System.IO
 Imports Pool.Mifare
-Imports Pool.IForm
+Imports IForm = Pool.IForm
 
 
 Public Class frm_Monitor_Door

@@ -107,6 +107,62 @@ Public Class MonitorTests
     End Sub
 
     <Fact>
+    Public Sub TheGateMonitorShowsASwipeAtItsDoorWithTheSnapshotIgnoresOtherDoorsAndOpensItsDoorsAndBarriers()
+        AddDoor(8101, 81, 1) : AddDoor(8102, 81, 2) : AddDoor(8103, 81, 3, 1) : AddDoor(8104, 81, 4, 1) : AddDoor(8201, 82, 1)
+        Dim House As String = Module1.DBStore.AddOwnerDepartment(New DBData.CommonDepartment With {.Department = "阳光小区", .DType = Para.DepartmentLevel.Department})
+        DBCommon.ExecuteNonQuery("insert into Persons(UserID,UserName,CardNo,CheckExpire,CardState,Department,DepType) values(5,N'张三','12345678',0,1,'" & House & "',1)")
+        Dim Screen = Open(New frm_Monitor_Door With {.Tag = 401})
+        Using T = LineClient.Connect(81), Other = LineClient.Connect(82, False)
+            Dim Register As New SemacV14.Request.RegisterModifyUserDataRequest(81) With {.UserID = 5, .CardNo = "12345678", .EnabledStatus = True, .Group01 = 251}
+            Assert.True(New ExecuteOneCommand(New SemacV14.Service.ExecuteArgz(Terminal.GetChannelID(81), Register)).SendAndReceive.IsCompleted)
+            ClickWith(Of frm_Monitor_Door_Setting)(Screen, "btnSetting_Click",
+                Sub(D)
+                    For Each Combo In {"cmbInDoor", "cmbInCar"}
+                        Find(Of ComboBox)(D, Combo).SelectedIndex = 1
+                    Next
+                    For Each Combo In {"cmbOutDoor", "cmbOutCar"}
+                        Find(Of ComboBox)(D, Combo).SelectedIndex = 2
+                    Next
+                    Find(Of Button)(D, "btnOK").PerformClick()
+                End Sub)
+            Dim Box = Function(Name As String) Find(Of TextBox)(Screen, Name).Text
+            Other.Send("SWIPE 1 999")
+            Assert.True(Pump(Function() Count("DoorCaptured where TerminalID=82") = 1))
+            Application.DoEvents()
+            Assert.Equal("", Box("txtCardNoU"))
+            T.Send("SWIPE 1 12345678 IN")
+            Assert.True(Pump(Function() Box("txtCardNoU") = "12345678"))
+            Assert.Equal({"张三", "5", "阳光小区", "进", "刷卡开门", "门8101"}, {"txtUserNameU", "txtUserIDU", "txtAddressU", "txtInOutU", "txtEventU", "txtDoorU"}.Select(Box))
+            Assert.NotNull(Find(Of PictureBox)(Screen, "picUserCap").Image)
+            T.Send("SWIPE 3 12345678")
+            Assert.True(Pump(Function() Box("txtDoorC") = "门8103"))
+            Assert.Equal({"张三", "12345678"}, {Box("txtUserNameC"), Box("txtCardNoC")})
+            Assert.NotNull(Find(Of PictureBox)(Screen, "picInCar").Image)
+            For Each Gate In {({"btnInDoor_Click", "1"}), ({"btnOutDoor_Click", "2"}), ({"btnInCar_Click", "3"}), ({"btnOutCar_Click", "4"})}
+                Click(Screen, Gate(0))
+                T.WaitFor("CMD PulseOpenDoor OK Door " & Gate(1) & " opened")
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AGateTemporaryCardOutsideTheImportedListIsNeitherIssuedAtTheEntryNorChargedAtTheExit()
+        Dim Cards As String = IO.Path.Combine(IO.Path.GetTempPath, "gate-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(Cards)
+        Environment.SetEnvironmentVariable("CARDREADER_DIR", Cards)
+        Dim Screen = Open(New frm_Monitor_Door With {.Tag = 401})
+        Dim Refused As String = "卡号不能识别。请先通过""系统参数-读入卡资料""导入该卡号"
+        Assert.Equal({"读卡器上没有卡，请放卡"}, Click(Screen, "btnInCarTemp_Click"))
+        IO.File.WriteAllText(IO.Path.Combine(Cards, "4242.card"), "serial 4242")
+        Assert.Equal({Refused}, Click(Screen, "btnInCarTemp_Click"))
+        Assert.Equal({"此卡没有入场记录"}, Click(Screen, "btnOutCarTemp_Click"))
+        Dim Msg As String = ""
+        Assert.True(MifareCenter.SetTempCarIn(Msg))
+        Assert.Equal({Refused}, Click(Screen, "btnOutCarTemp_Click"))
+        Assert.Empty(Application.OpenForms.OfType(Of frm_Fee_TempCar))
+    End Sub
+
+    <Fact>
     Public Sub AMapIsAddedWithItsPictureAndDoorIconsModifiedAndDeleted()
         AddDoor(7201, 72, 1) : AddDoor(7202, 72, 2)
         Dim Picture As String = IO.Path.Combine(IO.Path.GetTempPath, "map-" & Guid.NewGuid.ToString("N") & ".png")
