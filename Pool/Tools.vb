@@ -40,9 +40,9 @@ Namespace Pool
             End Using
         End Function
 
-        ''' <summary>Text stored as UTF-8 bytes, without trailing Chr(0).</summary>
+        ''' <summary>Text stored as UTF-8 bytes (e.g. XMLFunc.ToByteArray, which starts with a BOM), without the BOM and trailing Chr(0).</summary>
         Public Function GetStringFromBytes(ByVal Bytes As Byte()) As String
-            Return Text.Encoding.UTF8.GetString(Bytes).TrimEnd(Chr(0))
+            Return Text.Encoding.UTF8.GetString(Bytes).TrimStart(ChrW(&HFEFF)).TrimEnd(Chr(0))
         End Function
 
         Private MaxImageKB As Integer = -1
