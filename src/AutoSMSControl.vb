@@ -46,6 +46,9 @@ Public Class AutoSMSControl
         ' The control stays hidden; it only hosts the timers and marshals dialogs onto the UI
         ' thread.
         Visible = False
+        ' A hidden control gets no handle from its parent, and under Mono InvokeRequired is then False
+        ' on the timer threads; this handle keeps SendInvoke's BeginInvoke on the UI thread.
+        CreateHandle()
     End Sub
 
     ''' <summary>

@@ -79,7 +79,7 @@ Partial Class MSSQLDB
             Select Case En.Flag
                 ' These flags keep a single row each: the row is updated if present, otherwise
                 ' inserted. Every other flag always inserts, so such a flag can have several rows.
-                Case Para.SysParaType.SysSettings, Para.SysParaType.TerminalMacAddress, Para.SysParaType.doorState, Para.SysParaType.DBEType
+                Case Para.SysParaType.SysSettings, Para.SysParaType.TerminalMacAddress, Para.SysParaType.doorState, Para.SysParaType.DBEType, Para.SysParaType.TrialInfo, Para.SysParaType.EmailNotify, Para.SysParaType.SMSNotify
                     cmd.CommandText = " if (select count(*) from sysPara where Flag=@Flag) > 0 begin update sysPara set Data=@Data where Flag=@Flag end else  begin insert into sysPara(Flag,Data) values(@Flag,@Data) end"
                     cmd.ExecuteNonQuery()
                 Case Else

@@ -162,9 +162,9 @@ Public Class frmSendSMS
 				Me.btnCancel_Click(Nothing, Nothing)
 			End If
 		Catch ex As Exception
-			' The message string is passed as the only argument, so it reaches OnError as sender;
+			' The message string is passed as the first argument, so it reaches OnError as sender;
 			' OnError relies on this.
-			Me.BeginInvoke(New EventHandler(AddressOf OnError), ex.Message)
+			Me.BeginInvoke(New EventHandler(AddressOf OnError), New Object() {ex.Message, Nothing})
 			If IsBackground Then
 				Me.BeginInvoke(New EventHandler(AddressOf OnFinish))
 				Me.btnCancel_Click(Nothing, Nothing)

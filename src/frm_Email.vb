@@ -526,7 +526,7 @@ Public Class frm_Email
             ' invalid address stops the loop: addresses before it stay added and the text box is
             ' not cleared.
             Dim PhoneList = txtPhoneNumberManaul.Lines
-            For Each data In PhoneList
+            For Each data As String In PhoneList
                 data = data.Trim
                 If Not String.IsNullOrEmpty(data) Then
                     If IsEmailAddress(data) = False Then

@@ -27,7 +27,7 @@ Namespace DBData
         Public PreOweFeeSendMinute As Integer = 0
         Public PreOweFeeEveryCount As Integer = 0
         Public PreOweFeeEveryUnit As Integer = 0
-        Public PreOweFeeDays As Integer = 0
+        Public PreOweFeeDays As Integer = 1                 '提前天数(1-30)
         Public BatchMessage As String = String.Empty        '群发内容
     End Class
 End Namespace
