@@ -11,5 +11,15 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; then
   dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll --port 1433 --data "$data" --create "$db" > "$data/sqlserver.log" 2>&1 &
   for _ in $(seq 1 100); do grep -q listening "$data/sqlserver.log" && break; sleep 0.2; done
 fi
+# Mail and SMS (issue 18): Debian's aiosmtpd on 127.0.0.1:2525 keeps each mail in the Maildir $data/mail; the SMS
+# gateway stand-in on 127.0.0.1:7070 appends each message to $data/sms.log. Each starts unless its port answers.
+[ -f stubs/SmsGateway/bin/Debug/net10.0/SmsGateway.dll ] || dotnet build Solledex.slnx -nologo -v q
+mkdir -p "$data"
+if ! (exec 3<>/dev/tcp/127.0.0.1/2525) 2>/dev/null; then
+  /usr/bin/aiosmtpd -n -l 127.0.0.1:2525 -c aiosmtpd.handlers.Mailbox "$data/mail" > "$data/smtp.log" 2>&1 &
+fi
+if ! (exec 3<>/dev/tcp/127.0.0.1/7070) 2>/dev/null; then
+  dotnet stubs/SmsGateway/bin/Debug/net10.0/SmsGateway.dll --port 7070 --log "$data/sms.log" > "$data/smsgateway.log" 2>&1 &
+fi
 export LANG=zh_CN.UTF-8 MONO_IOMAP=all
 if [ -n "${DISPLAY:-}" ]; then exec mono src/bin/Debug/Solledex.exe; else exec xvfb-run -a mono src/bin/Debug/Solledex.exe; fi

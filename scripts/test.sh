@@ -11,6 +11,25 @@ server=$!
 trap 'kill $server 2>/dev/null || true' EXIT
 for _ in $(seq 1 100); do grep -q listening "$work/sqlserver.log" && break; sleep 0.2; done
 grep -q listening "$work/sqlserver.log" || { cat "$work/sqlserver.log"; exit 1; }
+# Mail and SMS (issue 18): Debian's aiosmtpd as the SMTP server, each mail kept in the Maildir $SMTP_MAILDIR, and the
+# SMS gateway stand-in, which appends each message to $SMSGATEWAY_LOG; both started unless the caller gives their ports.
+if [ -z "${SMTP_PORT:-}" ]; then
+  SMTP_PORT=$(python3 -c 'import socket; s = socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
+  SMTP_MAILDIR=$work/mail
+  /usr/bin/aiosmtpd -n -l "127.0.0.1:$SMTP_PORT" -c aiosmtpd.handlers.Mailbox "$SMTP_MAILDIR" > "$work/smtp.log" 2>&1 &
+  hosts="${hosts:-} $!"
+fi
+if [ -z "${SMSGATEWAY_PORT:-}" ]; then
+  SMSGATEWAY_PORT=$(python3 -c 'import socket; s = socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
+  SMSGATEWAY_LOG=$work/sms.log
+  dotnet stubs/SmsGateway/bin/Debug/net10.0/SmsGateway.dll --port "$SMSGATEWAY_PORT" --log "$SMSGATEWAY_LOG" > "$work/smsgateway.log" 2>&1 &
+  hosts="${hosts:-} $!"
+fi
+trap 'kill $server ${hosts:-} 2>/dev/null || true' EXIT
+for p in "$SMTP_PORT" "$SMSGATEWAY_PORT"; do
+  for _ in $(seq 1 100); do (exec 3<>"/dev/tcp/127.0.0.1/$p") 2>/dev/null && break; sleep 0.2; done
+done
+export SMTP_PORT SMTP_MAILDIR SMSGATEWAY_PORT SMSGATEWAY_LOG
 runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48" -name xunit.console.exe)
 status=0
 SQLSERVER_PORT=$port LANG=zh_CN.UTF-8 MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Debug/Solledex.Tests.dll \
