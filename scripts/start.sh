@@ -11,6 +11,21 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; then
   dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll --port 1433 --data "$data" --create "$db" > "$data/sqlserver.log" 2>&1 &
   for _ in $(seq 1 100); do grep -q listening "$data/sqlserver.log" && break; sleep 0.2; done
 fi
+# --- Printing: CUPS with its PDF printer as the default (scripts/printer.sh).
+bash scripts/printer.sh
+# ---
+# The desktop devices' stand-ins (README: Cards on the desktop readers): the card reader's and the ID-card reader's
+# folders, and the serial card writer on /dev/ttyUSB-solledex (unless it runs already), its card in $SERIALCARD_FILE.
+export CARDREADER_DIR=${CARDREADER_DIR:-$HOME/.solledex/cards} IDCARD_DIR=${IDCARD_DIR:-$HOME/.solledex/idcard}
+export SERIALCARD_FILE=${SERIALCARD_FILE:-$HOME/.solledex/serialcard.txt}
+mkdir -p "$HOME/.solledex" "$CARDREADER_DIR" "$IDCARD_DIR" stubs/SerialCardWriter/bin
+[ -f stubs/SerialCardWriter/bin/modemlines.so ] || gcc -shared -fPIC -O2 -o stubs/SerialCardWriter/bin/modemlines.so stubs/SerialCardWriter/modemlines.c -ldl
+if [ ! -e /dev/ttyUSB-solledex ]; then
+  rm -f /dev/ttyUSB-solledex
+  socat pty,link=/dev/ttyUSB-solledex,raw,echo=0 EXEC:"dotnet stubs/SerialCardWriter/bin/Debug/net10.0/SerialCardWriter.dll $SERIALCARD_FILE" 2> "$HOME/.solledex/serialcard.log" &
+  for _ in $(seq 1 50); do [ -e /dev/ttyUSB-solledex ] && break; sleep 0.1; done
+fi
+export LD_PRELOAD=$PWD/stubs/SerialCardWriter/bin/modemlines.so
 # Mail and SMS (issue 18): Debian's aiosmtpd on 127.0.0.1:2525 keeps each mail in the Maildir $data/mail; the SMS
 # gateway stand-in on 127.0.0.1:7070 appends each message to $data/sms.log. Each starts unless its port answers.
 [ -f stubs/SmsGateway/bin/Debug/net10.0/SmsGateway.dll ] || dotnet build Solledex.slnx -nologo -v q
@@ -22,4 +37,8 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/7070) 2>/dev/null; then
   dotnet stubs/SmsGateway/bin/Debug/net10.0/SmsGateway.dll --port 7070 --log "$data/sms.log" > "$data/smsgateway.log" 2>&1 &
 fi
 export LANG=zh_CN.UTF-8 MONO_IOMAP=all
-if [ -n "${DISPLAY:-}" ]; then exec mono src/bin/Debug/Solledex.exe; else exec xvfb-run -a mono src/bin/Debug/Solledex.exe; fi
+# The program's folder is its working directory, as when started on Windows (frm_InputExcel's help folder);
+# stubs/Explorer stands in for the Windows file browser.
+export PATH=$PWD/stubs/Explorer:$PATH
+cd src/bin/Debug
+if [ -n "${DISPLAY:-}" ]; then exec mono Solledex.exe; else exec xvfb-run -a mono Solledex.exe; fi
