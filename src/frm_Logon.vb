@@ -1,5 +1,5 @@
 ''' <summary>
-''' 操作员登录（MainForm 启动时显示，不是 OK 则程序结束）。密码按保存时的方式加密后核对；
+''' 操作员登录（MainForm 启动时显示，不是 OK 则程序结束；试用期内先显示注册提示）。密码按保存时的方式加密后核对；
 ''' 登录后 Para.LogonUser 带上角色的数据范围，admin 和 system 为管理员。
 ''' </summary>
 Public Class frm_Logon
@@ -9,6 +9,11 @@ Public Class frm_Logon
 
         Text = Pool.PubDefine.ApplicationTitle & " - 登录"
         Icon = Pool.PubDefine.ApplicationIcon
+    End Sub
+
+    Private Sub frm_Logon_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' 试用期内先提示注册
+        If Law.IsInTrial Then frm_LogonReg.ShowDialog()
     End Sub
 
     Private Sub btn_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_OK.Click

@@ -58,9 +58,24 @@ Public Class StartTests
         Assert.Equal(1, Count("Roles where RoleID=1"))
     End Sub
 
+    ''' <summary>Each registration prompt that opens is added to Prompts and closed (暂不注册), until the timer is disposed.</summary>
+    Private Shared Function ClosingPrompts(ByVal Prompts As List(Of String)) As Timer
+        Dim Watch As New Timer With {.Interval = 50}
+        AddHandler Watch.Tick, Sub()
+                                   For Each F In Application.OpenForms.OfType(Of frm_LogonReg).Where(Function(X) X.Visible).ToList
+                                       Prompts.Add(F.Text)
+                                       Find(Of Button)(F, "btnCancel").PerformClick()
+                                   Next
+                               End Sub
+        Watch.Start()
+        Return Watch
+    End Function
+
     Private Shared Function LogOn(ByVal UserName As String, ByVal Password As String) As List(Of String)
-        Using Screen As New frm_Logon
+        Dim Prompts As New List(Of String)
+        Using Watch = ClosingPrompts(Prompts), Screen As New frm_Logon
             Screen.Show()
+            Assert.Equal({PubDefine.ApplicationTitle & " - 请注册"}, Prompts)
             Find(Of TextBox)(Screen, "txt_UserName").Text = UserName
             Find(Of TextBox)(Screen, "txt_Password").Text = Password
             Dim Shown = Click(Screen, "btn_OK_Click")
