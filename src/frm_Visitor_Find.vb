@@ -14,6 +14,11 @@ Public Class frm_Visitor_Find
         ' On opening, the search runs with the defaults: today's visitors who have not left.
         btnFind_Click(sender, e)
     End Sub
+    ' The menu and frm_Visitor_Add show one instance again and again; Mono keeps the last
+    ' DialogResult across shows, so closing the window would give OK again with no visitor chosen.
+    Private Sub frm_Visitor_Find_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Visible Then DialogResult = Windows.Forms.DialogResult.None
+    End Sub
     Private Sub ini()
         Try
             dtpFrom.Value = New Date(Now.Year, Now.Month, Now.Day, 0, 0, 0)
@@ -231,10 +236,10 @@ Public Class frm_Visitor_Find
             End If
 
             Dim Findstr As String = String.Empty
-            ' Unlike the search button, this filter has no date range and no "OutDate IS NULL"
-            ' condition. LIKE without a wildcard matches the whole card number, and single quotes
-            ' are doubled.
-            Findstr &= " AND Visitor.CardNo Like N'" & CardNo.Replace("'", "''") & "'"
+            ' Unlike the search button, this filter has no date range; like it, it lists only
+            ' visitors who have not left. LIKE without a wildcard matches the whole card number,
+            ' and single quotes are doubled.
+            Findstr &= " AND Visitor.OutDate IS NULL AND Visitor.CardNo Like N'" & CardNo.Replace("'", "''") & "'"
             LoadData(Findstr)
             ' Exactly one match goes straight through the OK path. Zero or several matches leave
             ' the list for the user to pick from.

@@ -1,0 +1,236 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Pool
+Imports Solledex
+Imports Solledex.DBData
+
+''' <summary>What the visitor and asset tests share: answering the dialogs a screen opens.</summary>
+Public Module Dialogs
+    ''' <summary>
+    ''' Clicks Handler on Screen as Screens.Click does, while Answer is given each other form the
+    ''' handler shows (once each) and says whether it dealt with it.
+    ''' </summary>
+    Public Function Answering(ByVal Answer As Func(Of Form, Boolean), ByVal Screen As Control, ByVal Handler As String, Optional ByVal Reply As DialogResult = DialogResult.No) As List(Of String)
+        Dim Done As New HashSet(Of Form)
+        Using Timer As New Timer With {.Interval = 100}
+            AddHandler Timer.Tick, Sub()
+                                       For Each F In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal AndAlso Not Done.Contains(x)).ToList
+                                           If Answer(F) Then Done.Add(F)
+                                       Next
+                                   End Sub
+            Timer.Start()
+            Return Click(Screen, Handler, Reply)
+        End Using
+    End Function
+
+    ''' <summary>Types Name into an open or save file dialog (Mono's) and confirms it.</summary>
+    Public Function PickFile(ByVal F As Form, ByVal Name As String) As Boolean
+        If F.GetType.Name <> "DialogForm" Then Return False
+        Dim Dlg = F.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(F)
+        Dim Part = Function(N As String) GetType(FileDialog).GetField(N, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dlg)
+        CType(Part("fileNameComboBox"), ComboBox).Text = Name
+        CType(Part("openSaveButton"), Button).PerformClick()
+        Return True
+    End Function
+
+    Public Sub Press(ByVal F As Control, ByVal Button As String)
+        Find(Of Button)(F, Button).PerformClick()
+    End Sub
+End Module
+
+''' <summary>
+''' 访客登记, 离开 and 访客记录查询 as MainForm opens them (Tags 501, 502, 503), with the card reader,
+''' ID-card reader and camera stand-ins, on a fresh database holding one house owner to visit.
+''' </summary>
+Public Class VisitorTests
+    Implements IDisposable
+
+    Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "visitors-" & Guid.NewGuid.ToString("N"))
+
+    Public Sub New()
+        Dim Started = Ports.Value
+        NewDatabase()
+        IO.Directory.CreateDirectory(Folder)
+        Environment.SetEnvironmentVariable("CARDREADER_DIR", Folder)
+        Environment.SetEnvironmentVariable("IDCARD_DIR", Folder)
+        Dim Did = Module1.DBStore.AddOwnerDepartment(New CommonDepartment With {.Department = "阳光小区\1栋101", .DType = Para.DepartmentLevel.Level2})
+        Module1.DBStore.AddOwner(New Owner With {.UserID = 7, .UserName = "王五", .PersonalPhone = "13900000001", .Department = Did})
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        IO.Directory.Delete(Folder, True)
+    End Sub
+
+    Private Sub PutIDCard(ByVal Name As String, ByVal IDNo As String)
+        IO.File.WriteAllLines(IO.Path.Combine(Folder, "idcard.txt"), {"Name=" & Name, "Sex=女", "Nation=汉", "IDNo=" & IDNo, "Address=北京市东城区1号"})
+        Using Photo As New Drawing.Bitmap(102, 126)
+            Photo.Save(IO.Path.Combine(Folder, "photo.bmp"))
+        End Using
+    End Sub
+
+    ''' <summary>frmFindOwner, searched by name for 王 and the first owner taken.</summary>
+    Private Shared Function PickOwner(ByVal F As Form) As Boolean
+        If Not TypeOf F Is frmFindOwner Then Return False
+        Find(Of ComboBox)(F, "cmbBox").SelectedValue = "UserName"
+        Find(Of TextBox)(F, "txtValue").Text = "王"
+        Press(F, "btnFind")
+        Press(F, "btnOK")
+        Return True
+    End Function
+
+    Private Shared Function Grab(ByVal F As Form) As Boolean
+        If Not TypeOf F Is GrabCameraImage Then Return False
+        Press(F, "btnGrab")
+        Return True
+    End Function
+
+    ''' <summary>A visitor as 访客登记 signs one in: typed, host 王五, no companions.</summary>
+    Private Function SignIn(ByVal Name As String, ByVal CardNo As String, ParamArray Companions As String()) As frm_Visitor_Add
+        Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
+        Find(Of TextBox)(Add, "txtUserName_V").Text = Name
+        Find(Of TextBox)(Add, "txtCardNo_V").Text = CardNo
+        Answering(AddressOf PickOwner, Add, "btnFindOwner_Click")
+        For Each Companion In Companions
+            Find(Of TextBox)(Add, "txtUserName_B").Text = Companion
+            Click(Add, "btnAddBelonging_Click")
+        Next
+        Click(Add, "btnOK_Click", DialogResult.Yes)
+        Return Add
+    End Function
+
+    <Fact>
+    Public Sub AVisitorIsSignedInWithIDCardCompanionsPhotosAndHost()
+        Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
+        PutIDCard("李丽", "110101199202021234")
+        Assert.Empty(Click(Add, "btnReadIDCardV_Click"))
+        Answering(AddressOf Grab, Add, "btn_FromCameraV_Click")
+        Find(Of TextBox)(Add, "txtReason_V").Text = "探亲"
+        Find(Of TextBox)(Add, "txtUserName_B").Text = "小明"
+        Dim PhotoFile = IO.Path.Combine(Folder, "small.png")
+        Using Photo As New Drawing.Bitmap(40, 50)
+            Photo.Save(PhotoFile, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Answering(Function(F) PickFile(F, PhotoFile), Add, "btnFromFileB_Click")
+        Click(Add, "btnAddBelonging_Click")
+        Assert.Empty(Click(Add, "btnReadIDCardB_Click"))
+        Click(Add, "btnAddBelonging_Click")
+        Dim Grid = Find(Of DataGridView)(Add, "dgvBelonging")
+        Grid.Rows(1).Selected = True
+        Click(Add, "btnDeleteBelonging_Click")
+        Answering(AddressOf PickOwner, Add, "btnFindOwner_Click")
+        Assert.Equal("阳光小区\1栋101", Find(Of TextBox)(Add, "txtOwnerdep_O").Text)
+        Assert.Equal({"添加成功" & vbCrLf & vbCrLf & "是否继续添加?"}, Click(Add, "btnOK_Click", DialogResult.Yes))
+        Assert.Equal("", Find(Of TextBox)(Add, "txtUserName_V").Text)
+        Dim V = DBCommon.GetDatatable("select ID,UserName,Sex,CredentialNo,CredentialType,Reason,OwnerID from Visitor").Rows.Cast(Of DataRow).Single
+        Assert.Equal({"李丽", "女", "110101199202021234", "1", "探亲", "1"}, V.ItemArray.Skip(1).Select(Function(x) CStr(x)))
+        Assert.Equal(New Drawing.Size(640, 480), Module1.DBStore.GetVisitorPhoto(CULng(V("ID"))).Size)
+        Dim Minor = Module1.DBStore.LoadVisitorMinorByVisitorID(CULng(V("ID"))).Rows.Cast(Of DataRow).Single
+        Assert.Equal("小明", Minor("UserName"))
+        Assert.Equal(New Drawing.Size(40, 50), Module1.DBStore.GetVisitorMinorPhoto(CStr(Minor("UniqueID"))).Size)
+    End Sub
+
+    <Fact>
+    Public Sub AVisitorOrCompanionNeedsANameOrCredentialAndAVisitorAHost()
+        Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
+        Assert.Equal({"请至少输入主访客人的证件号码或姓名"}, Click(Add, "btnOK_Click"))
+        Assert.Equal({"请至少输入随行人员的证件号码或姓名"}, Click(Add, "btnAddBelonging_Click"))
+        Find(Of TextBox)(Add, "txtCredentialNo_V").Text = "110101199202021234"
+        Assert.Equal({"请选择被访人员"}, Click(Add, "btnOK_Click"))
+        Assert.Equal(0, Count("Visitor"))
+    End Sub
+
+    <Fact>
+    Public Sub AVisitorCardGetsAFreeVisitorIDOnTheOnlineTerminalsAndACardNotImportedIsRefused()
+        Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
+        Assert.Equal({"请先输入卡号"}, Click(Add, "btnAccessVisitor_Click"))
+        Find(Of TextBox)(Add, "txtCardNo_V").Text = "5005"
+        Assert.Equal({"卡号不能识别。请先通过""系统参数-读入卡资料""导入该卡号"}, Click(Add, "btnAccessVisitor_Click"))
+        Assert.Equal(0, Count("VisitorCardNoStatus"))
+        ' Past the licence check (a card of the imported list) the card goes on as btnAccessVisitor hands it on.
+        Dim Dep As String = Module1.DBStore.AddTerminalDepartment(New CommonDepartment With {.Department = "大门", .DType = Para.DepartmentLevel.Department})
+        DBCommon.ExecuteNonQuery("insert into Terminal(TerminalID,TerminalName,Department) values(51,N'T51',N'" & Dep & "') insert into Door(DoorID,DoorName,TerminalID,DoorIndex,DoorType) values(5101,N'门',51,1,0)")
+        Dim Visitor As New Owner With {.UserID = Module1.DBStore.GetVisitorOneAvailableUserID("5005"), .CardNo = "5005", .Department = "访客临时卡"}
+        Assert.Equal(95001UI, Visitor.UserID)
+        Assert.Equal(95001UI, Module1.DBStore.GetVisitorOneAvailableUserID("5005"))
+        Using T51 = LineClient.Connect(51), Access As New frmSetAccession(Visitor)
+            Access.Show()
+            Application.DoEvents()
+            Find(Of TreeView)(Access, "TreeView1").Nodes.Find("5101", True)(0).Checked = True
+            Click(Access, "btnUserWay_Click")
+            Assert.StartsWith("CMD RegisterModifyUserData OK User 95001", T51.WaitFor("CMD RegisterModifyUserData"))
+        End Using
+        Assert.Equal(1, Count("PersonDoorAccession where UserID=95001 and DoorID=5101"))
+        ' Past the last ID the first free one is taken.
+        DBCommon.ExecuteNonQuery("insert into VisitorCardNoStatus(UserID,CardNo) values(100000,'6006')")
+        Assert.Equal(95002UI, Module1.DBStore.GetVisitorOneAvailableUserID("7007"))
+    End Sub
+
+    <Fact>
+    Public Sub AVisitorFoundByCardSignsOutFreesTheCardAndCannotSignOutAgain()
+        SignIn("赵六", "3003", "小红")
+        Module1.DBStore.GetVisitorOneAvailableUserID("3003")
+        IO.File.WriteAllText(IO.Path.Combine(Folder, "a.card"), "serial 3003")
+        Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
+        Dim Shown As New List(Of String)
+        Dim SignOut = Function(F As Form) As Boolean
+                          If TypeOf F Is frm_Visitor_Find Then
+                              Press(F, "btnReadCard")
+                              If F.Visible Then Shown.Add("-") : F.Close()
+                          ElseIf TypeOf F Is frm_Visitor_Add Then
+                              Shown.Add(Find(Of TextBox)(F, "txtUserName_V").Text & " " & CStr(Find(Of DataGridView)(F, "dgvBelonging").Rows(0).Cells("UserName").Value))
+                              Press(F, "btnOK")
+                          Else
+                              Return False
+                          End If
+                          Return True
+                      End Function
+        Assert.Equal({"操作成功"}, Answering(SignOut, Add, "btnLeave_Click"))
+        Assert.Equal({"赵六 小红"}, Shown)
+        Assert.Equal(1, Count("Visitor where OutDate is not null"))
+        Assert.Equal(0, Count("VisitorCardNoStatus"))
+        Dim Left As Object = DBCommon.ExecuteScalar("select OutDate from Visitor")
+        Assert.Empty(Answering(SignOut, Add, "btnLeave_Click"))
+        Assert.Equal({"赵六 小红", "-"}, Shown)
+        Assert.Equal(Left, DBCommon.ExecuteScalar("select OutDate from Visitor"))
+    End Sub
+
+    <Fact>
+    Public Sub TheVisitorLogSearchesByDateVisitorCompanionAndHostShowsCompanionsPrintsAndExports()
+        SignIn("赵六", "", "小红")
+        SignIn("钱七", "")
+        Dim Log = Host(New frm_Visitor_InOutLog With {.Tag = 503})
+        Dim Grid = Find(Of DataGridView)(Log, "DataGridView1")
+        Dim Names = Function() Grid.Rows.Cast(Of DataGridViewRow).Select(Function(R) CStr(R.Cells("UserName").Value)).ToArray
+        Dim Search = Function(Box As String, Field As String, Text As String) As String()
+                         For Each Chk In {"chkdate", "chkVisitor", "chkVisitorMinor", "chkOwner"}
+                             Find(Of CheckBox)(Log, Chk).Checked = (Chk = Box)
+                         Next
+                         If Field IsNot Nothing Then Find(Of ComboBox)(Log, Box.Replace("chk", "cmb")).SelectedIndex = Find(Of ComboBox)(Log, Box.Replace("chk", "cmb")).FindStringExact(Field)
+                         If Text IsNot Nothing Then Find(Of TextBox)(Log, Box.Replace("chk", "txt")).Text = Text
+                         Click(Log, "btnFind_Click")
+                         Return Names()
+                     End Function
+        Assert.Equal({"钱七", "赵六"}, Search("chkdate", Nothing, Nothing))
+        Find(Of DateTimePicker)(Log, "dtpFrom").Value = Today.AddDays(1)
+        Assert.Empty(Search("chkdate", Nothing, Nothing))
+        Assert.Equal({"赵六"}, Search("chkVisitor", "姓名", "赵"))
+        Assert.Equal({"赵六"}, Search("chkVisitorMinor", "姓名", "小"))
+        Assert.Equal({"钱七", "赵六"}, Search("chkOwner", "手机号码", "139"))
+        Assert.Empty(Search("chkOwner", "用户编号", "1a"))
+        Assert.Equal({"钱七", "赵六"}, Search("chkOwner", "用户编号", "1"))
+        Grid.Rows(1).Selected = True
+        Click(Log, "btnViewDetail_Click")
+        Assert.Equal("小红", Find(Of DataGridView)(Log, "dgvDetail").Rows.Cast(Of DataGridViewRow).Single.Cells("UserName").Value)
+        Dim Book = IO.Path.Combine(Folder, "log.xls")
+        Assert.Equal({"导出成功"}, Answering(Function(F) PickFile(F, Book), Log, "btnExport_Click"))
+        Assert.True(New IO.FileInfo(Book).Length > 0)
+        Dim Preview As String = Nothing
+        Answering(Function(F)
+                      If Not TypeOf F Is PrintPreviewDialog Then Return False
+                      Preview = F.Text
+                      F.Close()
+                      Return True
+                  End Function, Log, "btnPrint_Click")
+        Assert.Equal("打印预览 - 访客报表", Preview)
+    End Sub
+End Class
