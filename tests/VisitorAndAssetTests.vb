@@ -7,7 +7,7 @@ Imports Solledex.DBData
 ''' <summary>What the visitor and asset tests share: answering the dialogs a screen opens.</summary>
 Public Module Dialogs
     ''' <summary>
-    ''' Clicks Handler on Screen as Screens.Click does, while Answer is given each other form the
+    ''' Clicks Handler on Screen as Screens.Click does, while Answer is given each other dialog the
     ''' handler shows (once each) and says whether it dealt with it.
     ''' </summary>
     Public Function Answering(ByVal Answer As Func(Of Form, Boolean), ByVal Screen As Control, ByVal Handler As String, Optional ByVal Reply As DialogResult = DialogResult.No) As List(Of String)
@@ -19,8 +19,13 @@ Public Module Dialogs
                                        Next
                                    End Sub
             Timer.Start()
-            Return Click(Screen, Handler, Reply)
+            Answering = Click(Screen, Handler, Reply)
         End Using
+        ' The handler dropped them; disposed here, not by Mono's finalizer at unload (which lays out
+        ' a closed dialog owning a message box, and fails). MainForm keeps its one frm_Visitor_Find.
+        For Each F In Done.Where(Function(x) Not TypeOf x Is frm_Visitor_Find)
+            F.Dispose()
+        Next
     End Function
 
     ''' <summary>Types Name into an open or save file dialog (Mono's) and confirms it.</summary>
@@ -166,32 +171,36 @@ Public Class VisitorTests
     End Sub
 
     <Fact>
-    Public Sub AVisitorFoundByCardSignsOutFreesTheCardAndCannotSignOutAgain()
+    Public Sub AVisitorFoundByCardOrBySearchSignsOutFreesTheCardAndCannotSignOutAgain()
         SignIn("赵六", "3003", "小红")
+        SignIn("钱七", "")
         Module1.DBStore.GetVisitorOneAvailableUserID("3003")
         IO.File.WriteAllText(IO.Path.Combine(Folder, "a.card"), "serial 3003")
         Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
-        Dim Shown As New List(Of String)
+        Dim Shown As New List(Of String), ByCard As Boolean = True
         Dim SignOut = Function(F As Form) As Boolean
                           If TypeOf F Is frm_Visitor_Find Then
-                              Press(F, "btnReadCard")
-                              If F.Visible Then Shown.Add("-") : F.Close()
+                              If ByCard Then Press(F, "btnReadCard") Else Shown.Add(Find(Of DataGridView)(F, "DataGridView1").RowCount & " listed") : Press(F, "btnOK")
+                              If F.Visible Then Shown.Add("none") : F.Close()
                           ElseIf TypeOf F Is frm_Visitor_Add Then
-                              Shown.Add(Find(Of TextBox)(F, "txtUserName_V").Text & " " & CStr(Find(Of DataGridView)(F, "dgvBelonging").Rows(0).Cells("UserName").Value))
+                              Shown.Add(Find(Of TextBox)(F, "txtUserName_V").Text & ":" & String.Join(",", Find(Of DataGridView)(F, "dgvBelonging").Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells("UserName").Value)))
                               Press(F, "btnOK")
                           Else
                               Return False
                           End If
                           Return True
                       End Function
+        Dim OutDates = Function() DBCommon.GetDatatable("select OutDate from Visitor order by ID").Rows.Cast(Of DataRow).Select(Function(R) R(0)).ToArray
         Assert.Equal({"操作成功"}, Answering(SignOut, Add, "btnLeave_Click"))
-        Assert.Equal({"赵六 小红"}, Shown)
-        Assert.Equal(1, Count("Visitor where OutDate is not null"))
         Assert.Equal(0, Count("VisitorCardNoStatus"))
-        Dim Left As Object = DBCommon.ExecuteScalar("select OutDate from Visitor")
+        ByCard = False
+        Assert.Equal({"操作成功"}, Answering(SignOut, Add, "btnLeave_Click"))
+        Dim Left = OutDates()
+        Assert.DoesNotContain(DBNull.Value, Left)
+        ByCard = True
         Assert.Empty(Answering(SignOut, Add, "btnLeave_Click"))
-        Assert.Equal({"赵六 小红", "-"}, Shown)
-        Assert.Equal(Left, DBCommon.ExecuteScalar("select OutDate from Visitor"))
+        Assert.Equal({"赵六:小红", "1 listed", "钱七:", "none"}, Shown)
+        Assert.Equal(Left, OutDates())
     End Sub
 
     <Fact>
@@ -232,5 +241,158 @@ Public Class VisitorTests
                       Return True
                   End Function, Log, "btnPrint_Click")
         Assert.Equal("打印预览 - 访客报表", Preview)
+    End Sub
+End Class
+
+''' <summary>
+''' 物品设施登记 and 维保 (frm_Devices, Tags 801 and 802), 广告位 and 投放 (frm_DevicesWB, Tags 803 and 804), as
+''' MainForm opens them, each test on a fresh database.
+''' </summary>
+Public Class AssetTests
+    Public Sub New()
+        Dim Started = Ports.Value
+        NewDatabase()
+    End Sub
+
+    ''' <summary>Hosts the screen with its Tag and adds a category in its tree, selected.</summary>
+    Private Shared Function Open(Of T As Form)(ByVal Screen As T, ByVal Category As String) As T
+        Host(Screen)
+        Dim Tree = Find(Of Panel)(Screen, "pnlLeft").Controls.OfType(Of DepartmentTreeControl).Single
+        If Tree.Nodes(0).Nodes.Count = 0 Then
+            Tree.SelectedNode = Tree.Nodes(0)
+            Click(Tree, "btnAddDep_Click", Input:=Category)
+        End If
+        Tree.SelectedNode = Tree.Nodes(0).Nodes(0)
+        Return Screen
+    End Function
+
+    Private Shared Function Column(ByVal Screen As Form, ByVal Grid As String, ByVal Name As String) As String()
+        Return Find(Of DataGridView)(Screen, Grid).Rows.Cast(Of DataGridViewRow).Select(Function(R) CStr(R.Cells(Name).Value)).ToArray
+    End Function
+
+    Private Shared Sub Type(ByVal Screen As Form, ByVal Box As String, ByVal Text As String)
+        Find(Of Control)(Screen, Box).Text = Text
+    End Sub
+
+    <Fact>
+    Public Sub AnAssetIsRegisteredUnderItsCategoryEditedAndDeletedAndItsNumberIsOnlyUsedOnce()
+        Dim Assets = Open(New frm_Devices With {.Tag = 801}, "电梯")
+        Type(Assets, "edtDeviceNO", "DT-01")
+        Assert.Equal({"请输入物品编号和名称"}, Click(Assets, "btnAdd_Click"))
+        Type(Assets, "edtDeviceName", "1号电梯")
+        Type(Assets, "edtDeviceCleanDay", "30")
+        Assert.Equal({"新增成功"}, Click(Assets, "btnAdd_Click"))
+        Assert.Equal({"物品编号已存在"}, Click(Assets, "btnAdd_Click"))
+        Type(Assets, "edtDeviceNO", "DT-02")
+        Click(Assets, "btnAdd_Click")
+        Assert.Equal({"电梯", "电梯"}, Column(Assets, "dgvOwner", "DepartmentEx"))
+        Find(Of DataGridView)(Assets, "dgvOwner").Rows(1).Selected = True
+        Assert.Equal("DT-02", Find(Of TextBox)(Assets, "edtDeviceNO").Text)
+        Type(Assets, "edtDeviceNO", "DT-01")
+        Assert.Equal({"物品编号已存在"}, Click(Assets, "btnEdit_Click", DialogResult.Yes))
+        Type(Assets, "edtDeviceNO", "DT-03")
+        Type(Assets, "edtDeviceName", "货梯")
+        Assert.Equal({"真的要修改这个物品吗？", "修改成功"}, Click(Assets, "btnEdit_Click", DialogResult.Yes))
+        Assert.Equal({"1号电梯", "货梯"}, Column(Assets, "dgvOwner", "DeviceName"))
+        Find(Of DataGridView)(Assets, "dgvOwner").Rows(0).Selected = True
+        Assert.Equal({"真的要删除这个物品吗？", "删除成功"}, Click(Assets, "btnDelete_Click", DialogResult.Yes))
+        Assert.Equal({"DT-03"}, Column(Assets, "dgvOwner", "DeviceNO"))
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceIsRecordedAndDeletedAndAnAssetIsOverdueOnlyPastItsCycle()
+        Dim Assets = Open(New frm_Devices With {.Tag = 801}, "水泵")
+        For Each No In {"B-30", "B-31", "B-NEW"}
+            Type(Assets, "edtDeviceNO", No)
+            Type(Assets, "edtDeviceName", "泵")
+            Type(Assets, "edtDeviceCleanDay", "30")
+            Click(Assets, "btnAdd_Click")
+        Next
+        Dim Upkeep = Open(New frm_Devices With {.Tag = 802}, "")
+        Dim Record = Function(Row As Integer, DaysAgo As Integer) As List(Of String)
+                         Find(Of DataGridView)(Upkeep, "dgvOwner").Rows(Row).Selected = True
+                         Return Answering(Function(F)
+                                              If Not TypeOf F Is frm_DevicesAdd Then Return False
+                                              Find(Of DateTimePicker)(F, "edt_Date").Value = Today.AddDays(-DaysAgo)
+                                              Type(F, "edt_DeviceAddr", "泵房")
+                                              Press(F, "btn_ok")
+                                              Return True
+                                          End Function, Upkeep, "btn_WB_Click")
+                     End Function
+        Assert.Equal({"新增成功"}, Record(0, 30))
+        Assert.Equal({"新增成功"}, Record(1, 31))
+        Assert.Equal({"新增成功"}, Record(1, 40))
+        Assert.Equal({"泵房", "泵房"}, Column(Upkeep, "dgvOwnerWB", "DeviceAddr"))
+        Dim Overdue = Function() As String()
+                          Find(Of CheckBox)(Assets, "chb_wei").Checked = False
+                          Find(Of CheckBox)(Assets, "chb_wei").Checked = True
+                          Return Column(Assets, "dgvOwner", "DeviceNO")
+                      End Function
+        Assert.Equal({"B-31"}, Overdue())
+        Find(Of DataGridView)(Upkeep, "dgvOwnerWB").Rows(0).Selected = True
+        Assert.Equal({"真的要删除这个维保记录吗？", "删除成功"}, Click(Upkeep, "btn_WBDelete_Click", DialogResult.Yes))
+        Assert.Equal({"B-31"}, Overdue())
+        Find(Of DataGridView)(Upkeep, "dgvOwnerWB").Rows(0).Selected = True
+        Click(Upkeep, "btn_WBDelete_Click", DialogResult.Yes)
+        Assert.Empty(Overdue())
+        Assert.Equal(1, Count("DevicesWB"))
+    End Sub
+
+    <Fact>
+    Public Sub AnAdSpaceIsAddedEditedAndDeletedWithItsPlacements()
+        Dim Spaces = Open(New frm_DevicesWB With {.Tag = 803}, "大堂")
+        Type(Spaces, "edtDeviceNO", "GG-01")
+        Type(Spaces, "edtDeviceName", "电梯口灯箱")
+        Type(Spaces, "edtDeviceMan", "张经理")
+        Assert.Equal({"新增成功"}, Click(Spaces, "btnAdd_Click"))
+        Assert.Equal({"物品广告位编号已存在"}, Click(Spaces, "btnAdd_Click"))
+        Find(Of DataGridView)(Spaces, "dgvOwner").Rows(0).Selected = True
+        Assert.Equal("张经理", Find(Of TextBox)(Spaces, "edtDeviceMan").Text)
+        Type(Spaces, "edtDeviceSize", "2x1")
+        Assert.Equal({"真的要修改这个广告位吗？", "修改成功"}, Click(Spaces, "btnEdit_Click", DialogResult.Yes))
+        Assert.Equal({"大堂"}, Column(Spaces, "dgvOwner", "DepartmentEx"))
+        Assert.Equal({"2x1"}, Column(Spaces, "dgvOwner", "DeviceSize"))
+        DBCommon.ExecuteNonQuery("insert into GuanggaoWB(DeviceID,DeviceDate,DeviceDateEnd) select ID,getdate(),getdate() from Guanggao")
+        Find(Of DataGridView)(Spaces, "dgvOwner").Rows(0).Selected = True
+        Assert.Equal({"真的要删除这个广告位吗？", "删除成功"}, Click(Spaces, "btnDelete_Click", DialogResult.Yes))
+        Assert.Empty(Column(Spaces, "dgvOwner", "DeviceNO"))
+        Assert.Equal(0, Count("GuanggaoWB"))
+    End Sub
+
+    <Fact>
+    Public Sub APlacementIsRecordedOnceAndDeletedAndASpaceIsIdleOnceItsLastPlacementHasEnded()
+        Dim Spaces = Open(New frm_DevicesWB With {.Tag = 803}, "外墙")
+        For Each No In {"W-1", "W-2", "W-3"}
+            Type(Spaces, "edtDeviceNO", No)
+            Type(Spaces, "edtDeviceName", "墙面")
+            Click(Spaces, "btnAdd_Click")
+        Next
+        Dim Placements = Open(New frm_DevicesWB With {.Tag = 804}, "")
+        Dim Place = Function(Row As Integer, EndsIn As Integer) As List(Of String)
+                        Find(Of DataGridView)(Placements, "dgvOwner").Rows(Row).Selected = True
+                        Return Answering(Function(F)
+                                             If Not TypeOf F Is frm_DevicesWBAdd Then Return False
+                                             Find(Of DateTimePicker)(F, "edt_Date").Value = Today.AddDays(-10)
+                                             Find(Of DateTimePicker)(F, "edt_Time").Value = Today.AddDays(EndsIn)
+                                             Type(F, "edt_DeviceCorp", "某饮料公司")
+                                             Type(F, "edt_DeviceMoney", "800")
+                                             Press(F, "btn_ok")
+                                             If F.Visible Then F.Close()
+                                             Return True
+                                         End Function, Placements, "btn_WB_Click")
+                    End Function
+        Assert.Equal({"新增成功"}, Place(0, 0))
+        Assert.Equal({"新增成功"}, Place(1, 1))
+        Assert.Equal({"记录已存在"}, Place(1, 5))
+        Assert.Equal({"某饮料公司"}, Column(Placements, "dgvOwnerWB", "DeviceCorp"))
+        Dim Idle = Function() As String()
+                       Find(Of CheckBox)(Spaces, "chb_wei").Checked = False
+                       Find(Of CheckBox)(Spaces, "chb_wei").Checked = True
+                       Return Column(Spaces, "dgvOwner", "DeviceNO")
+                   End Function
+        Assert.Equal({"W-1", "W-3"}, Idle())
+        Find(Of DataGridView)(Placements, "dgvOwnerWB").Rows(0).Selected = True
+        Assert.Equal({"真的要删除这个投放记录吗？", "删除成功"}, Click(Placements, "btn_WBDelete_Click", DialogResult.Yes))
+        Assert.Equal({"W-1", "W-2", "W-3"}, Idle())
     End Sub
 End Class
