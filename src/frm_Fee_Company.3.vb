@@ -269,12 +269,12 @@ Partial Public Class frm_Fee_Company
                      edtscFeeValuePower.Text & "," & _
                      edtscFeeValueGuPower.Text & "," & _
                      "'" & edtchaobiaoDatePower.Text & "'," & _
-                     edtFeeValuePower.Text & "," & _
-                     edtFeeValueGuPower.Text & "," & _
+                     Pool.Func.strToDoubleDef(edtFeeValuePower.Text, 0) & "," & _
+                     Pool.Func.strToDoubleDef(edtFeeValueGuPower.Text, 0) & "," & _
                      edtFeePowerValue.Text & "," & _
                      edtFeePowerValueGu.Text & "," & _
-                     edtAmountPower.Text & "," & _
-                     edtAmountGuPower.Text & "," & _
+                     Pool.Func.strToDoubleDef(edtAmountPower.Text, 0) & "," & _
+                     Pool.Func.strToDoubleDef(edtAmountGuPower.Text, 0) & "," & _
                      edtAmountTotalPower.Text & "," & _
                      "getdate()" & "," & _
                     "0" & ",'" & _
@@ -287,12 +287,12 @@ Partial Public Class frm_Fee_Company
                     edtscFeeValuePower.Text & "," & _
                     edtscFeeValueGuPower.Text & "," & _
                    "'" & edtchaobiaoDatePower.Text & "'," & _
-                   edtFeeValuePower.Text & "," & _
-                   edtFeeValueGuPower.Text & "," & _
+                   Pool.Func.strToDoubleDef(edtFeeValuePower.Text, 0) & "," & _
+                   Pool.Func.strToDoubleDef(edtFeeValueGuPower.Text, 0) & "," & _
                      edtFeePowerValue.Text & "," & _
                      edtFeePowerValueGu.Text & "," & _
-                     edtAmountPower.Text & "," & _
-                     edtAmountGuPower.Text & "," & _
+                     Pool.Func.strToDoubleDef(edtAmountPower.Text, 0) & "," & _
+                     Pool.Func.strToDoubleDef(edtAmountGuPower.Text, 0) & "," & _
                     edtAmountTotalPower.Text & "," & _
                      "getdate()" & "," & _
                     "0" & ",'" & _
@@ -349,7 +349,7 @@ Partial Public Class frm_Fee_Company
             Dim fee As New DBData.DetailFeeOwner
             fee.AddDate = tbl.Rows(0)("AddDate").ToString
             fee.Amount = tbl.Rows(0)("AmountTotal").ToString
-            fee.FeeStyle = Para.TypeOfFeeStyle.water
+            fee.FeeStyle = Para.TypeOfFeeStyle.ElectricFee
             fee.ExpireDate = tbl.Rows(0)("chaobiaoDate").ToString
             fee.UserName = txtHouseUsername.Text.Trim
             fee.OwnerDep = CurrentDep
@@ -370,7 +370,7 @@ Partial Public Class frm_Fee_Company
         Dim confirm As DialogResult = MessageBox.Show("请确认输入的数据是否正确，真的开始缴费吗?" + vbCrLf + vbCrLf + CurrentDep, "确认", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
         If confirm = Windows.Forms.DialogResult.Yes Then
-            If edtfcIndate.Text >= edtfcoutdate.Text Then
+            If edtfcIndate.Value.Date >= edtfcoutdate.Value.Date Then
                 MsgBox("起缴日期不能大于等于截至日期")
                 Exit Sub
             End If
@@ -433,12 +433,12 @@ Partial Public Class frm_Fee_Company
     Private Sub btn_feeGongtanUn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feeGongtanUn.Click
         Dim sql As String = String.Empty
         If rbtn_others.Checked Then
-            sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & cbx_feeStyle.Text & "' order by AddDate DESC"
+            sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & cbx_feeStyle.Text & "' and flag=0 order by AddDate DESC"
         Else
             If rbtn_water.Checked Then
-                sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "0" & "' order by AddDate DESC"
+                sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "0" & "' and flag=0 order by AddDate DESC"
             Else
-                sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "1" & "' order by AddDate DESC"
+                sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "1" & "' and flag=0 order by AddDate DESC"
             End If
         End If
         Dim tbl As DataTable = Pool.DBCommon.GetDatatable(sql)
@@ -468,12 +468,12 @@ Partial Public Class frm_Fee_Company
     Private Sub btn_feeGongtanPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feeGongtanPrint.Click
         Dim getSQL As String = String.Empty
         If rbtn_others.Checked Then
-            getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & cbx_feeStyle.Text & "' order by AddDate DESC"
+            getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & cbx_feeStyle.Text & "' and flag=0 order by AddDate DESC"
         Else
             If rbtn_water.Checked Then
-                getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "0" & "' order by AddDate DESC"
+                getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "0" & "' and flag=0 order by AddDate DESC"
             Else
-                getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "1" & "' order by AddDate DESC"
+                getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "1" & "' and flag=0 order by AddDate DESC"
             End If
         End If
 
