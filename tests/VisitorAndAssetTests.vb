@@ -5,12 +5,12 @@ Imports Solledex
 Imports Solledex.DBData
 
 ''' <summary>What the visitor and asset tests share: answering the dialogs a screen opens.</summary>
-Public Module Dialogs
+Public MustInherit Class DialogAnswering
     ''' <summary>
     ''' Clicks Handler on Screen as Screens.Click does, while Answer is given each other dialog the
     ''' handler shows (once each) and says whether it dealt with it.
     ''' </summary>
-    Public Function Answering(ByVal Answer As Func(Of Form, Boolean), ByVal Screen As Control, ByVal Handler As String, Optional ByVal Reply As DialogResult = DialogResult.No) As List(Of String)
+    Protected Shared Function Answering(ByVal Answer As Func(Of Form, Boolean), ByVal Screen As Control, ByVal Handler As String, Optional ByVal Reply As DialogResult = DialogResult.No) As List(Of String)
         Dim Done As New HashSet(Of Form)
         Using Timer As New Timer With {.Interval = 100}
             AddHandler Timer.Tick, Sub()
@@ -29,7 +29,7 @@ Public Module Dialogs
     End Function
 
     ''' <summary>Types Name into an open or save file dialog (Mono's) and confirms it.</summary>
-    Public Function PickFile(ByVal F As Form, ByVal Name As String) As Boolean
+    Protected Shared Function PickFile(ByVal F As Form, ByVal Name As String) As Boolean
         If F.GetType.Name <> "DialogForm" Then Return False
         Dim Dlg = F.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(F)
         Dim Part = Function(N As String) GetType(FileDialog).GetField(N, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dlg)
@@ -38,16 +38,17 @@ Public Module Dialogs
         Return True
     End Function
 
-    Public Sub Press(ByVal F As Control, ByVal Button As String)
+    Protected Shared Sub Press(ByVal F As Control, ByVal Button As String)
         Find(Of Button)(F, Button).PerformClick()
     End Sub
-End Module
+End Class
 
 ''' <summary>
 ''' 访客登记, 离开 and 访客记录查询 as MainForm opens them (Tags 501, 502, 503), with the card reader,
 ''' ID-card reader and camera stand-ins, on a fresh database holding one house owner to visit.
 ''' </summary>
 Public Class VisitorTests
+    Inherits DialogAnswering
     Implements IDisposable
 
     Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "visitors-" & Guid.NewGuid.ToString("N"))
@@ -232,15 +233,29 @@ Public Class VisitorTests
         Assert.Equal("小红", Find(Of DataGridView)(Log, "dgvDetail").Rows.Cast(Of DataGridViewRow).Single.Cells("UserName").Value)
         Dim Book = IO.Path.Combine(Folder, "log.xls")
         Assert.Equal({"导出成功"}, Answering(Function(F) PickFile(F, Book), Log, "btnExport_Click"))
-        Assert.True(New IO.FileInfo(Book).Length > 0)
-        Dim Preview As String = Nothing
-        Answering(Function(F)
-                      If Not TypeOf F Is PrintPreviewDialog Then Return False
-                      Preview = F.Text
-                      F.Close()
-                      Return True
-                  End Function, Log, "btnPrint_Click")
-        Assert.Equal("打印预览 - 访客报表", Preview)
+        Using S = IO.File.OpenRead(Book)
+            Dim Sheet = New NPOI.HSSF.UserModel.HSSFWorkbook(S).GetSheetAt(0)
+            Assert.Equal({"姓名", "钱七", "赵六"}, Enumerable.Range(0, 3).Select(Function(i) Sheet.GetRow(i).GetCell(0).ToString))
+        End Using
+        ' Printed from the preview's printer button to the PDF printer; other runs print to the same folder.
+        Dim PdfDir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim Before = If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir), {})
+        Assert.Empty(Answering(Function(F)
+                                   If Not TypeOf F Is PrintPreviewDialog Then Return False
+                                   Dim Bar = F.Controls.OfType(Of ToolBar).First
+                                   GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Bar, {New ToolBarButtonClickEventArgs(Bar.Buttons(0))})
+                                   F.Close()
+                                   Return True
+                               End Function, Log, "btnPrint_Click"))
+        Assert.True(Until(Function()
+                              For Each Pdf In If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir, "*.pdf"), {}).Except(Before)
+                                  Using P = Process.Start(New ProcessStartInfo("pdftotext", """" & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+                                      Dim Found = P.StandardOutput.ReadToEnd
+                                      If Found.Contains("访客报表") AndAlso Found.Contains("钱七") AndAlso Found.Contains("赵六") Then IO.File.Delete(Pdf) : Return True
+                                  End Using
+                              Next
+                              Return False
+                          End Function), "No 访客报表 in " & PdfDir)
     End Sub
 End Class
 
@@ -249,6 +264,8 @@ End Class
 ''' MainForm opens them, each test on a fresh database.
 ''' </summary>
 Public Class AssetTests
+    Inherits DialogAnswering
+
     Public Sub New()
         Dim Started = Ports.Value
         NewDatabase()
