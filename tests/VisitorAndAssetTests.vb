@@ -6,23 +6,6 @@ Imports Solledex.DBData
 
 ''' <summary>What the visitor and asset tests share: answering the dialogs a screen opens.</summary>
 Public MustInherit Class DialogAnswering
-    Implements IDisposable
-    Private ReadOnly Hosted As New List(Of Form)
-
-    ''' <summary>
-    ''' Screens.Host, the main window closed with the test: a message box that a screen owns would
-    ''' otherwise be finalized at unload, where Mono fails laying out its owner.
-    ''' </summary>
-    Protected Function Open(Of T As Form)(ByVal Screen As T) As T
-        Hosted.Add(Host(Screen))
-        Return Screen
-    End Function
-
-    Public Overridable Sub Dispose() Implements IDisposable.Dispose
-        For Each Screen In Hosted.Where(Function(S) S.Parent IsNot Nothing)
-            Screen.Parent.Dispose()
-        Next
-    End Sub
     ''' <summary>
     ''' Clicks Handler on Screen as Screens.Click does, while Answer is given each other dialog the
     ''' handler shows (once each) and says whether it dealt with it.
@@ -66,6 +49,7 @@ End Class
 ''' </summary>
 Public Class VisitorTests
     Inherits DialogAnswering
+    Implements IDisposable
 
     Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "visitors-" & Guid.NewGuid.ToString("N"))
 
@@ -79,8 +63,7 @@ Public Class VisitorTests
         Module1.DBStore.AddOwner(New Owner With {.UserID = 7, .UserName = "王五", .PersonalPhone = "13900000001", .Department = Did})
     End Sub
 
-    Public Overrides Sub Dispose()
-        MyBase.Dispose()
+    Public Sub Dispose() Implements IDisposable.Dispose
         IO.Directory.Delete(Folder, True)
     End Sub
 
@@ -109,7 +92,7 @@ Public Class VisitorTests
 
     ''' <summary>A visitor as 访客登记 signs one in: typed, host 王五, no companions.</summary>
     Private Function SignIn(ByVal Name As String, ByVal CardNo As String, ParamArray Companions As String()) As frm_Visitor_Add
-        Dim Add = Open(New frm_Visitor_Add With {.Tag = 501})
+        Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
         Find(Of TextBox)(Add, "txtUserName_V").Text = Name
         Find(Of TextBox)(Add, "txtCardNo_V").Text = CardNo
         Answering(AddressOf PickOwner, Add, "btnFindOwner_Click")
@@ -123,7 +106,7 @@ Public Class VisitorTests
 
     <Fact>
     Public Sub AVisitorIsSignedInWithIDCardCompanionsPhotosAndHost()
-        Dim Add = Open(New frm_Visitor_Add With {.Tag = 501})
+        Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
         PutIDCard("李丽", "110101199202021234")
         Assert.Empty(Click(Add, "btnReadIDCardV_Click"))
         Answering(AddressOf Grab, Add, "btn_FromCameraV_Click")
@@ -154,7 +137,7 @@ Public Class VisitorTests
 
     <Fact>
     Public Sub AVisitorOrCompanionNeedsANameOrCredentialAndAVisitorAHost()
-        Dim Add = Open(New frm_Visitor_Add With {.Tag = 501})
+        Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
         Assert.Equal({"请至少输入主访客人的证件号码或姓名"}, Click(Add, "btnOK_Click"))
         Assert.Equal({"请至少输入随行人员的证件号码或姓名"}, Click(Add, "btnAddBelonging_Click"))
         Find(Of TextBox)(Add, "txtCredentialNo_V").Text = "110101199202021234"
@@ -164,7 +147,7 @@ Public Class VisitorTests
 
     <Fact>
     Public Sub AVisitorCardGetsAFreeVisitorIDOnTheOnlineTerminalsAndACardNotImportedIsRefused()
-        Dim Add = Open(New frm_Visitor_Add With {.Tag = 501})
+        Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
         Assert.Equal({"请先输入卡号"}, Click(Add, "btnAccessVisitor_Click"))
         Find(Of TextBox)(Add, "txtCardNo_V").Text = "5005"
         Assert.Equal({"卡号不能识别。请先通过""系统参数-读入卡资料""导入该卡号"}, Click(Add, "btnAccessVisitor_Click"))
@@ -194,7 +177,7 @@ Public Class VisitorTests
         SignIn("钱七", "")
         Module1.DBStore.GetVisitorOneAvailableUserID("3003")
         IO.File.WriteAllText(IO.Path.Combine(Folder, "a.card"), "serial 3003")
-        Dim Add = Open(New frm_Visitor_Add With {.Tag = 501})
+        Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
         Dim Shown As New List(Of String), ByCard As Boolean = True
         Dim SignOut = Function(F As Form) As Boolean
                           If TypeOf F Is frm_Visitor_Find Then
@@ -225,7 +208,7 @@ Public Class VisitorTests
     Public Sub TheVisitorLogSearchesByDateVisitorCompanionAndHostShowsCompanionsPrintsAndExports()
         SignIn("赵六", "", "小红")
         SignIn("钱七", "")
-        Dim Log = Open(New frm_Visitor_InOutLog With {.Tag = 503})
+        Dim Log = Host(New frm_Visitor_InOutLog With {.Tag = 503})
         Dim Grid = Find(Of DataGridView)(Log, "DataGridView1")
         Dim Names = Function() Grid.Rows.Cast(Of DataGridViewRow).Select(Function(R) CStr(R.Cells("UserName").Value)).ToArray
         Dim Search = Function(Box As String, Field As String, Text As String) As String()
@@ -290,8 +273,8 @@ Public Class AssetTests
     End Sub
 
     ''' <summary>Hosts the screen with its Tag and adds a category in its tree, selected.</summary>
-    Private Function OpenInCategory(Of T As Form)(ByVal Screen As T, ByVal Category As String) As T
-        Open(Screen)
+    Private Shared Function Open(Of T As Form)(ByVal Screen As T, ByVal Category As String) As T
+        Host(Screen)
         Dim Tree = Find(Of Panel)(Screen, "pnlLeft").Controls.OfType(Of DepartmentTreeControl).Single
         If Tree.Nodes(0).Nodes.Count = 0 Then
             Tree.SelectedNode = Tree.Nodes(0)
@@ -311,7 +294,7 @@ Public Class AssetTests
 
     <Fact>
     Public Sub AnAssetIsRegisteredUnderItsCategoryEditedAndDeletedAndItsNumberIsOnlyUsedOnce()
-        Dim Assets = OpenInCategory(New frm_Devices With {.Tag = 801}, "电梯")
+        Dim Assets = Open(New frm_Devices With {.Tag = 801}, "电梯")
         Type(Assets, "edtDeviceNO", "DT-01")
         Assert.Equal({"请输入物品编号和名称"}, Click(Assets, "btnAdd_Click"))
         Type(Assets, "edtDeviceName", "1号电梯")
@@ -336,14 +319,14 @@ Public Class AssetTests
 
     <Fact>
     Public Sub MaintenanceIsRecordedAndDeletedAndAnAssetIsOverdueOnlyPastItsCycle()
-        Dim Assets = OpenInCategory(New frm_Devices With {.Tag = 801}, "水泵")
+        Dim Assets = Open(New frm_Devices With {.Tag = 801}, "水泵")
         For Each No In {"B-30", "B-31", "B-NEW"}
             Type(Assets, "edtDeviceNO", No)
             Type(Assets, "edtDeviceName", "泵")
             Type(Assets, "edtDeviceCleanDay", "30")
             Click(Assets, "btnAdd_Click")
         Next
-        Dim Upkeep = OpenInCategory(New frm_Devices With {.Tag = 802}, "")
+        Dim Upkeep = Open(New frm_Devices With {.Tag = 802}, "")
         Dim Record = Function(Row As Integer, DaysAgo As Integer) As List(Of String)
                          Find(Of DataGridView)(Upkeep, "dgvOwner").Rows(Row).Selected = True
                          Return Answering(Function(F)
@@ -375,7 +358,7 @@ Public Class AssetTests
 
     <Fact>
     Public Sub AnAdSpaceIsAddedEditedAndDeletedWithItsPlacements()
-        Dim Spaces = OpenInCategory(New frm_DevicesWB With {.Tag = 803}, "大堂")
+        Dim Spaces = Open(New frm_DevicesWB With {.Tag = 803}, "大堂")
         Type(Spaces, "edtDeviceNO", "GG-01")
         Type(Spaces, "edtDeviceName", "电梯口灯箱")
         Type(Spaces, "edtDeviceMan", "张经理")
@@ -396,13 +379,13 @@ Public Class AssetTests
 
     <Fact>
     Public Sub APlacementIsRecordedOnceAndDeletedAndASpaceIsIdleOnceItsLastPlacementHasEnded()
-        Dim Spaces = OpenInCategory(New frm_DevicesWB With {.Tag = 803}, "外墙")
+        Dim Spaces = Open(New frm_DevicesWB With {.Tag = 803}, "外墙")
         For Each No In {"W-1", "W-2", "W-3"}
             Type(Spaces, "edtDeviceNO", No)
             Type(Spaces, "edtDeviceName", "墙面")
             Click(Spaces, "btnAdd_Click")
         Next
-        Dim Placements = OpenInCategory(New frm_DevicesWB With {.Tag = 804}, "")
+        Dim Placements = Open(New frm_DevicesWB With {.Tag = 804}, "")
         Dim Place = Function(Row As Integer, EndsIn As Integer) As List(Of String)
                         Find(Of DataGridView)(Placements, "dgvOwner").Rows(Row).Selected = True
                         Return Answering(Function(F)
