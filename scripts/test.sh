@@ -11,6 +11,9 @@ server=$!
 trap 'kill $server 2>/dev/null || true' EXIT
 for _ in $(seq 1 100); do grep -q listening "$work/sqlserver.log" && break; sleep 0.2; done
 grep -q listening "$work/sqlserver.log" || { cat "$work/sqlserver.log"; exit 1; }
+# WeChat service (issue 19): hosts entries, MariaDB with wpm (stopped again when started here).
+. scripts/wechat.sh
+trap 'kill $server 2>/dev/null || true; [ -z "$wpm_started" ] || service mariadb stop > /dev/null' EXIT
 runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48" -name xunit.console.exe)
 status=0
 SQLSERVER_PORT=$port LANG=zh_CN.UTF-8 MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Debug/Solledex.Tests.dll \

@@ -607,10 +607,8 @@ Partial Class MSSQLDB
         adp.Fill(ds)
         Dim dt As DataTable = ds.Tables(0)
         If dt.Rows.Count > 0 Then
-            ' ToShortDateString follows the current culture, while the right side is always
-            ' yyyy-MM-dd. The dates only match when the culture's short date pattern is
-            ' yyyy-MM-dd. Under any other pattern the result is always False.
-            If CDate(dt.Rows(0)("reqtime").ToString).ToShortDateString = DateTime.Now.ToString("yyyy-MM-dd") Then
+            ' Both sides are written yyyy-MM-dd, so only the visit's date counts, whatever the culture.
+            If CDate(dt.Rows(0)("reqtime").ToString).ToString("yyyy-MM-dd") = DateTime.Now.ToString("yyyy-MM-dd") Then
                 bl = True
             End If
         Else

@@ -18,8 +18,20 @@ Public Class frm_wxsetting
     Public urlser As String = "http://service.example/wpm"
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
-
-
+        ' The gateway's host and port are settings; the user number and key sign every heartbeat.
+        appId = TextBox2.Text.Trim
+        appKey = TextBox3.Text.Trim
+        Try
+            client.Connect(Func.GetNodeValue("WeChat/Host"), CInt(Func.GetNodeValue("WeChat/Port")))
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "连接微信服务器失败")
+            Exit Sub
+        End Try
+        Button1.Enabled = False
+        ReceiveThread = New Thread(AddressOf listen) With {.IsBackground = True}
+        ReceiveThread.Start()
+        Timer1.Start()
+        MainForm.weixin("微信服务已启动")
     End Sub
     Private Sub listen()
         While (True)
@@ -41,7 +53,7 @@ Public Class frm_wxsetting
                     Array.Copy(bytes, 4, recdata, 0, total - 4)
                     data = Encoding.UTF8.GetString(recdata, 0, recdata.Length)
                     Try
-                        Me.BeginInvoke(New EventHandler(AddressOf work), data)
+                        Me.BeginInvoke(New EventHandler(AddressOf work), New Object() {data, Nothing})
                     Catch
                     End Try
                     If count - total >= 4 Then
@@ -49,7 +61,7 @@ Public Class frm_wxsetting
                         Array.Copy(bytes, 4 + total, recdata, 0, count - total - 4)
                         data = Encoding.UTF8.GetString(recdata, 0, recdata.Length)
                         Try
-                            Me.BeginInvoke(New EventHandler(AddressOf work), data)
+                            Me.BeginInvoke(New EventHandler(AddressOf work), New Object() {data, Nothing})
                         Catch
                         End Try
                     End If
@@ -64,7 +76,7 @@ Public Class frm_wxsetting
                     length_data = 0
                     data = Encoding.UTF8.GetString(recdata, 0, recdata.Length)
                     Try
-                        Me.BeginInvoke(New EventHandler(AddressOf work), data)
+                        Me.BeginInvoke(New EventHandler(AddressOf work), New Object() {data, Nothing})
                     Catch
                     End Try
                 Else
@@ -89,7 +101,7 @@ Public Class frm_wxsetting
                         data = Encoding.UTF8.GetString(recdata_t, 0, CInt(length_data - 4))
                         length_data = 0
                         Try
-                            Me.BeginInvoke(New EventHandler(AddressOf work), data)
+                            Me.BeginInvoke(New EventHandler(AddressOf work), New Object() {data, Nothing})
                         Catch
                         End Try
                     End If
@@ -552,6 +564,9 @@ Public Class frm_wxsetting
     End Sub
 
     Private Sub frm_wxsetting_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The service stops with its window: the reading thread first, then the connection.
+        If ReceiveThread IsNot Nothing Then ReceiveThread.Abort() : ReceiveThread.Join()
+        client.Close()
     End Sub
     Public Class yezhuregist
         Public cmd As String

@@ -17,7 +17,7 @@ Public Module Fixtures
             Return P
         End Function)
 
-    Private Function FreePort() As Integer
+    Public Function FreePort() As Integer
         Dim L As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         L.Start()
         FreePort = CType(L.LocalEndpoint, Net.IPEndPoint).Port

@@ -1,0 +1,190 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports MySql.Data.MySqlClient
+Imports Pool
+Imports Solledex
+
+''' <summary>
+''' The WeChat service as the program joins it: frm_wxsetting connected to the gateway stand-in
+''' (stubs/WeChatGateway) on loopback, requests typed on the gateway's console, the screens hosted as
+''' MainForm hosts them. Each test has a fresh database and a gateway of its own.
+''' </summary>
+Public Class WeChatTests
+    Implements IDisposable
+
+    Private G As New Gateway("KEY19")
+    Private Service As frm_wxsetting
+
+    Public Sub New()
+        NewDatabase()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Service IsNot Nothing Then Service.Close()
+        G.Dispose()
+        For Each F In Application.OpenForms.Cast(Of Form).ToList
+            F.Close()
+        Next
+    End Sub
+
+    ''' <summary>The program's default instance of a form (My.Forms), through which its screens reach each other.</summary>
+    Private Shared Function Instance(Of T As Form)() As T
+        Dim Forms = GetType(MainForm).Assembly.GetType("Solledex.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Return CType(Forms.GetType.GetProperty(GetType(T).Name).GetValue(Forms), T)
+    End Function
+
+    Private Shared Function Member(Of T)(ByVal Owner As Object, ByVal Name As String) As T
+        Return CType(Owner.GetType.GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Owner), T)
+    End Function
+
+    Private Shared Function Status() As String
+        Return Member(Of ToolStripStatusLabel)(Instance(Of MainForm)(), "ToolStripStatusLabel1").Text
+    End Function
+
+    ''' <summary>Starts the service as 启动微信服务 does: a new frm_wxsetting shown, user number and key typed, 连接微信服务器.</summary>
+    Private Function Connect(ByVal Key As String, Optional ByVal Heartbeat As Integer = 7000) As frm_wxsetting
+        Pool.Func.WriteConfig("WeChat/Host", "127.0.0.1")
+        Pool.Func.WriteConfig("WeChat/Port", G.Port.ToString)
+        Service = New frm_wxsetting
+        Member(Of Timer)(Service, "Timer1").Interval = Heartbeat
+        Service.Show()
+        Find(Of TextBox)(Service, "TextBox2").Text = "test"
+        Find(Of TextBox)(Service, "TextBox3").Text = Key
+        Click(Service, "Button1_Click")
+        G.WaitFor("program connected")
+        Return Service
+    End Function
+
+    Private Shared Function Pump(ByVal Condition As Func(Of Boolean)) As Boolean
+        Dim Deadline = Now.AddSeconds(20)
+        Do
+            Application.DoEvents()
+            If Condition() Then Return True
+            Threading.Thread.Sleep(20)
+        Loop While Now < Deadline
+        Return False
+    End Function
+
+    Private Shared Function Wpm(ByVal Sql As String, ByVal OpenId As String) As Object
+        Using C As New MySqlConnection("server=db.example;uid=<DB_USER>;pwd=<DB_PASSWORD>;database=wpm"), Cmd As New MySqlCommand(Sql, C)
+            Cmd.Parameters.AddWithValue("@openid", OpenId)
+            C.Open()
+            Return Cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function Applicant(ByVal OpenId As String, ByVal Name As String) As String
+        Return "yezhu.regist {""weixin"":""" & OpenId & """,""Name"":""" & Name & """,""Sex"":""男"",""Phone"":""13800000000"",""CreNo"":""440100"",""Department"":""1栋101""}"
+    End Function
+
+    ''' <summary>Opens 审核 on the listed application of Name, as the operator selects it in 业主注册申请.</summary>
+    Private Shared Function Review(ByVal List As frm_Ownerreg, ByVal Name As String) As frm_Ownerreg2
+        List.init()
+        Dim Grid = Find(Of DataGridView)(List, "DataGridView1")
+        Grid.ClearSelection()
+        Grid.Rows.Cast(Of DataGridViewRow).First(Function(R) CStr(R.Cells("UserName").Value) = Name).Selected = True
+        Click(List, "Button3_Click")
+        Return Application.OpenForms.OfType(Of frm_Ownerreg2).Last
+    End Function
+
+    <Fact>
+    Public Sub TheServiceRunsOnHeartbeatsAndStopsWhenTheKeyIsWrongOrTheGatewayIsGone()
+        Dim F = Connect("KEY19", 300)
+        Assert.Equal("微信服务已启动", Status())
+        G.WaitFor("> {""res"":""success"",""cmd"":""server.regist.resp""")
+        G.WaitFor("> {""res"":""success"",""cmd"":""server.regist.resp""")
+        Assert.False(F.IsDisposed)
+        G.Dispose()
+        Assert.True(Pump(Function() F.IsDisposed))
+        Assert.Equal("微信服务已停止", Status())
+        G = New Gateway("KEY19")
+        F = Connect("wrong", 300)
+        G.WaitFor("> {""res"":""failure""")
+        Assert.True(Pump(Function() F.IsDisposed))
+        Assert.Equal("微信服务已停止", Status())
+    End Sub
+
+    <Fact>
+    Public Sub AnOwnersApplicationIsApprovedWithTheCardPushedOrRejectedAndRemovedFromWpm()
+        DBCommon.ExecuteNonQuery("insert into DepartmentHouse(Department,DType,Did) values(N'1栋\101',1,N'7') insert into Persons(UserID,UserName,CardNo,Sex,Department,DepType,PersonalPhone,CredentialNo) values(5,N'张三','1001',1,N'7',0,'13800000000','440100')")
+        Connect("KEY19")
+        Assert.Contains("""res"":""success""", G.Ask(Applicant("o1", "张三")))
+        G.Ask(Applicant("o2", "李四"))
+        Wpm("replace into wpm_user(openid) values(@openid)", "o2")
+        Dim List = Host(Instance(Of frm_Ownerreg)())
+        Assert.Equal({"等待审核", "等待审核"}, Find(Of DataGridView)(List, "DataGridView1").Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells("status").Value).ToArray)
+
+        Dim Approve = Review(List, "张三")
+        Find(Of DataGridView)(Approve, "DataGridView2").Rows(0).Selected = True
+        Assert.Empty(Click(Approve, "Button1_Click_1"))
+        G.WaitFor("HTTP GET /wpm/property/audit/pass?openid=o1&cardNo=1001")
+        Assert.Contains("content=first:张三|keyword1:业主注册申请|keyword2:审核通过", G.WaitFor("HTTP GET /wpm/notify/trade?toUser=o1"))
+        Assert.Equal(1, Count("wx_yezhu where weixin='o1' and UserID='5' and CardNo='1001' and status=N'审核通过'"))
+
+        Dim Reject = Review(List, "李四")
+        Click(Reject, "Button2_Click_1")
+        Dim Reason = Application.OpenForms.OfType(Of frm_Ownerreg3).Last
+        Find(Of TextBox)(Reason, "TextBox1").Text = "资料不符"
+        Assert.Equal({"信息已推送"}, Click(Reason, "Button1_Click"))
+        Assert.Contains("keyword2:被拒绝|remark:拒绝理由：资料不符", G.WaitFor("HTTP GET /wpm/notify/trade?toUser=o2"))
+        Assert.Equal(0, Count("wx_yezhu where weixin='o2'"))
+        Assert.Equal(0L, Wpm("select count(*) from wpm_user where openid=@openid", "o2"))
+        Assert.Single(Find(Of DataGridView)(List, "DataGridView1").Rows)
+    End Sub
+
+    <Fact>
+    Public Sub AVisitorsApplicationIsPushedAndItsWeChatOpensTheDoorOnTheOnlineTerminal()
+        Dim Started = Ports.Value
+        DBCommon.ExecuteNonQuery("insert into wx_terminal(door) values(33)")
+        Connect("KEY19")
+        G.Ask(Applicant("o3", "张三"))
+        Assert.Contains("""res"":""success""", G.Ask("fangke.regist {""weixin"":""o3"",""Name"":""王五"",""Phone"":""137"",""time"":""" & Now.ToString("yyyy-MM-ddTHH:mm:ss") & """,""note"":""送货#$粤B1""}"))
+        Assert.Contains("content=first:张三|keyword1:王五的访客权限申请|keyword2:审核通过", G.WaitFor("HTTP GET /wpm/notify/trade?toUser=o3"))
+        Dim OpenId = CStr(DBCommon.ExecuteScalar("select card from wx_fangke where visitorname=N'王五' and UserName=N'张三' and car=N'粤B1'"))
+        G.Ask("fangke.submit {""cardNo"":""" & OpenId & """,""weixin"":""v3""}")
+        Using T = LineClient.Connect(33, False)
+            Assert.Contains("""res"":""success""", G.Ask("fangke.auth {""uid"":""33"",""weixin"":""v3""}"))
+            T.WaitFor("CMD PulseOpenDoor OK")
+        End Using
+    End Sub
+End Class
+
+''' <summary>The gateway stand-in as a process: its console lines in, its printed lines out.</summary>
+Public Class Gateway
+    Implements IDisposable
+    Public ReadOnly Port As Integer = FreePort()
+    Private ReadOnly P As Process
+    Private ReadOnly Input As IO.StreamWriter
+    Private ReadOnly Lines As New Concurrent.BlockingCollection(Of String)
+
+    Public Sub New(ByVal Key As String)
+        Dim Dll = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../stubs/WeChatGateway/bin/Debug/net10.0/WeChatGateway.dll")
+        P = Process.Start(New ProcessStartInfo("dotnet", """" & Dll & """ --port " & Port & " --appid test --key " & Key) With {
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+        AddHandler P.OutputDataReceived, Sub(s, e) If e.Data IsNot Nothing Then Lines.Add(e.Data)
+        P.BeginOutputReadLine()
+        Input = New IO.StreamWriter(P.StandardInput.BaseStream, New Text.UTF8Encoding(False)) With {.AutoFlush = True}
+        WaitFor("listening")
+    End Sub
+
+    ''' <summary>Types a request on the console and returns the program's reply as the gateway printed it.</summary>
+    Public Function Ask(ByVal Line As String) As String
+        Input.WriteLine(Line)
+        Return WaitFor("< {""cmd"":""" & Line.Split(" "c)(0) & ".resp""")
+    End Function
+
+    ''' <summary>The first printed line from here on that holds Text; the program's window messages run meanwhile.</summary>
+    Public Function WaitFor(ByVal Text As String) As String
+        Dim Deadline = Now.AddSeconds(20), L As String = Nothing
+        Do
+            Application.DoEvents()
+            If Lines.TryTake(L, 20) AndAlso L.Contains(Text) Then Return L
+        Loop While Now < Deadline
+        Assert.Fail("The gateway printed no line with " & Text)
+        Return Nothing
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not P.HasExited Then P.Kill() : P.WaitForExit()
+    End Sub
+End Class
