@@ -42,21 +42,22 @@ Public Class WeChatTests
     End Function
 
     ''' <summary>Starts the service as 启动微信服务 does: a new frm_wxsetting shown, user number and key typed, 连接微信服务器.</summary>
-    Private Function Connect(ByVal Key As String, Optional ByVal Heartbeat As Integer = 7000) As frm_wxsetting
+    Private Function Connect(ByVal Key As String, Optional ByVal Heartbeat As Integer = 7000, Optional ByVal Port As Integer = 0) As frm_wxsetting
         Pool.Func.WriteConfig("WeChat/Host", "127.0.0.1")
-        Pool.Func.WriteConfig("WeChat/Port", G.Port.ToString)
+        Pool.Func.WriteConfig("WeChat/Port", If(Port = 0, G.Port, Port).ToString)
         Service = New frm_wxsetting
         Member(Of Timer)(Service, "Timer1").Interval = Heartbeat
         Service.Show()
         Find(Of TextBox)(Service, "TextBox2").Text = "test"
         Find(Of TextBox)(Service, "TextBox3").Text = Key
         Click(Service, "Button1_Click")
-        G.WaitFor("program connected")
+        If Port = 0 Then G.WaitFor("program connected")
         Return Service
     End Function
 
-    Private Shared Function Pump(ByVal Condition As Func(Of Boolean)) As Boolean
-        Dim Deadline = Now.AddSeconds(20)
+    ''' <summary>Runs the window messages until Condition holds or Milliseconds pass.</summary>
+    Private Shared Function Pump(ByVal Condition As Func(Of Boolean), Optional ByVal Milliseconds As Integer = 20000) As Boolean
+        Dim Deadline = Now.AddMilliseconds(Milliseconds)
         Do
             Application.DoEvents()
             If Condition() Then Return True
@@ -130,6 +131,8 @@ Public Class WeChatTests
         Assert.Equal(0, Count("wx_yezhu where weixin='o2'"))
         Assert.Equal(0L, Wpm("select count(*) from wpm_user where openid=@openid", "o2"))
         Assert.Single(Find(Of DataGridView)(List, "DataGridView1").Rows)
+        Find(Of DataGridView)(List, "DataGridView1").Rows(0).Selected = True
+        Assert.Equal({"该记录是已审核记录"}, Click(List, "Button3_Click"))
     End Sub
 
     <Fact>
@@ -145,6 +148,131 @@ Public Class WeChatTests
         Using T = LineClient.Connect(33, False)
             Assert.Contains("""res"":""success""", G.Ask("fangke.auth {""uid"":""33"",""weixin"":""v3""}"))
             T.WaitFor("CMD PulseOpenDoor OK")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RepairRequestsAreListedSearchedAndTheirStatusAndResultSaved()
+        Connect("KEY19")
+        G.Ask(Applicant("o4", "张三"))
+        Assert.Contains("""res"":""success""", G.Ask("baoxiu.submit {""weixin"":""o4"",""note"":""水管漏水""}"))
+        Dim Screen = Host(Instance(Of frm_baoxiu)())
+        Dim Grid = Find(Of DataGridView)(Screen, "DataGridView1")
+        Assert.Equal({"张三", "13800000000", "等待维修", "水管漏水"}, {"UserName", "PersonalPhone", "status", "note"}.Select(Function(C) Grid.Rows(0).Cells(C).Value).ToArray)
+        Find(Of CheckBox)(Screen, "CheckBox1").Checked = True
+        For Each Search In {({2, "维修完成", 0}), ({1, "13800000000", 1}), ({0, "张三", 1})}
+            Find(Of ComboBox)(Screen, "ComboBox1").SelectedIndex = Search(0)
+            Find(Of TextBox)(Screen, "TextBox1").Text = Search(1)
+            Click(Screen, "Button1_Click")
+            Assert.Equal(Search(2), Grid.Rows.Count)
+        Next
+        Grid.Rows(0).Selected = True
+        Find(Of ComboBox)(Screen, "ComboBox2").SelectedIndex = 2
+        Find(Of TextBox)(Screen, "TextBox2").Text = "已更换水管"
+        Assert.Equal({"保存成功"}, Click(Screen, "Button2_Click"))
+        Assert.Equal(1, Count("wx_baoxiu where status=N'维修完成' and result=N'已更换水管' and time2 is not null"))
+        Assert.Equal("维修完成", Grid.Rows(0).Cells("status").Value)
+    End Sub
+
+    <Fact>
+    Public Sub NewsIsPublishedSearchedByTitleAndTimeEditedAndDeletedAndWeChatListsIt()
+        Connect("KEY19")
+        Dim Screen = Host(Instance(Of frm_zixun)())
+        Dim Grid = Find(Of DataGridView)(Screen, "DataGridView1")
+        For Each News In {({"停水通知", "明日停水"}), ({"停电通知", "周六停电"})}
+            Find(Of TextBox)(Screen, "TextBox2").Text = News(0)
+            Find(Of TextBox)(Screen, "TextBox3").Text = News(1)
+            Assert.Equal({"发布成功"}, Click(Screen, "Button2_Click"))
+        Next
+        Dim Listed = G.Ask("zixun.submit {""ID"":0}")
+        Assert.Contains("""title"":""停电通知"",""text"":""周六停电""", Listed)
+        Assert.Contains("""title"":""停水通知""", Listed)
+        For Each Search In {({True, False, 0, "停电", 1}), ({False, True, -1, "", 2}), ({False, True, 1, "", 0}), ({True, True, 0, "停水", 1})}
+            Find(Of CheckBox)(Screen, "CheckBox1").Checked = Search(0)
+            Find(Of CheckBox)(Screen, "CheckBox2").Checked = Search(1)
+            Find(Of DateTimePicker)(Screen, "DateTimePicker1").Value = Today.AddDays(Search(2))
+            Find(Of DateTimePicker)(Screen, "DateTimePicker2").Value = Today.AddDays(Math.Max(0, Search(2)))
+            Find(Of TextBox)(Screen, "TextBox1").Text = Search(3)
+            Click(Screen, "Button1_Click")
+            Assert.Equal(Search(4), Grid.Rows.Count)
+        Next
+        Grid.Rows(0).Selected = True
+        Assert.Equal("明日停水", Find(Of TextBox)(Screen, "TextBox3").Text)
+        Find(Of TextBox)(Screen, "TextBox3").Text = "后日停水"
+        Assert.Equal({"修改成功"}, Click(Screen, "Button3_Click"))
+        Assert.Equal(1, Count("wx_zixun where title=N'停水通知' and text=N'后日停水'"))
+        Grid.Rows.Cast(Of DataGridViewRow).First(Function(R) R.Cells("title").Value = "停电通知").Selected = True
+        Assert.Equal({"确定删除该资讯吗?"}, Click(Screen, "Button4_Click", DialogResult.Yes))
+        Assert.Equal({"停水通知"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells("title").Value).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub ABillIsAnsweredWithTheDiscountedFeesAndAWeChatPaymentIsRecordedAndListed()
+        DBCommon.ExecuteNonQuery("insert into DepartmentHouse(Department,DType,Did) values(N'1栋\101',1,N'7') insert into House(HNo,Department,DepType,HSize,HFeeRatio) values(N'101',N'7',0,80,1) " &
+            "insert into FeeHouse(FID,FName,FValue) values(1,N'住宅',2.5) insert into Persons(UserID,UserName,Department,DepType) values(6,N'张三',N'7',0) " &
+            "insert into wx_yezhu(UserID,UserName,weixin,status) values(N'6',N'张三',N'o6',N'审核通过') update wx_option set fee=N'0.9',water=N'3',elec=N'0.6'")
+        Connect("KEY19")
+        Assert.Contains("""group01"":""180"",""group02"":""3"",""group03"":""0.6""", G.Ask("zhangdan.init {""weixin"":""o6""}"))
+        Assert.Contains("""res"":""success""", G.Ask("zhangdan.submit {""weixin"":""o6"",""time11"":""2027-01-31"",""time02"":""2026-11-01"",""time12"":""2026-11-30"",""time03"":""2026-11-01"",""time13"":""2026-11-30"",""group01"":""180"",""group02"":""30"",""group03"":""60""}"))
+        Dim Grid = Find(Of DataGridView)(Host(Instance(Of frm_zhangdan)()), "DataGridView1")
+        Assert.Equal({"101 物业费 180.00 2027-01-31", "101 水费 30.00 2026-11-30", "101 电费 60.00 2026-11-30"},
+                     Grid.Rows.Cast(Of DataGridViewRow).Select(Function(R) String.Join(" ", R.Cells("HNo").Value, R.Cells("FeeName").Value, R.Cells("Amount").Value, CDate(R.Cells("ExpireDate").Value).ToString("yyyy-MM-dd"))).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub TheVisitorApplicationsAreSearchedFourWaysAndAWeChatDoorIsAddedAndRemoved()
+        DBCommon.ExecuteNonQuery("insert into wx_fangke(UserName,weixin,PersonalPhone,visitorname,visitorphone,note,car,card) values(N'张三','o7','13800000000',N'王五','137',N'送货',N'粤B1','c1') " &
+            "insert into wx_fangke(UserName,weixin,PersonalPhone,visitorname,visitorphone,note,car,card) values(N'李四','o8','13900000000',N'赵六','136',N'拜访',N'','c2') insert into Terminal(TerminalID,TerminalName,Department,Note) values(41,N'东门',N'',N'')")
+        Terminal.LoadTerminalFromDB()
+        Dim Screen = Host(Instance(Of frm_fangke)())
+        Dim Grid = Find(Of DataGridView)(Screen, "DataGridView1")
+        Assert.Equal(2, Grid.Rows.Count)
+        Find(Of CheckBox)(Screen, "CheckBox1").Checked = True
+        For Each Search In {({0, "张三", "王五"}), ({1, "13900000000", "赵六"}), ({2, "王五", "王五"}), ({3, "136", "赵六"})}
+            Find(Of ComboBox)(Screen, "ComboBox1").SelectedIndex = Search(0)
+            Find(Of TextBox)(Screen, "TextBox1").Text = Search(1)
+            Click(Screen, "Button1_Click")
+            Assert.Equal({Search(2)}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells("visitorname").Value).ToArray)
+        Next
+        Find(Of ComboBox)(Screen, "ComboBox2").SelectedValue = "41"
+        Click(Screen, "Button2_Click")
+        Dim Doors = Find(Of DataGridView)(Screen, "DataGridView2")
+        Assert.Equal(41, Doors.Rows(0).Cells("door").Value)
+        Assert.True(DBStore.fangkedoorid(41))
+        Doors.Rows(0).Selected = True
+        Click(Screen, "Button3_Click")
+        Assert.Empty(Doors.Rows)
+        Assert.False(DBStore.fangkedoorid(41))
+    End Sub
+
+    <Fact>
+    Public Sub AMalformedRequestIsAnsweredFailureAndAnUnknownCommandIsIgnored()
+        Connect("KEY19")
+        Assert.Contains("""res"":""failure""", G.Ask("yezhu.regist {""weixin"":"))
+        G.Send("foo.bar {}")
+        Assert.Contains("""res"":""success""", G.Ask(Applicant("o9", "张三")))
+        Assert.Equal(1, Count("wx_yezhu"))
+    End Sub
+
+    <Fact>
+    Public Sub AFrameWithABadLengthIsDroppedAndARequestSplitAcrossTwoReadsIsServed()
+        Dim L As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        L.Start()
+        Connect("KEY19", Port:=CType(L.LocalEndpoint, Net.IPEndPoint).Port)
+        Using C = L.AcceptTcpClient(), S = C.GetStream
+            L.Stop()
+            Dim Json = Text.Encoding.UTF8.GetBytes("{""cmd"":""yezhu.regist"",""seq"":""7"",""content"":{""weixin"":""o10"",""Name"":""张三""}}")
+            Dim Frame = {CByte(0), CByte(0), CByte(0), CByte(Json.Length + 4)}.Concat(Json).ToArray
+            S.Write({0, 0, 0, 2, 65, 66}, 0, 6)
+            Pump(Function() False, 500)
+            S.Write(Frame, 0, 10)
+            Pump(Function() False, 500)
+            S.Write(Frame, 10, Frame.Length - 10)
+            Assert.True(Pump(Function() C.Available > 0))
+            Dim Reply(C.Available - 1) As Byte
+            S.Read(Reply, 0, Reply.Length)
+            Assert.Equal("{""cmd"":""yezhu.regist.resp"",""seq"":""7"",""res"":""success""}", Text.Encoding.UTF8.GetString(Reply, 4, Reply(3)))
+            Assert.Equal(1, Count("wx_yezhu where weixin='o10'"))
         End Using
     End Sub
 End Class
@@ -167,9 +295,13 @@ Public Class Gateway
         WaitFor("listening")
     End Sub
 
+    Public Sub Send(ByVal Line As String)
+        Input.WriteLine(Line)
+    End Sub
+
     ''' <summary>Types a request on the console and returns the program's reply as the gateway printed it.</summary>
     Public Function Ask(ByVal Line As String) As String
-        Input.WriteLine(Line)
+        Send(Line)
         Return WaitFor("< {""cmd"":""" & Line.Split(" "c)(0) & ".resp""")
     End Function
 

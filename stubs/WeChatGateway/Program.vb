@@ -98,7 +98,7 @@ Module Program
             Do
                 Dim head = ReadAll(s, 4)
                 If head Is Nothing Then Exit Do
-                Dim body = ReadAll(s, head(0) << 24 Or head(1) << 16 Or head(2) << 8 Or head(3))
+                Dim body = ReadAll(s, CInt(head(0)) << 24 Or CInt(head(1)) << 16 Or CInt(head(2)) << 8 Or head(3))
                 If body Is Nothing Then Exit Do
                 Dim json = Encoding.UTF8.GetString(body)
                 Print("< " & json)
