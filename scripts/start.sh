@@ -11,5 +11,15 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; then
   dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll --port 1433 --data "$data" --create "$db" > "$data/sqlserver.log" 2>&1 &
   for _ in $(seq 1 100); do grep -q listening "$data/sqlserver.log" && break; sleep 0.2; done
 fi
+# WeChat service (issue 19): hosts entries and MariaDB with wpm, then the gateway stand-in on the configured
+# WeChat/Port unless something listens there. Requests typed into $data/wechat.in go to the program; the
+# gateway's output is in $data/wechat.log. Its app id and key: WECHAT_APPID, WECHAT_KEY.
+. scripts/wechat.sh
+wport=$(python3 -c 'import sys, xml.etree.ElementTree as ET; print(ET.parse(sys.argv[1]).getroot().findtext("WeChat/Port") or 9001)' src/bin/Debug/Config.xml)
+if ! (exec 3<>/dev/tcp/127.0.0.1/"$wport") 2>/dev/null; then
+  mkdir -p "$data" && touch "$data/wechat.in"
+  tail -n 0 -f "$data/wechat.in" | dotnet stubs/WeChatGateway/bin/Debug/net10.0/WeChatGateway.dll --port "$wport" \
+    --appid "${WECHAT_APPID:-test}" --key "${WECHAT_KEY:-YOUR_APP_KEY}" > "$data/wechat.log" 2>&1 &
+fi
 export LANG=zh_CN.UTF-8 MONO_IOMAP=all
 if [ -n "${DISPLAY:-}" ]; then exec mono src/bin/Debug/Solledex.exe; else exec xvfb-run -a mono src/bin/Debug/Solledex.exe; fi
