@@ -65,7 +65,7 @@ Partial Class frm_baoxiu
         '
         Me.SplitContainer1.Panel2.Controls.Add(Me.DataGridView1)
         Me.SplitContainer1.Size = New System.Drawing.Size(732, 475)
-        Me.SplitContainer1.SplitterDistance = 104
+        Me.SplitContainer1.SplitterDistance = 110
         Me.SplitContainer1.TabIndex = 0
         '
         'Label1
@@ -125,13 +125,13 @@ Partial Class frm_baoxiu
         Me.DataGridView1.ReadOnly = True
         Me.DataGridView1.RowTemplate.Height = 23
         Me.DataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.DataGridView1.Size = New System.Drawing.Size(732, 367)
+        Me.DataGridView1.Size = New System.Drawing.Size(732, 361)
         Me.DataGridView1.TabIndex = 0
         '
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Location = New System.Drawing.Point(14, 72)
+        Me.Label2.Location = New System.Drawing.Point(14, 64)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(53, 12)
         Me.Label2.TabIndex = 5
@@ -142,7 +142,7 @@ Partial Class frm_baoxiu
         Me.ComboBox2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox2.FormattingEnabled = True
         Me.ComboBox2.Items.AddRange(New Object() {"等待维修", "正在维修", "维修完成"})
-        Me.ComboBox2.Location = New System.Drawing.Point(92, 68)
+        Me.ComboBox2.Location = New System.Drawing.Point(92, 60)
         Me.ComboBox2.Name = "ComboBox2"
         Me.ComboBox2.Size = New System.Drawing.Size(121, 20)
         Me.ComboBox2.TabIndex = 6
@@ -150,7 +150,7 @@ Partial Class frm_baoxiu
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(221, 72)
+        Me.Label3.Location = New System.Drawing.Point(221, 64)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(53, 12)
         Me.Label3.TabIndex = 7
@@ -158,14 +158,14 @@ Partial Class frm_baoxiu
         '
         'TextBox2
         '
-        Me.TextBox2.Location = New System.Drawing.Point(280, 68)
+        Me.TextBox2.Location = New System.Drawing.Point(280, 60)
         Me.TextBox2.Name = "TextBox2"
         Me.TextBox2.Size = New System.Drawing.Size(179, 21)
         Me.TextBox2.TabIndex = 8
         '
         'Button2
         '
-        Me.Button2.Location = New System.Drawing.Point(483, 63)
+        Me.Button2.Location = New System.Drawing.Point(483, 55)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(94, 29)
         Me.Button2.TabIndex = 9
