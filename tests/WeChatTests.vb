@@ -281,18 +281,26 @@ End Class
 Public Class Gateway
     Implements IDisposable
     Public ReadOnly Port As Integer = FreePort()
-    Private ReadOnly P As Process
-    Private ReadOnly Input As IO.StreamWriter
+    Private P As Process
+    Private Input As IO.StreamWriter
     Private ReadOnly Lines As New Concurrent.BlockingCollection(Of String)
 
+    ''' <summary>Starts the gateway; while another run's gateway holds port 80 it tries again, for up to a minute.</summary>
     Public Sub New(ByVal Key As String)
         Dim Dll = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../stubs/WeChatGateway/bin/Debug/net10.0/WeChatGateway.dll")
-        P = Process.Start(New ProcessStartInfo("dotnet", """" & Dll & """ --port " & Port & " --appid test --key " & Key) With {
-            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
-        AddHandler P.OutputDataReceived, Sub(s, e) If e.Data IsNot Nothing Then Lines.Add(e.Data)
-        P.BeginOutputReadLine()
-        Input = New IO.StreamWriter(P.StandardInput.BaseStream, New Text.UTF8Encoding(False)) With {.AutoFlush = True}
-        WaitFor("listening")
+        Dim Deadline = Now.AddMinutes(1), L As String = Nothing
+        Do
+            P = Process.Start(New ProcessStartInfo("dotnet", """" & Dll & """ --port " & Port & " --appid test --key " & Key) With {
+                .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+            AddHandler P.OutputDataReceived, Sub(s, e) If e.Data IsNot Nothing Then Lines.Add(e.Data)
+            P.BeginOutputReadLine()
+            Input = New IO.StreamWriter(P.StandardInput.BaseStream, New Text.UTF8Encoding(False)) With {.AutoFlush = True}
+            While Not Lines.TryTake(L, 100) AndAlso Not P.HasExited
+            End While
+            If L IsNot Nothing Then Exit Do
+            Threading.Thread.Sleep(1000)
+        Loop While Now < Deadline
+        Assert.StartsWith("listening", L)
     End Sub
 
     Public Sub Send(ByVal Line As String)
