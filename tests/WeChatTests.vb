@@ -275,6 +275,26 @@ Public Class WeChatTests
             Assert.Equal(1, Count("wx_yezhu where weixin='o10'"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TheWeChatRegistrationOffersProvinceCityAndAreaAndMailsTheRequest()
+        SaveEmail(SmtpPort, {})
+        Dim Screen As New frm_weixinreg
+        Screen.Show()
+        Dim Boxes = {"cmbProvince", "cmbCity", "cmbArea"}.Select(Function(N) Find(Of ComboBox)(Screen, N)).ToArray
+        Assert.Equal({34, 1, 16}, Boxes.Select(Function(B) B.Items.Count).ToArray)
+        For Each Choice In {({0, "广东省"}), ({1, "广州市"}), ({2, "天河区"})}
+            Boxes(Choice(0)).SelectedIndex = Boxes(Choice(0)).FindStringExact(Choice(1))
+        Next
+        Assert.Equal({34, 21, 12}, Boxes.Select(Function(B) B.Items.Count).ToArray)
+        For Each Field In {({"txtCompanyName", "阳光物业19"}), ({"txtUser", "王五"}), ({"txtPhone", "13800000000"}), ({"txtAddress", "天河路1号"})}
+            Find(Of TextBox)(Screen, Field(0)).Text = Field(1)
+        Next
+        Assert.Equal({"发送成功"}, Click(Screen, "btnSend_Click"))
+        Dim Sent = Mails("register@vendor.example").Single(Function(M) M.Contains("公司名称:阳光物业19<br />"))
+        Assert.Contains("所在地区:广东省广州市天河区(440106)<br />", Sent)
+        Assert.Contains("注册申请码:" & Para.GetDiskSerialNo & "<br />", Sent)
+    End Sub
 End Class
 
 ''' <summary>The gateway stand-in as a process: its console lines in, its printed lines out.</summary>
