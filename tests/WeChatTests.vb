@@ -7,7 +7,8 @@ Imports Solledex
 ''' <summary>
 ''' The WeChat service as the program joins it: frm_wxsetting connected to the gateway stand-in
 ''' (stubs/WeChatGateway) on loopback, requests typed on the gateway's console, the screens hosted as
-''' MainForm hosts them. Each test has a fresh database and a gateway of its own.
+''' MainForm hosts them. Each test has a fresh database and a gateway of its own, its web service on a port
+''' of its own (urlser), so a gateway the start script left on port 80 is no matter.
 ''' </summary>
 Public Class WeChatTests
     Implements IDisposable
@@ -45,7 +46,8 @@ Public Class WeChatTests
     Private Function Connect(ByVal Key As String, Optional ByVal Heartbeat As Integer = 7000, Optional ByVal Port As Integer = 0) As frm_wxsetting
         Pool.Func.WriteConfig("WeChat/Host", "127.0.0.1")
         Pool.Func.WriteConfig("WeChat/Port", If(Port = 0, G.Port, Port).ToString)
-        Service = New frm_wxsetting
+        Service = New frm_wxsetting With {.urlser = G.Url}
+        Instance(Of frm_wxsetting)().urlser = G.Url
         Member(Of Timer)(Service, "Timer1").Interval = Heartbeat
         Service.Show()
         Find(Of TextBox)(Service, "TextBox2").Text = "test"
@@ -300,28 +302,27 @@ End Class
 ''' <summary>The gateway stand-in as a process: its console lines in, its printed lines out.</summary>
 Public Class Gateway
     Implements IDisposable
-    Public ReadOnly Port As Integer = FreePort()
-    Private P As Process
-    Private Input As IO.StreamWriter
+    Public ReadOnly Port As Integer = FreePort(), Http As Integer = FreePort()
+    Private ReadOnly P As Process
+    Private ReadOnly Input As IO.StreamWriter
     Private ReadOnly Lines As New Concurrent.BlockingCollection(Of String)
 
-    ''' <summary>Starts the gateway; while another run's gateway holds port 80 it tries again, for up to a minute.</summary>
     Public Sub New(ByVal Key As String)
         Dim Dll = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../stubs/WeChatGateway/bin/Debug/net10.0/WeChatGateway.dll")
-        Dim Deadline = Now.AddMinutes(1), L As String = Nothing
-        Do
-            P = Process.Start(New ProcessStartInfo("dotnet", """" & Dll & """ --port " & Port & " --appid test --key " & Key) With {
-                .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True, .StandardOutputEncoding = Text.Encoding.UTF8})
-            AddHandler P.OutputDataReceived, Sub(s, e) If e.Data IsNot Nothing Then Lines.Add(e.Data)
-            P.BeginOutputReadLine()
-            Input = New IO.StreamWriter(P.StandardInput.BaseStream, New Text.UTF8Encoding(False)) With {.AutoFlush = True}
-            While Not Lines.TryTake(L, 100) AndAlso Not P.HasExited
-            End While
-            If L IsNot Nothing Then Exit Do
-            Threading.Thread.Sleep(1000)
-        Loop While Now < Deadline
-        Assert.StartsWith("listening", L)
+        P = Process.Start(New ProcessStartInfo("dotnet", """" & Dll & """ --port " & Port & " --http " & Http & " --appid test --key " & Key) With {
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+        AddHandler P.OutputDataReceived, Sub(s, e) If e.Data IsNot Nothing Then Lines.Add(e.Data)
+        P.BeginOutputReadLine()
+        Input = New IO.StreamWriter(P.StandardInput.BaseStream, New Text.UTF8Encoding(False)) With {.AutoFlush = True}
+        WaitFor("listening")
     End Sub
+
+    ''' <summary>The web service's address (urlser) on this gateway: service.example as the hosts file has it, on its own port.</summary>
+    Public ReadOnly Property Url As String
+        Get
+            Return "http://service.example:" & Http & "/wpm"
+        End Get
+    End Property
 
     Public Sub Send(ByVal Line As String)
         Input.WriteLine(Line)
