@@ -113,6 +113,33 @@ Public Class AutoRunSettingControl
 
 #End Region
 
+#Region "配置"
+
+    ''' <summary>
+    ''' Shows the values kept under Path in the config file (IsEnabled, Interval,
+    ''' IsFromSelectedTerminal and the ValueCollection entries under TerminalIDList).
+    ''' </summary>
+    Public Sub LoadConfig(ByVal Path As String)
+        IsEnabled = Pool.Func.GetNodeValue(Path & "/IsEnabled") = "1"
+        Interval = Pool.Func.GetNodeValue(Path & "/Interval")
+        IsFromSelectedTerminal = Pool.Func.GetNodeValue(Path & "/IsFromSelectedTerminal") = "1"
+        TerminalIDList = Pool.Func.GetNodeChildrenValues(Path & "/TerminalIDList")
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the values under Path. When enabled, the interval must be 1 to 1440 minutes, or
+    ''' nothing is written and False is returned.
+    ''' </summary>
+    Public Function SaveConfig(ByVal Path As String) As Boolean
+        If IsEnabled AndAlso Not Pool.Verify.IsPureNumberInRangeAndNotEmpty(txt_TimeInterval, 1, 1440) Then Return False
+        Pool.Func.WriteConfig(New Dictionary(Of String, String) From {{"IsEnabled", IIf(IsEnabled, "1", "0")}, {"Interval", Interval},
+                                                                        {"IsFromSelectedTerminal", IIf(IsFromSelectedTerminal, "1", "0")}}, Path)
+        Pool.Func.WriteConfigChildrenValue(ValueCollection, Path & "/TerminalIDList")
+        Return True
+    End Function
+
+#End Region
+
 #Region "事件"
 
     ''' <summary>

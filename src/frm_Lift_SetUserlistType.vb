@@ -31,7 +31,7 @@ Public Class frm_Lift_SetUserlistType
         If Me.IsHandleCreated Then
             ' The reply may arrive off the UI thread. An EventHandler passed to BeginInvoke gets
             ' the first array element as Sender. The reply is dropped if the form has no handle.
-            Me.BeginInvoke(New EventHandler(AddressOf HandleRead), New Object() {Ea})
+            Me.BeginInvoke(New EventHandler(AddressOf HandleRead), New Object() {Ea, Nothing})
         End If
     End Sub
     Private Sub HandleRead(ByVal Sender As Object, ByVal e As System.EventArgs)

@@ -124,7 +124,7 @@ Public Class frm_PasswordConfig
                         ' For an EventHandler with a single argument, BeginInvoke passes that
                         ' argument as sender. That is why InvokeDisplay casts sender back to
                         ' ExecuteArgz.
-                        Me.BeginInvoke(New EventHandler(AddressOf InvokeDisplay), New Object() {Ea})
+                        Me.BeginInvoke(New EventHandler(AddressOf InvokeDisplay), New Object() {Ea, Nothing})
                 End Select
             End If
         Catch ex As Exception

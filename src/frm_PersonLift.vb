@@ -115,7 +115,7 @@ Public Class frm_PersonLift
     ''' Rows are matched by index, not by UserID, so after a reload the same positions are selected
     ''' even if the rows have moved.
     ''' </summary>
-    Public Sub LoadData() Implements IForm.LoadData
+    Public Sub LoadData()
 
         '记录选择的行号
         Dim RowsIndex As New List(Of Integer)

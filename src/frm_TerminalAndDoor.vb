@@ -310,7 +310,7 @@ Public Class frm_TerminalAndDoor
                 ' Name must hold the door's ID. AfterSelect passes CInt(Node.Name) to
                 ' GetOneDoorByDoorID.
                 treeNode.Name = NewDoor.DoorID
-                treeNode.Tag = Para.DepartmentLevel.Level3
+                treeNode.Tag = CInt(Para.DepartmentLevel.Level3)
                 DepCtr.SelectedNode.Nodes.Add(treeNode)
                 DepCtr.SelectedNode.Expand()
             Else
@@ -419,7 +419,7 @@ Public Class frm_TerminalAndDoor
             Case SemacV14.Define.CommandType.GetSystemParameter
                 ' BeginInvoke runs the display on the form's thread and returns at once, so the
                 ' next request goes out without waiting for the controls to update.
-                Me.BeginInvoke(New EventHandler(AddressOf DisplayTerminalPara), New Object() {Ea})
+                Me.BeginInvoke(New EventHandler(AddressOf DisplayTerminalPara), New Object() {Ea, Nothing})
                 ReadTerminal()
             Case SemacV14.Define.CommandType.GetDoorSetting
                 RemoveHandler SemacV14.Service.Events.OnEntityDataArrivalEvent, AddressOf HandleGetInfoObject
