@@ -60,7 +60,10 @@ Namespace SemacV14
             If user Is Nothing Then Return EventAndAlarmCode.UnknownCard
             If Not user.EnabledStatus Then Return EventAndAlarmCode.CardDisabled
             If user.CheckExpire AndAlso (Clock.Date < user.ExpiredFrom.Date OrElse Clock.Date > user.ExpiredTo.Date) Then Return EventAndAlarmCode.CardExpired
-            For Each g In {user.Group01, user.Group02, user.Group03, user.Group04}
+            Dim userGroups = {user.Group01, user.Group02, user.Group03, user.Group04}
+            ' Group 1 is the terminal's own always-open group (never uploaded): group N set to 1 opens door N.
+            If userGroups(door - 1) = 1 OrElse isLift AndAlso userGroups.Contains(1) Then Return EventAndAlarmCode.CardAccessGranted
+            For Each g In userGroups
                 If g <> 0 AndAlso Groups.ContainsKey(g) AndAlso (isLift OrElse Groups(g).CanOpen(door)) Then Return EventAndAlarmCode.CardAccessGranted
             Next
             Return EventAndAlarmCode.NoAccessRight
