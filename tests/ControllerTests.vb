@@ -355,6 +355,75 @@ Public Class ControllerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheOfflineLiftListsPersonsWithTheirFloorsSetsFloorsInABatchAndWritesThemToACardAndBack()
+        For Each P In {"901,N'王五','90101'", "902,N'赵六','90201'", "903,N'王七','90301'"}
+            DBCommon.ExecuteNonQuery("insert into Persons(UserID,UserName,CardNo,DepType,LiftGroup,CheckExpire,CardExpireFrom,CardExpireDate,CardState,PersonalPassword,Department) values(" & P & ",0,0,0,'20200101','20990101',1,'','0')")
+        Next
+        DBCommon.ExecuteNonQuery("insert into PersonFloorAccession(UserID,FloorData) values(901,0x000101)")
+        Dim Folder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString("N"))).FullName
+        IO.File.WriteAllText(IO.Path.Combine(Folder, "a.card"), "serial 90301" & vbLf)
+        Environment.SetEnvironmentVariable("CARDREADER_DIR", Folder)
+        Dim Frm = Host(New frm_PersonLift)
+        Using Frm.Parent
+            Dim Grid = Find(Of DataGridView)(Frm, "DataGridView1")
+            Dim Floors = Find(Of CheckedListBox)(Frm, "CheckedListBox1")
+            Dim Choose = Sub(Names As String())
+                             Grid.ClearSelection()
+                             For Each Row As DataGridViewRow In Grid.Rows
+                                 Row.Selected = Names.Contains(CStr(Row.Cells("UserName").Value))
+                             Next
+                         End Sub
+            Assert.Equal(3, Grid.Rows.Count)
+            Choose({"王五"})
+            Assert.Equal({"2", "3"}, Floors.CheckedItems.Cast(Of String))
+
+            Click(Frm, "btn_Find_Click")
+            Using Search = Application.OpenForms.OfType(Of frmFind).Single
+                Find(Of ComboBox)(Search, "cbo_Name").SelectedValue = "UserName"
+                Find(Of TextBox)(Search, "txt_value").Text = "王"
+                Click(Search, "btn_Find_Click")
+            End Using
+            Assert.Equal({"王五", "王七"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(R) CStr(R.Cells("UserName").Value)))
+
+            Choose({"王五", "王七"})
+            Dim Said As New List(Of String), Card As New List(Of String)
+            Using OnDialog(Of frm_PersonLift_BatchModify)(Function(D) True,
+                                                           Sub(D)
+                                                               Dim Ticks = Find(Of CheckedListBox)(D, "CheckedListBox1")
+                                                               Dim Tick = Sub(Checked As Integer()) Enumerable.Range(0, Ticks.Items.Count).ToList.ForEach(Sub(I) Ticks.SetItemChecked(I, Checked.Contains(I)))
+                                                               Tick({3, 4})
+                                                               Said.AddRange(Click(D, "btn_WriteCard_Click"))
+                                                               Tick({})
+                                                               Said.AddRange(Click(D, "btn_ReadCard_Click"))
+                                                               Card.AddRange(Ticks.CheckedItems.Cast(Of String))
+                                                               Said.AddRange(Click(D, "btnRead_Click"))
+                                                           End Sub)
+                Said.AddRange(Click(Frm, "btn_ModifyBatch_Click"))
+            End Using
+            Assert.Equal({"写入成功"}, Said)
+            Assert.Equal({"4", "5"}, Card)
+            Assert.Equal({"4", "5"}, Floors.CheckedItems.Cast(Of String))
+            Assert.Equal(2, Count("PersonFloorAccession where UserID in (901,903)"))
+
+            Choose({"王七"})
+            Using OnDialog(Of frm_PersonLift_BatchModify)(Function(D) True,
+                                                           Sub(D)
+                                                               Dim Ticks = Find(Of CheckedListBox)(D, "CheckedListBox1")
+                                                               For I = 0 To Ticks.Items.Count - 1
+                                                                   Ticks.SetItemChecked(I, False)
+                                                               Next
+                                                               Click(D, "btnRead_Click")
+                                                           End Sub)
+                Click(Frm, "btn_ModifyBatch_Click")
+            End Using
+            Assert.Equal(0, Count("PersonFloorAccession where UserID=903"))
+            Assert.Equal(1, Count("PersonFloorAccession where UserID=901"))
+        End Using
+        Environment.SetEnvironmentVariable("CARDREADER_DIR", Nothing)
+        IO.Directory.Delete(Folder, True)
+    End Sub
+
     ''' <summary>Types File into Mono's save dialog (its owner's file name box) and confirms it.</summary>
     Private Shared Sub SaveAs(ByVal Dialog As Form, ByVal File As String)
         Const Flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
