@@ -77,14 +77,15 @@ Public Class AsyncExecuteControl
         If Not _CurrentIndex > _CmdList.Count - 1 Then
             '说明还要继续发数据
             _CmdType = _CmdList(_CurrentIndex).CommandType
-            Service.SendingQueue.Send(_CmdList(_CurrentIndex))
             If IsNothing(CheckTimer) Then
                 ' The timer is restarted for every command, so the timeout covers a single reply,
-                ' not the whole batch.
+                ' not the whole batch. It runs before the send: a reply can finish the row (and
+                ' release the timer) on another thread before Send returns.
                 CheckTimer = New System.Threading.Timer(AddressOf CheckTimeOut, Nothing, _intTimeout, _intTimeout)
             Else
                 CheckTimer.Change(_intTimeout, _intTimeout)
             End If
+            Service.SendingQueue.Send(_CmdList(_CurrentIndex))
         Else
             ' After a type-6 reply the batch holds one request per returned ID, and the result
             ' becomes that total.
