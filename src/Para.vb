@@ -52,6 +52,8 @@ Public Class Para
     Public Delegate Sub EmptyHandler()
 #End Region
 #Region "常量定义"
+    Public Const LastPrice As String = "现价" '交房日期已到，按现价（frm_HouseAndOwner）
+    Public Const NoLastPrice As String = "原价"
     Public Enum DepartmentLevel
         Department = 0  '部门为父节点
         Level1 = 1      '一级栏目
@@ -96,6 +98,9 @@ Public Class Para
     Public Enum CapturedImageMonitorType
         Text = 0
         CapturedImage = 1
+    End Enum
+    Public Enum eCAPTURED_IMAGE_MONITOR_TYPE
+        realtime = CapturedImageMonitorType.Text
     End Enum
     Public Enum SysParaType
         SysSettings = 0 '系统参数

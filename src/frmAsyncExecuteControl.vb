@@ -79,8 +79,8 @@ Public Class AsyncExecuteControl
             _CmdType = _CmdList(_CurrentIndex).CommandType
             If IsNothing(CheckTimer) Then
                 ' The timer is restarted for every command, so the timeout covers a single reply,
-                ' not the whole batch. It runs before the send: a reply can finish the row (and
-                ' release the timer) on another thread before Send returns.
+                ' not the whole batch. It is armed before the send, so that a reply finishing the
+                ' row at once releases it.
                 CheckTimer = New System.Threading.Timer(AddressOf CheckTimeOut, Nothing, _intTimeout, _intTimeout)
             Else
                 CheckTimer.Change(_intTimeout, _intTimeout)
