@@ -22,17 +22,20 @@ Public Class ControllerTests
 
     ''' <summary>
     ''' Once a dialog of type F opens (from inside Click's modal loop) and Ready holds for it, runs
-    ''' Act on it once, as the operator would. A message box that Act's own Click meets may be
-    ''' answered by the outer Click's timer, so tests gather both lists.
+    ''' Act on it once, as the operator would, and disposes it with the timer (the program leaves its
+    ''' dialogs to the finalizer). A message box that Act's own Click meets may be answered by the
+    ''' outer Click's timer, so tests gather both lists.
     ''' </summary>
     Private Shared Function OnDialog(Of F As Form)(ByVal Ready As Func(Of F, Boolean), ByVal Act As Action(Of F)) As Timer
         Dim T As New Timer With {.Interval = 50}
+        Dim Acted As F = Nothing
         AddHandler T.Tick, Sub()
-                               Dim Dlg = Application.OpenForms.OfType(Of F).FirstOrDefault(Function(D) D.Visible AndAlso Ready(D))
-                               If Dlg Is Nothing Then Exit Sub
+                               Acted = Application.OpenForms.OfType(Of F).FirstOrDefault(Function(D) D.Visible AndAlso Ready(D))
+                               If Acted Is Nothing Then Exit Sub
                                T.Stop()
-                               Act(Dlg)
+                               Act(Acted)
                            End Sub
+        AddHandler T.Disposed, Sub() If Acted IsNot Nothing Then Acted.Dispose()
         T.Start()
         Return T
     End Function
