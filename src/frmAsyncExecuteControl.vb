@@ -297,6 +297,7 @@ Public Class AsyncExecuteControl
     End Sub
     Public Sub CheckTimeOut(ByVal obj As Object)
         InvokeNoteString("Error:Request timeout!", Nothing)
+        DoRelease()
         InvokeFinished(Nothing, Nothing)
     End Sub
     ''' <summary>

@@ -150,6 +150,7 @@ Public Class ControllerTests
             T.WaitFor("CMD RealtimeTransactionAck OK")
             T.Send("ALARM 2 DoorForcedOpen")
             T.WaitFor("CMD RealtimeTransactionAck OK")
+            Assert.True(Until(Function() Count("DoorLog where TerminalID=73") = 2))
             DBCommon.ExecuteNonQuery("delete from DoorLog")
             Dim Centre = Host(New frm_ControlCenter)
             Using Centre.Parent

@@ -52,12 +52,14 @@ Public Class MonitorTests
     ''' </summary>
     Private Shared Function ClickWith(Of T As Form)(ByVal Screen As Control, ByVal Handler As String, ByVal Fill As Action(Of T), Optional ByVal File As String = Nothing, Optional ByVal Answer As DialogResult = DialogResult.Yes) As List(Of String)
         Dim Filled As Boolean = Fill Is Nothing
+        Dim Shown As T = Nothing
         Using Timer As New Timer With {.Interval = 50}, FileTimer As New Timer With {.Interval = 50}
             AddHandler Timer.Tick,
                 Sub()
                     Dim Dialog = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(F) F.Visible)
                     If Filled OrElse Dialog Is Nothing Then Return
                     Filled = True
+                    Shown = Dialog
                     Fill(Dialog)
                     If Dialog.DialogResult = DialogResult.None Then Dialog.Close()
                 End Sub
@@ -72,7 +74,12 @@ Public Class MonitorTests
                 End Sub
             Timer.Start()
             If File IsNot Nothing Then FileTimer.Start()
-            Return Click(Screen, Handler, Answer)
+            ' A dialog left to the finalizer takes Mono down at the end of the run.
+            Try
+                Return Click(Screen, Handler, Answer)
+            Finally
+                If Shown IsNot Nothing Then Shown.Dispose()
+            End Try
         End Using
     End Function
 
@@ -108,13 +115,13 @@ Public Class MonitorTests
 
     <Fact>
     Public Sub TheGateMonitorShowsASwipeAtItsDoorWithTheSnapshotIgnoresOtherDoorsAndOpensItsDoorsAndBarriers()
-        AddDoor(8101, 81, 1) : AddDoor(8102, 81, 2) : AddDoor(8103, 81, 3, 1) : AddDoor(8104, 81, 4, 1) : AddDoor(8201, 82, 1)
+        AddDoor(9101, 91, 1) : AddDoor(9102, 91, 2) : AddDoor(9103, 91, 3, 1) : AddDoor(9104, 91, 4, 1) : AddDoor(9201, 92, 1)
         Dim House As String = Module1.DBStore.AddOwnerDepartment(New DBData.CommonDepartment With {.Department = "阳光小区", .DType = Para.DepartmentLevel.Department})
         DBCommon.ExecuteNonQuery("insert into Persons(UserID,UserName,CardNo,CheckExpire,CardState,Department,DepType) values(5,N'张三','12345678',0,1,'" & House & "',1)")
         Dim Screen = Open(New frm_Monitor_Door With {.Tag = 401})
-        Using T = LineClient.Connect(81), Other = LineClient.Connect(82, False)
-            Dim Register As New SemacV14.Request.RegisterModifyUserDataRequest(81) With {.UserID = 5, .CardNo = "12345678", .EnabledStatus = True, .Group01 = 251}
-            Assert.True(New ExecuteOneCommand(New SemacV14.Service.ExecuteArgz(Terminal.GetChannelID(81), Register)).SendAndReceive.IsCompleted)
+        Using T = LineClient.Connect(91), Other = LineClient.Connect(92, False)
+            Dim Register As New SemacV14.Request.RegisterModifyUserDataRequest(91) With {.UserID = 5, .CardNo = "12345678", .EnabledStatus = True, .Group01 = 251}
+            Assert.True(New ExecuteOneCommand(New SemacV14.Service.ExecuteArgz(Terminal.GetChannelID(91), Register)).SendAndReceive.IsCompleted)
             ClickWith(Of frm_Monitor_Door_Setting)(Screen, "btnSetting_Click",
                 Sub(D)
                     For Each Combo In {"cmbInDoor", "cmbInCar"}
@@ -127,15 +134,15 @@ Public Class MonitorTests
                 End Sub)
             Dim Box = Function(Name As String) Find(Of TextBox)(Screen, Name).Text
             Other.Send("SWIPE 1 999")
-            Assert.True(Pump(Function() Count("DoorCaptured where TerminalID=82") = 1))
+            Assert.True(Pump(Function() Count("DoorCaptured where TerminalID=92") = 1))
             Application.DoEvents()
             Assert.Equal("", Box("txtCardNoU"))
             T.Send("SWIPE 1 12345678 IN")
             Assert.True(Pump(Function() Box("txtCardNoU") = "12345678"))
-            Assert.Equal({"张三", "5", "阳光小区", "进", "刷卡开门", "门8101"}, {"txtUserNameU", "txtUserIDU", "txtAddressU", "txtInOutU", "txtEventU", "txtDoorU"}.Select(Box))
+            Assert.Equal({"张三", "5", "阳光小区", "进", "刷卡开门", "门9101"}, {"txtUserNameU", "txtUserIDU", "txtAddressU", "txtInOutU", "txtEventU", "txtDoorU"}.Select(Box))
             Assert.NotNull(Find(Of PictureBox)(Screen, "picUserCap").Image)
             T.Send("SWIPE 3 12345678")
-            Assert.True(Pump(Function() Box("txtDoorC") = "门8103"))
+            Assert.True(Pump(Function() Box("txtDoorC") = "门9103"))
             Assert.Equal({"张三", "12345678"}, {Box("txtUserNameC"), Box("txtCardNoC")})
             Assert.NotNull(Find(Of PictureBox)(Screen, "picInCar").Image)
             For Each Gate In {({"btnInDoor_Click", "1"}), ({"btnOutDoor_Click", "2"}), ({"btnInCar_Click", "3"}), ({"btnOutCar_Click", "4"})}
@@ -213,15 +220,15 @@ Public Class MonitorTests
 
     <Fact>
     Public Sub TheMapMonitorAnimatesAndPopsUpTheSelectedEventsOpensADoorAndGreysAnOfflineTerminal()
-        AddDoor(7301, 73, 1) : AddDoor(7302, 73, 2)
+        AddDoor(9301, 93, 1) : AddDoor(9302, 93, 2)
         Dim Photo As New IO.MemoryStream
         Using Bmp As New Drawing.Bitmap(400, 300)
             Bmp.Save(Photo, Drawing.Imaging.ImageFormat.Png)
         End Using
         Module1.DBStore.AddMap(New DBData.MapEntity With {.Name = "一楼", .Photo = Photo.ToArray}, New List(Of DBData.MapPointEntity) From {
-            New DBData.MapPointEntity With {.DoorID = 7301, .X = 10, .Y = 10}, New DBData.MapPointEntity With {.DoorID = 7302, .X = 200, .Y = 100}})
+            New DBData.MapPointEntity With {.DoorID = 9301, .X = 10, .Y = 10}, New DBData.MapPointEntity With {.DoorID = 9302, .X = 200, .Y = 100}})
         Dim Screen = Open(New frm_Monitor_Map With {.Tag = 402})
-        Using T = LineClient.Connect(73, False)
+        Using T = LineClient.Connect(93, False)
             ClickWith(Of frm_Monitor_Map_Setting)(Screen, "btn_Setting_Tool_Click",
                 Sub(D)
                     Find(Of ComboBox)(D, "cbo_DoorIconSize").SelectedIndex = 3
@@ -256,9 +263,9 @@ Public Class MonitorTests
 
     <Fact>
     Public Sub TheTextMonitorListsTheChosenEventsNewestFirstUpToItsLimitColouredAndPrintsAndExports()
-        AddDoor(7401, 74, 1)
+        AddDoor(9401, 94, 1)
         Dim Screen = Open(New frm_Monitor_Text With {.Tag = 403})
-        Using T = LineClient.Connect(74, False)
+        Using T = LineClient.Connect(94, False)
             ClickWith(Of frm_Monitor_Text_Setting)(Screen, "btn_Setting_Tool_Click",
                 Sub(D)
                     Find(Of NumericUpDown)(D, "nup_MaxRecordAmount").Value = 2
@@ -274,7 +281,7 @@ Public Class MonitorTests
             Next
             Assert.True(Pump(Function() Grid.Rows.Count = 2 AndAlso CStr(Grid.Rows(0).Cells("CardNo").Value) = "703"))
             Assert.Equal({"703", "702"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(R) CStr(R.Cells("CardNo").Value)))
-            Assert.Equal({"门7401", "未登记卡"}, {Grid.Rows(0).Cells("DoorName").Value, Grid.Rows(0).Cells("EventDescription").Value})
+            Assert.Equal({"门9401", "未登记卡"}, {Grid.Rows(0).Cells("DoorName").Value, Grid.Rows(0).Cells("EventDescription").Value})
             Assert.Equal(Color.Red.ToArgb, Grid.Rows(1).DefaultCellStyle.BackColor.ToArgb)
 
             Dim Preview As String = Nothing
