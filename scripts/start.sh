@@ -36,6 +36,16 @@ fi
 if ! (exec 3<>/dev/tcp/127.0.0.1/7070) 2>/dev/null; then
   dotnet stubs/SmsGateway/bin/Debug/net10.0/SmsGateway.dll --port 7070 --log "$data/sms.log" > "$data/smsgateway.log" 2>&1 &
 fi
+# WeChat service (issue 19): hosts entries and MariaDB with wpm, then the gateway stand-in on the configured
+# WeChat/Port unless something listens there. Requests typed into $data/wechat.in go to the program; the
+# gateway's output is in $data/wechat.log. Its app id and key: WECHAT_APPID, WECHAT_KEY.
+. scripts/wechat.sh
+wport=$(python3 -c 'import sys, xml.etree.ElementTree as ET; print(ET.parse(sys.argv[1]).getroot().findtext("WeChat/Port") or 9001)' src/bin/Debug/Config.xml)
+if ! (exec 3<>/dev/tcp/127.0.0.1/"$wport") 2>/dev/null; then
+  mkdir -p "$data" && touch "$data/wechat.in"
+  tail -n 0 -f "$data/wechat.in" | dotnet stubs/WeChatGateway/bin/Debug/net10.0/WeChatGateway.dll --port "$wport" \
+    --appid "${WECHAT_APPID:-test}" --key "${WECHAT_KEY:-YOUR_APP_KEY}" > "$data/wechat.log" 2>&1 &
+fi
 export LANG=zh_CN.UTF-8 MONO_IOMAP=all
 # The program's folder is its working directory, as when started on Windows (frm_InputExcel's help folder);
 # stubs/Explorer stands in for the Windows file browser.
