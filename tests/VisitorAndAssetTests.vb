@@ -90,7 +90,7 @@ Public Class VisitorTests
         Return True
     End Function
 
-    ''' <summary>A visitor as 访客登记 signs one in: typed, host 王五, no companions.</summary>
+    ''' <summary>A visitor signed in as 访客登记 does it: name and card typed, host 王五, the companions by name.</summary>
     Private Function SignIn(ByVal Name As String, ByVal CardNo As String, ParamArray Companions As String()) As frm_Visitor_Add
         Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
         Find(Of TextBox)(Add, "txtUserName_V").Text = Name
