@@ -36,11 +36,13 @@ if [ -z "${SMSGATEWAY_PORT:-}" ]; then
   dotnet stubs/SmsGateway/bin/Debug/net10.0/SmsGateway.dll --port "$SMSGATEWAY_PORT" --log "$SMSGATEWAY_LOG" > "$work/smsgateway.log" 2>&1 &
   hosts="${hosts:-} $!"
 fi
-trap 'kill $server ${writer:-} ${hosts:-} 2>/dev/null || true' EXIT
 for p in "$SMTP_PORT" "$SMSGATEWAY_PORT"; do
   for _ in $(seq 1 100); do (exec 3<>"/dev/tcp/127.0.0.1/$p") 2>/dev/null && break; sleep 0.2; done
 done
 export SMTP_PORT SMTP_MAILDIR SMSGATEWAY_PORT SMSGATEWAY_LOG
+# WeChat service (issue 19): hosts entries, MariaDB with wpm (stopped again when started here).
+. scripts/wechat.sh
+trap 'kill $server ${writer:-} ${hosts:-} 2>/dev/null || true; [ -z "$wpm_started" ] || service mariadb stop > /dev/null' EXIT
 runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48" -name xunit.console.exe)
 status=0
 SQLSERVER_PORT=$port LANG=zh_CN.UTF-8 MONO_IOMAP=all LD_PRELOAD=$PWD/stubs/SerialCardWriter/bin/modemlines.so xvfb-run -a mono "$runner" tests/bin/Debug/Solledex.Tests.dll \
