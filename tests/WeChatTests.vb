@@ -11,7 +11,7 @@ Imports Solledex
 ''' of its own (urlser), so a gateway the start script left on port 80 is no matter.
 ''' </summary>
 Public Class WeChatTests
-    Implements IDisposable
+    Implements IDisposable, IClassFixture(Of MainWindow)
 
     Private G As New Gateway("KEY19")
     Private Service As frm_wxsetting
@@ -23,7 +23,7 @@ Public Class WeChatTests
     Public Sub Dispose() Implements IDisposable.Dispose
         If Service IsNot Nothing Then Service.Close()
         G.Dispose()
-        For Each F In Application.OpenForms.Cast(Of Form).ToList
+        For Each F In Application.OpenForms.Cast(Of Form).Where(Function(X) Not TypeOf X Is MainForm).ToList
             F.Close()
         Next
     End Sub
