@@ -9,6 +9,8 @@ data=${SOLLEDEX_DATA:-$HOME/.solledex/data}
 db=$(python3 -c 'import sys, xml.etree.ElementTree as ET; print(ET.parse(sys.argv[1]).getroot().findtext("Connection/DatabaseName"))' src/bin/Debug/Config.xml)
 if ! (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; then
   mkdir -p "$data"
+  # A database created here empty gets its schema from the program's start (DBHelp.ini, while this setting is not 1).
+  [ -f "$data/$db.db" ] || python3 -c 'import sys, xml.etree.ElementTree as ET; t = ET.parse(sys.argv[1]); t.getroot().find("Application/IsDatabaseUpdated").text = "0"; t.write(sys.argv[1], encoding="utf-8", xml_declaration=True)' src/bin/Debug/Config.xml
   dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll --port 1433 --data "$data" --create "$db" > "$data/sqlserver.log" 2>&1 &
   for _ in $(seq 1 100); do grep -q listening "$data/sqlserver.log" && break; sleep 0.2; done
 fi
