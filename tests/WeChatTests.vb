@@ -7,8 +7,9 @@ Imports Solledex
 ''' <summary>
 ''' The WeChat service as the program joins it: frm_wxsetting connected to the gateway stand-in
 ''' (stubs/WeChatGateway) on loopback, requests typed on the gateway's console, the screens hosted as
-''' MainForm hosts them. Each test has a fresh database and a gateway of its own, its web service on a port
-''' of its own (urlser), so a gateway the start script left on port 80 is no matter.
+''' MainForm hosts them, with the program started (MainWindow), whose status bar frm_wxsetting writes. Each test
+''' has a fresh database and a gateway of its own, its web service on a port of its own (urlser), so a gateway the
+''' start script left on port 80 is no matter.
 ''' </summary>
 Public Class WeChatTests
     Implements IDisposable, IClassFixture(Of MainWindow)
