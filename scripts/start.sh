@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Starts the program here: the SQL Server stand-in on 127.0.0.1:1433 (unless something already listens there),
-# creating the configured database empty on a first run, then Solledex under Mono (inside xvfb-run without a display).
+# creating the configured database empty on a first run (the program builds its schema), the other hosts the program
+# reaches, then Solledex under Mono (inside xvfb-run without a display).
 set -euo pipefail
 cd "$(dirname "$0")/.."
 [ -f src/bin/Debug/Solledex.exe ] || dotnet build Solledex.slnx -nologo -v q
@@ -8,6 +9,8 @@ data=${SOLLEDEX_DATA:-$HOME/.solledex/data}
 db=$(python3 -c 'import sys, xml.etree.ElementTree as ET; print(ET.parse(sys.argv[1]).getroot().findtext("Connection/DatabaseName"))' src/bin/Debug/Config.xml)
 if ! (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; then
   mkdir -p "$data"
+  # A database created here empty gets its schema from the program's start (DBHelp.ini, while this setting is not 1).
+  [ -f "$data/$db.db" ] || python3 -c 'import sys, xml.etree.ElementTree as ET; t = ET.parse(sys.argv[1]); t.getroot().find("Application/IsDatabaseUpdated").text = "0"; t.write(sys.argv[1], encoding="utf-8", xml_declaration=True)' src/bin/Debug/Config.xml
   dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll --port 1433 --data "$data" --create "$db" > "$data/sqlserver.log" 2>&1 &
   for _ in $(seq 1 100); do grep -q listening "$data/sqlserver.log" && break; sleep 0.2; done
 fi
@@ -25,6 +28,18 @@ if [ ! -e /dev/ttyUSB-solledex ]; then
   socat pty,link=/dev/ttyUSB-solledex,raw,echo=0 EXEC:"dotnet stubs/SerialCardWriter/bin/Debug/net10.0/SerialCardWriter.dll $SERIALCARD_FILE" 2> "$HOME/.solledex/serialcard.log" &
   for _ in $(seq 1 50); do [ -e /dev/ttyUSB-solledex ] && break; sleep 0.1; done
 fi
+# --- The parking module stand-in on 127.0.0.1:10001 (unless something listens there); the commands it receives are
+# printed into ~/.solledex/parking.log.
+if ! (exec 3<>/dev/tcp/127.0.0.1/10001) 2>/dev/null; then
+  dotnet stubs/ParkingModule/bin/Debug/net10.0/ParkingModule.dll 10001 >> "$HOME/.solledex/parking.log" 2>&1 &
+fi
+# A Chinese locale the machine really has, and a CJK font (both made or installed only when missing; needs root).
+locale -a | grep -qix 'zh_CN.utf8' || localedef -i zh_CN -f UTF-8 zh_CN.UTF-8
+fc-list :lang=zh | grep -q . || apt-get install -y --no-install-recommends fonts-wqy-zenhei
+# The fingerprint scanner's folder: its newest image is the finger on the scanner.
+export SUPREMA_FINGER_DIR=${SUPREMA_FINGER_DIR:-$HOME/.solledex/finger}
+mkdir -p "$SUPREMA_FINGER_DIR"
+# ---
 export LD_PRELOAD=$PWD/stubs/SerialCardWriter/bin/modemlines.so
 # Mail and SMS (issue 18): Debian's aiosmtpd on 127.0.0.1:2525 keeps each mail in the Maildir $data/mail; the SMS
 # gateway stand-in on 127.0.0.1:7070 appends each message to $data/sms.log. Each starts unless its port answers.
