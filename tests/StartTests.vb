@@ -70,8 +70,10 @@ Public Class StartTests
     ''' </summary>
     Friend Shared Function Operate(ByVal Act As Action(Of Form), ParamArray Skip As Form()) As Timer
         Dim Watch As New Timer With {.Interval = 50}
+        ' windows already showing (other tests' hosts) are not the operator's to answer
+        Dim Open = Application.OpenForms.Cast(Of Form).Where(Function(X) X.Visible).Concat(Skip).ToList
         AddHandler Watch.Tick, Sub()
-                                   For Each F In Application.OpenForms.Cast(Of Form).Where(Function(X) X.Visible AndAlso X.Enabled AndAlso X.TopLevel AndAlso Not Skip.Contains(X) AndAlso X.GetType.Name <> "MessageBoxForm").ToList
+                                   For Each F In Application.OpenForms.Cast(Of Form).Where(Function(X) X.Visible AndAlso X.Enabled AndAlso X.TopLevel AndAlso Not Open.Contains(X) AndAlso X.GetType.Name <> "MessageBoxForm").ToList
                                        Act(F)
                                    Next
                                End Sub
