@@ -67,7 +67,7 @@ Public Class ControlTests
             Floors.SetValueForWrite(New Byte() {0, 1, 1})
             Dim Person As New Owner With {.UserID = 50, .UserName = "李四", .CardState = 1}
             Person.LiftGroup = Module1.DBStore.GetOneLiftGroupID(Floors.GetFloorData, Floors.GetFloorString)
-            Doors.UploadPersonToTerminal(Person)
+            Doing(Sub() Doors.UploadPersonToTerminal(Person))
             Assert.StartsWith("CMD RegisterModifyUserData OK User 50", T41.WaitFor("CMD RegisterModifyUserData"))
             T42.WaitFor("CMD SetAccessibleFloorForSpecifiedGroup OK Group " & Person.LiftGroup & " floors set")
             Assert.StartsWith("CMD RegisterModifyUserData OK User 50", T42.WaitFor("CMD RegisterModifyUserData"))

@@ -12,34 +12,6 @@ Public Class ControllerTests
         NewDatabase()
     End Sub
 
-    ''' <summary>Waits for Condition while the screens handle their posted calls.</summary>
-    Private Shared Function Pump(ByVal Condition As Func(Of Boolean)) As Boolean
-        Return Until(Function()
-                         Application.DoEvents()
-                         Return Condition()
-                     End Function)
-    End Function
-
-    ''' <summary>
-    ''' Once a dialog of type F opens (from inside Click's modal loop) and Ready holds for it, runs
-    ''' Act on it once, as the operator would, and disposes it with the timer (the program leaves its
-    ''' dialogs to the finalizer). A message box that Act's own Click meets may be answered by the
-    ''' outer Click's timer, so tests gather both lists.
-    ''' </summary>
-    Private Shared Function OnDialog(Of F As Form)(ByVal Ready As Func(Of F, Boolean), ByVal Act As Action(Of F)) As Timer
-        Dim T As New Timer With {.Interval = 50}
-        Dim Acted As F = Nothing
-        AddHandler T.Tick, Sub()
-                               Acted = Application.OpenForms.OfType(Of F).FirstOrDefault(Function(D) D.Visible AndAlso Ready(D))
-                               If Acted Is Nothing Then Exit Sub
-                               T.Stop()
-                               Act(Acted)
-                           End Sub
-        AddHandler T.Disposed, Sub() If Acted IsNot Nothing Then Acted.Dispose()
-        T.Start()
-        Return T
-    End Function
-
     Private Shared Function Text(ByVal Screen As Control, ByVal Name As String) As String
         Return Find(Of Control)(Screen, Name).Text
     End Function
@@ -81,9 +53,7 @@ Public Class ControllerTests
 
                 Find(Of ComboBox)(Frm, "cbo_AntiPassBack").SelectedIndex = 1
                 Find(Of TextBox)(Frm, "txt_AntiPassBack_Time").Text = "5"
-                Using OnDialog(Of frm_AsyncExecuteCommand)(Function(D) D.Text = "执行完成", Sub(D) D.Close())
-                    Assert.Empty(Click(Frm, "btnUpdateTerminal_Click"))
-                End Using
+                Assert.Empty(ClickWith(Of frm_AsyncExecuteCommand)(Frm, "btnUpdateTerminal_Click", Sub(D) D.Close(), Ready:=Function(D) D.Text = "执行完成"))
                 T.WaitFor("CMD ConfigureSystemParameter OK Rebooting")
                 Assert.True(Until(Function() Not Terminal.IsAlive(61)))
             End Using
@@ -198,24 +168,20 @@ Public Class ControllerTests
             Using Centre.Parent
                 SelectRows(Centre, 75)
                 Dim Read As New List(Of String)
-                Using OnDialog(Of frm_PasswordConfig)(Function(D) Find(Of Button)(D, "btn_OK_Logon").Enabled,
-                                                       Sub(D)
-                                                           Read.Add(Text(D, "txt_UserNameLogon_Admin"))
-                                                           Find(Of TextBox)(D, "txt_PasswordLogon_Admin").Text = "9999"
-                                                           Click(D, "btn_OK_Logon_Click")
-                                                       End Sub)
-                    Click(Centre, "btn_PasswordConfig_Click")
-                End Using
+                ClickWith(Of frm_PasswordConfig)(Centre, "btn_PasswordConfig_Click",
+                    Sub(D)
+                        Read.Add(Text(D, "txt_UserNameLogon_Admin"))
+                        Find(Of TextBox)(D, "txt_PasswordLogon_Admin").Text = "9999"
+                        Click(D, "btn_OK_Logon_Click")
+                    End Sub, Ready:=Function(D) Find(Of Button)(D, "btn_OK_Logon").Enabled)
                 T.WaitFor("CMD SetWebLogonPassword OK Administrator password set")
-                Using OnDialog(Of frm_PasswordConfig)(Function(D) Find(Of Button)(D, "btn_OK_Access").Enabled,
-                                                       Sub(D)
-                                                           Read.Add(Text(D, "txt_PasswordLogon_Admin"))
-                                                           Find(Of TextBox)(D, "txt_AccessPassword_Admin").Text = "123"
-                                                           Find(Of TextBox)(D, "txt_AccessPassword_Common").Text = "456"
-                                                           Click(D, "btn_OK_Access_Click")
-                                                       End Sub)
-                    Click(Centre, "btn_PasswordConfig_Click")
-                End Using
+                ClickWith(Of frm_PasswordConfig)(Centre, "btn_PasswordConfig_Click",
+                    Sub(D)
+                        Read.Add(Text(D, "txt_PasswordLogon_Admin"))
+                        Find(Of TextBox)(D, "txt_AccessPassword_Admin").Text = "123"
+                        Find(Of TextBox)(D, "txt_AccessPassword_Common").Text = "456"
+                        Click(D, "btn_OK_Access_Click")
+                    End Sub, Ready:=Function(D) Find(Of Button)(D, "btn_OK_Access").Enabled)
                 Assert.Equal({"admin", "9999"}, Read)
                 T.WaitFor("CMD ChangeAdminCommonPassword OK Administrator password set")
                 T.WaitFor("CMD ChangeAdminCommonPassword OK Common password set")
@@ -230,32 +196,27 @@ Public Class ControllerTests
             Using Centre.Parent
                 Dim Said As New List(Of String)
                 For Each Setting In {"btn_AutoDownloadRecordSetting_Click:30", "btn_AutoSyncDateTimeSetting_Click:60"}
-                    Using OnDialog(Of Form)(Function(D) D.Controls.ContainsKey("AutoRunSettingControl1"),
-                                            Sub(D)
-                                                Dim Ctl = Find(Of AutoRunSettingControl)(D, "AutoRunSettingControl1")
-                                                Ctl.IsEnabled = True
-                                                Ctl.Interval = "0"
-                                                Said.AddRange(Click(D, "btnOK_Click"))
-                                                Ctl.Interval = Setting.Split(":"c)(1)
-                                                Ctl.IsFromSelectedTerminal = True
-                                                Dim List = Find(Of CheckedListBox)(Ctl, "chk_TerminalList")
-                                                List.SetItemChecked(List.FindString("[76]"), True)
-                                                Click(D, "btnOK_Click")
-                                            End Sub)
-                        Said.AddRange(Click(Centre, Setting.Split(":"c)(0)))
-                    End Using
+                    Said.AddRange(ClickWith(Of Form)(Centre, Setting.Split(":"c)(0),
+                        Sub(D)
+                            Dim Ctl = Find(Of AutoRunSettingControl)(D, "AutoRunSettingControl1")
+                            Ctl.IsEnabled = True
+                            Ctl.Interval = "0"
+                            Said.AddRange(Click(D, "btnOK_Click"))
+                            Ctl.Interval = Setting.Split(":"c)(1)
+                            Ctl.IsFromSelectedTerminal = True
+                            Dim List = Find(Of CheckedListBox)(Ctl, "chk_TerminalList")
+                            List.SetItemChecked(List.FindString("[76]"), True)
+                            Click(D, "btnOK_Click")
+                        End Sub, Ready:=Function(D) D.Controls.ContainsKey("AutoRunSettingControl1")))
                 Next
                 Assert.Equal({"请输入 1 至 1440 之间的整数!", "请输入 1 至 1440 之间的整数!"}, Said)
                 Dim Shown As New List(Of String)
                 For Each Handler In {"btn_AutoDownloadRecordSetting_Click", "btn_AutoSyncDateTimeSetting_Click"}
-                    Using OnDialog(Of Form)(Function(D) D.Controls.ContainsKey("AutoRunSettingControl1"),
-                                            Sub(D)
-                                                Dim Ctl = Find(Of AutoRunSettingControl)(D, "AutoRunSettingControl1")
-                                                Shown.Add(Ctl.IsEnabled & " " & Ctl.Interval & " " & Ctl.IsFromSelectedTerminal & " " & String.Join(",", Ctl.ValueCollection.Values))
-                                                D.Close()
-                                            End Sub)
-                        Click(Centre, Handler)
-                    End Using
+                    ClickWith(Of Form)(Centre, Handler,
+                        Sub(D)
+                            Dim Ctl = Find(Of AutoRunSettingControl)(D, "AutoRunSettingControl1")
+                            Shown.Add(Ctl.IsEnabled & " " & Ctl.Interval & " " & Ctl.IsFromSelectedTerminal & " " & String.Join(",", Ctl.ValueCollection.Values))
+                        End Sub, Ready:=Function(D) D.Controls.ContainsKey("AutoRunSettingControl1"))
                 Next
                 Assert.Equal({"True 30 True 76", "True 60 True 76"}, Shown)
             End Using
@@ -270,13 +231,11 @@ Public Class ControllerTests
                 SelectRows(Centre, 77)
                 Dim Said As New List(Of String)
                 Try
-                    Using OnDialog(Of frm_Elevator_FirstFloor)(Function(D) True,
-                                                                Sub(D)
-                                                                    Find(Of NumericUpDown)(D, "nud_StartFloor").Value = -2
-                                                                    Said.AddRange(Click(D, "btnOK_Click"))
-                                                                End Sub)
-                        Said.AddRange(Click(Centre, "btn_Lift_SetFirstFloor_Click"))
-                    End Using
+                    Said.AddRange(ClickWith(Of frm_Elevator_FirstFloor)(Centre, "btn_Lift_SetFirstFloor_Click",
+                        Sub(D)
+                            Find(Of NumericUpDown)(D, "nud_StartFloor").Value = -2
+                            Said.AddRange(Click(D, "btnOK_Click"))
+                        End Sub))
                     Assert.Equal({"保存成功"}, Said)
                     Assert.Equal(-2, CInt(DBCommon.ExecuteScalar("select StartNumber from FloorStartNumber")))
                     Click(Centre, "btn_Lift_RemoteCall_Click", Input:="1")
@@ -287,15 +246,13 @@ Public Class ControllerTests
 
                 Dim Modes As New List(Of Boolean)
                 For Each Black In {True, False}
-                    Using OnDialog(Of frm_Lift_SetUserlistType)(Function(D) Find(Of Button)(D, "btnOK").Enabled,
-                                                                 Sub(D)
-                                                                     Modes.Add(Find(Of RadioButton)(D, "radBlacklist").Checked)
-                                                                     Find(Of RadioButton)(D, "radBlacklist").Checked = Black
-                                                                     Find(Of RadioButton)(D, "radWhitelist").Checked = Not Black
-                                                                     Click(D, "btnOK_Click")
-                                                                 End Sub)
-                        Click(Centre, "btn_Lift_SetLiftUserType_Click")
-                    End Using
+                    ClickWith(Of frm_Lift_SetUserlistType)(Centre, "btn_Lift_SetLiftUserType_Click",
+                        Sub(D)
+                            Modes.Add(Find(Of RadioButton)(D, "radBlacklist").Checked)
+                            Find(Of RadioButton)(D, "radBlacklist").Checked = Black
+                            Find(Of RadioButton)(D, "radWhitelist").Checked = Not Black
+                            Click(D, "btnOK_Click")
+                        End Sub, Ready:=Function(D) Find(Of Button)(D, "btnOK").Enabled)
                     T.WaitFor("CMD SetLiftUserlistType OK UserlistType:" & If(Black, "Blacklist", "Whitelist"))
                 Next
                 Assert.Equal({False, True}, Modes)
@@ -338,17 +295,10 @@ Public Class ControllerTests
                 Next
 
                 Dim Title As String = Nothing
-                Using OnDialog(Of PrintPreviewDialog)(Function(D) True, Sub(D)
-                                                                           Title = D.Text
-                                                                           D.Close()
-                                                                       End Sub)
-                    Click(Frm, "btnPrint_Click")
-                End Using
+                ClickWith(Of PrintPreviewDialog)(Frm, "btnPrint_Click", Sub(D) Title = D.Text)
                 Assert.Equal("打印预览 - 人员批量上传", Title)
                 Dim File = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString("N") & ".xls")
-                Using OnDialog(Of Form)(Function(D) D.Text = "导出到 Excel", Sub(D) SaveAs(D, File))
-                    Assert.Equal({"导出成功"}, Click(Frm, "btnExport_Click"))
-                End Using
+                Assert.Equal({"导出成功"}, Click(Frm, "btnExport_Click", File:=File))
                 Assert.True(IO.File.Exists(File))
                 IO.File.Delete(File)
             End Using
@@ -392,48 +342,35 @@ Public Class ControllerTests
 
             Choose({"王五", "王七"})
             Dim Said As New List(Of String), Card As New List(Of String)
-            Using OnDialog(Of frm_PersonLift_BatchModify)(Function(D) True,
-                                                           Sub(D)
-                                                               Dim Ticks = Find(Of CheckedListBox)(D, "CheckedListBox1")
-                                                               Dim Tick = Sub(Checked As Integer()) Enumerable.Range(0, Ticks.Items.Count).ToList.ForEach(Sub(I) Ticks.SetItemChecked(I, Checked.Contains(I)))
-                                                               Tick({3, 4})
-                                                               Said.AddRange(Click(D, "btn_WriteCard_Click"))
-                                                               Tick({})
-                                                               Said.AddRange(Click(D, "btn_ReadCard_Click"))
-                                                               Card.AddRange(Ticks.CheckedItems.Cast(Of String))
-                                                               Said.AddRange(Click(D, "btnRead_Click"))
-                                                           End Sub)
-                Said.AddRange(Click(Frm, "btn_ModifyBatch_Click"))
-            End Using
+            Said.AddRange(ClickWith(Of frm_PersonLift_BatchModify)(Frm, "btn_ModifyBatch_Click",
+                Sub(D)
+                    Dim Ticks = Find(Of CheckedListBox)(D, "CheckedListBox1")
+                    Dim Tick = Sub(Checked As Integer()) Enumerable.Range(0, Ticks.Items.Count).ToList.ForEach(Sub(I) Ticks.SetItemChecked(I, Checked.Contains(I)))
+                    Tick({3, 4})
+                    Said.AddRange(Click(D, "btn_WriteCard_Click"))
+                    Tick({})
+                    Said.AddRange(Click(D, "btn_ReadCard_Click"))
+                    Card.AddRange(Ticks.CheckedItems.Cast(Of String))
+                    Said.AddRange(Click(D, "btnRead_Click"))
+                End Sub))
             Assert.Equal({"写入成功"}, Said)
             Assert.Equal({"4", "5"}, Card)
             Assert.Equal({"4", "5"}, Floors.CheckedItems.Cast(Of String))
             Assert.Equal(2, Count("PersonFloorAccession where UserID in (901,903)"))
 
             Choose({"王七"})
-            Using OnDialog(Of frm_PersonLift_BatchModify)(Function(D) True,
-                                                           Sub(D)
-                                                               Dim Ticks = Find(Of CheckedListBox)(D, "CheckedListBox1")
-                                                               For I = 0 To Ticks.Items.Count - 1
-                                                                   Ticks.SetItemChecked(I, False)
-                                                               Next
-                                                               Click(D, "btnRead_Click")
-                                                           End Sub)
-                Click(Frm, "btn_ModifyBatch_Click")
-            End Using
+            ClickWith(Of frm_PersonLift_BatchModify)(Frm, "btn_ModifyBatch_Click",
+                Sub(D)
+                    Dim Ticks = Find(Of CheckedListBox)(D, "CheckedListBox1")
+                    For I = 0 To Ticks.Items.Count - 1
+                        Ticks.SetItemChecked(I, False)
+                    Next
+                    Click(D, "btnRead_Click")
+                End Sub)
             Assert.Equal(0, Count("PersonFloorAccession where UserID=903"))
             Assert.Equal(1, Count("PersonFloorAccession where UserID=901"))
         End Using
         Environment.SetEnvironmentVariable("CARDREADER_DIR", Nothing)
         IO.Directory.Delete(Folder, True)
-    End Sub
-
-    ''' <summary>Types File into Mono's save dialog (its owner's file name box) and confirms it.</summary>
-    Private Shared Sub SaveAs(ByVal Dialog As Form, ByVal File As String)
-        Const Flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-        Dim Owner = Dialog.GetType.GetField("owner", Flags).GetValue(Dialog)
-        Dim Member = Function(Name As String) GetType(FileDialog).GetField(Name, Flags).GetValue(Owner)
-        CType(Member("fileNameComboBox"), ComboBox).Text = File
-        CType(Member("openSaveButton"), Button).PerformClick()
     End Sub
 End Class

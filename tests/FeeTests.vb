@@ -23,19 +23,6 @@ Public Class FeeTests
         IO.Directory.Delete(Cards, True)
     End Sub
 
-    ''' <summary>Runs Body as Screens.Click runs a handler: the messages it shows answered and returned.</summary>
-    Private Shared Function Doing(ByVal Body As Action, Optional ByVal Answer As DialogResult = DialogResult.No) As List(Of String)
-        Return Click(New Act With {.Body = Body}, "Run", Answer)
-    End Function
-
-    Private Class Act
-        Inherits Control
-        Public Body As Action
-        Private Sub Run(ByVal sender As Object, ByVal e As EventArgs)
-            Body()
-        End Sub
-    End Class
-
     Private Shared Function Texts(ByVal Screen As Control, ByVal ParamArray Boxes As String()) As String()
         Return Boxes.Select(Function(Name) Find(Of Control)(Screen, Name).Text).ToArray
     End Function
@@ -110,20 +97,6 @@ Public Class FeeTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>While Body runs, does Act once to each form of type T it opens (a dialog of the screen).</summary>
-    Private Shared Function Answer(Of T As Form)(ByVal Act As Action(Of T), ByVal Body As Func(Of List(Of String))) As List(Of String)
-        Dim Seen As New HashSet(Of Form)
-        Using Timer As New Timer With {.Interval = 50}
-            AddHandler Timer.Tick, Sub()
-                                       For Each F In Application.OpenForms.OfType(Of T).Where(Function(x) x.Visible AndAlso Seen.Add(x)).ToList
-                                           Act(F)
-                                       Next
-                                   End Sub
-            Timer.Start()
-            Return Body()
-        End Using
-    End Function
-
     <Fact>
     Public Sub AHousesFeeIsComputedWithDiscountsPaidIntoTheResidentsCardExpiryAndTheLatestUndone()
         NewHouse()
@@ -183,13 +156,13 @@ Public Class FeeTests
         NewHouse()
         Dim Screen = Host(New frm_Fee_Owner)
         Using Screen.Parent
-            Answer(Of frmFindHouse)(Sub(Dialog)
-                                        Find(Of ComboBox)(Dialog, "cmbBox").SelectedValue = "HNo"
-                                        Type(Dialog, "txtValue", "10")
-                                        Click(Dialog, "btnFind_Click")
-                                        Find(Of DataGridView)(Dialog, "DataGridView1").Rows(0).Selected = True
-                                        Click(Dialog, "btnOK_Click")
-                                    End Sub, Function() Click(Screen, "btnFind_Click"))
+            ClickWith(Of frmFindHouse)(Screen, "btnFind_Click", Sub(Dialog)
+                                                                    Find(Of ComboBox)(Dialog, "cmbBox").SelectedValue = "HNo"
+                                                                    Type(Dialog, "txtValue", "10")
+                                                                    Click(Dialog, "btnFind_Click")
+                                                                    Find(Of DataGridView)(Dialog, "DataGridView1").Rows(0).Selected = True
+                                                                    Click(Dialog, "btnOK_Click")
+                                                                End Sub)
             Assert.Equal({"101", "张三", "标准 2.5元/㎡"}, Texts(Screen, "txtHouseNo", "txtHouseUsername", "txtHouseFeeRatio"))
             Assert.Equal({"读卡器上没有卡，请放卡"}, Click(Screen, "btnReadCard_Click"))
             IO.File.WriteAllText(IO.Path.Combine(Cards, "1001.card"), "serial 1001")
@@ -303,13 +276,13 @@ Public Class FeeTests
 
     ''' <summary>Finds the car through the screen's search dialog, as the operator does.</summary>
     Private Shared Sub FindCar(ByVal Screen As Form)
-        Answer(Of frmFindOwner)(Sub(Dialog)
-                                    Find(Of ComboBox)(Dialog, "cmbBox").SelectedValue = "CarNo"
-                                    Type(Dialog, "txtValue", "粤A")
-                                    Click(Dialog, "btnFind_Click")
-                                    Find(Of DataGridView)(Dialog, "DataGridView1").Rows(0).Selected = True
-                                    Click(Dialog, "btnOK_Click")
-                                End Sub, Function() Click(Screen, "btnFind_Click"))
+        ClickWith(Of frmFindOwner)(Screen, "btnFind_Click", Sub(Dialog)
+                                                                Find(Of ComboBox)(Dialog, "cmbBox").SelectedValue = "CarNo"
+                                                                Type(Dialog, "txtValue", "粤A")
+                                                                Click(Dialog, "btnFind_Click")
+                                                                Find(Of DataGridView)(Dialog, "DataGridView1").Rows(0).Selected = True
+                                                                Click(Dialog, "btnOK_Click")
+                                                            End Sub)
     End Sub
 
     <Fact>
@@ -435,23 +408,13 @@ Public Class FeeTests
     End Sub
 
     ''' <summary>
-    ''' Runs a print handler, presses the print preview's printer button and closes it, as the
-    ''' operator does, and returns the text of the receipt the PDF printer wrote (pdftotext).
+    ''' Runs a print handler, prints from the print preview as the operator does (Screens.Print), and
+    ''' returns the text of the receipt the PDF printer wrote (pdftotext).
     ''' </summary>
     Private Shared Function Receipt(ByVal Screen As Form, ByVal Handler As String) As String
         Dim PdfDir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim Before = If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir), {})
-        Assert.Empty(Answer(Of PrintPreviewDialog)(Sub(Dialog)
-                                                       Dim Preview = Dialog.PrintPreviewControl
-                                                       Assert.True(Until(Function()
-                                                                             Application.DoEvents()
-                                                                             Dim Pages = CType(Preview.GetType.GetField("page_infos", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Preview), Array)
-                                                                             Return Pages IsNot Nothing AndAlso Pages.Length = 1
-                                                                         End Function), "No page in the preview")
-                                                       Dim Bar = Dialog.Controls.OfType(Of ToolBar).First
-                                                       GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Bar, {New ToolBarButtonClickEventArgs(Bar.Buttons(0))})
-                                                       Dialog.Close()
-                                                   End Sub, Function() Click(Screen, Handler)))
+        Assert.Empty(ClickWith(Of PrintPreviewDialog)(Screen, Handler, AddressOf Print))
         Dim Found As String = Nothing
         Assert.True(Until(Function()
                               For Each Pdf In If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir, "*.pdf"), {}).Except(Before)

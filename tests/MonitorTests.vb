@@ -36,53 +36,6 @@ Public Class MonitorTests
         DBCommon.ExecuteNonQuery(String.Format("insert into Door(DoorID,DoorName,TerminalID,DoorIndex,DoorType,CameraIN,CameraOut,Note,DefaultCamera,BindInfo) values({0},N'门{0}',{1},{2},{3},'127.0.0.1','','',0,{4})", DoorID, Tid, Index, Type, If(BindInfo Is Nothing, "NULL", "N'" & BindInfo & "'")))
     End Sub
 
-    ''' <summary>Waits for Condition while the screens run what was posted to them.</summary>
-    Private Shared Function Pump(ByVal Condition As Func(Of Boolean)) As Boolean
-        For i As Integer = 1 To 500
-            Application.DoEvents()
-            If Condition() Then Return True
-            Threading.Thread.Sleep(20)
-        Next
-        Return False
-    End Function
-
-    ''' <summary>
-    ''' Runs Handler on Screen: the first dialog of type T it opens gets Fill (and is closed if Fill
-    ''' leaves it open), each file dialog gets File typed and confirmed, message boxes get Answer.
-    ''' </summary>
-    Private Shared Function ClickWith(Of T As Form)(ByVal Screen As Control, ByVal Handler As String, ByVal Fill As Action(Of T), Optional ByVal File As String = Nothing, Optional ByVal Answer As DialogResult = DialogResult.Yes) As List(Of String)
-        Dim Filled As Boolean = Fill Is Nothing
-        Dim Shown As T = Nothing
-        Using Timer As New Timer With {.Interval = 50}, FileTimer As New Timer With {.Interval = 50}
-            AddHandler Timer.Tick,
-                Sub()
-                    Dim Dialog = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(F) F.Visible)
-                    If Filled OrElse Dialog Is Nothing Then Return
-                    Filled = True
-                    Shown = Dialog
-                    Fill(Dialog)
-                    If Dialog.DialogResult = DialogResult.None Then Dialog.Close()
-                End Sub
-            AddHandler FileTimer.Tick,
-                Sub()
-                    Dim Box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Visible AndAlso F.GetType.Name = "DialogForm")
-                    If Box Is Nothing Then Return
-                    Dim Dialog = Box.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Box)
-                    Dim Field = Function(Name As String) CType(GetType(FileDialog).GetField(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dialog), Control)
-                    Field("fileNameComboBox").Text = File
-                    CType(Field("openSaveButton"), Button).PerformClick()
-                End Sub
-            Timer.Start()
-            If File IsNot Nothing Then FileTimer.Start()
-            ' A dialog left to the finalizer takes Mono down at the end of the run.
-            Try
-                Return Click(Screen, Handler, Answer)
-            Finally
-                If Shown IsNot Nothing Then Shown.Dispose()
-            End Try
-        End Using
-    End Function
-
     ''' <summary>Moves every event of the selector on Tab back, then selects Codes.</summary>
     Private Shared Sub Choose(ByVal Dialog As Form, ByVal Tab As String, ParamArray Codes As String())
         Dim Selector = CType(Find(Of TabPage)(Dialog, Tab).Controls(0), SemacEventSelectorControl)
@@ -132,6 +85,8 @@ Public Class MonitorTests
                     Next
                     Find(Of Button)(D, "btnOK").PerformClick()
                 End Sub)
+            ' The program keeps its settings window (My.Forms) to show it again; the test is done with it.
+            Instance(Of frm_Monitor_Door_Setting)().Dispose()
             Dim Box = Function(Name As String) Find(Of TextBox)(Screen, Name).Text
             Other.Send("SWIPE 1 999")
             Assert.True(Pump(Function() Count("DoorCaptured where TerminalID=92") = 1))
@@ -191,7 +146,7 @@ Public Class MonitorTests
                 Place(D, 0, 100, 50)
                 Place(D, 1, 200, 120)
                 Find(Of Button)(D, "btn_OK").PerformClick()
-            End Sub, Picture))
+            End Sub, File:=Picture))
         Dim Points = Function() String.Join(" ", DBCommon.GetDatatable("select DoorID,X,Y from MapPoint order by DoorID").Rows.Cast(Of DataRow).Select(Function(R) R(0) & ":" & R(1) & "," & R(2)))
         Assert.Equal("7201:100,50 7202:200,120", Points())
         Assert.Equal(400, Image.FromStream(New IO.MemoryStream(CType(DBCommon.ExecuteScalar("select Photo from MapPhoto"), Byte()))).Width)
@@ -288,7 +243,7 @@ Public Class MonitorTests
             ClickWith(Of PrintPreviewDialog)(Screen, "btn_Print_Click", Sub(D) Preview = D.Text)
             Assert.Equal("打印预览 - " & Screen.Text, Preview)
             Dim File As String = IO.Path.Combine(IO.Path.GetTempPath, "text-" & Guid.NewGuid.ToString("N") & ".xls")
-            Assert.Equal({"导出成功"}, ClickWith(Of Form)(Screen, "btn_Export_Click", Nothing, File))
+            Assert.Equal({"导出成功"}, Click(Screen, "btn_Export_Click", File:=File))
             Dim Sheet = New NPOI.HSSF.UserModel.HSSFWorkbook(IO.File.OpenRead(File)).GetSheetAt(0)
             Assert.Contains("703", Sheet.GetRow(1).Cells.Select(Function(C) C.ToString))
             Assert.Equal(2, Sheet.LastRowNum)

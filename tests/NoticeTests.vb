@@ -146,10 +146,7 @@ Public Class NoticeTests
                 End Sub
             Watch.Start()
             Act()
-            Assert.True(Until(Function()
-                                  Application.DoEvents()
-                                  Return Not Application.OpenForms.OfType(Of frmSendSMS).Any
-                              End Function))
+            Assert.True(Pump(Function() Not Application.OpenForms.OfType(Of frmSendSMS).Any))
         End Using
         Done.ForEach(Sub(W) W.Dispose())
         Return Rows
@@ -392,10 +389,7 @@ Public Class LicenceTests
                 Main.Controls.Add(Meter)
                 Main.Show()
                 Call New Threading.Thread(AddressOf Meter.DoUpdate).Start()
-                Until(Function()
-                          Application.DoEvents()
-                          Return False
-                      End Function)
+                Pump(Function() False, 10000)
             End Using
             Assert.Fail("the program went on")
         End If
@@ -425,16 +419,17 @@ Public Class LicenceTests
             Prompt.Show()
             Application.DoEvents()
             Assert.Equal("软件为试用版本，试用时间为3天", Find(Of Label)(Prompt, "Label1").Text)
-            Dim Request = Operate(Of frm_SendRegApply)(Sub(F)
-                                                           Find(Of TextBox)(F, "txtCompanyName").Text = "阳光物业"
-                                                           Find(Of TextBox)(F, "txtUser").Text = "王五"
-                                                           Find(Of TextBox)(F, "txtPhone").Text = "13800000000"
-                                                           Find(Of TextBox)(F, "txtAddress").Text = "阳光路1号"
-                                                           Find(Of TextBox)(F, "txtCode").Text = Find(Of Label)(F, "lblCode").Text
-                                                           Find(Of Button)(F, "btnSend").PerformClick()
-                                                       End Sub)
-            Assert.Equal({"发送成功"}, Click(Prompt, "btnSendApply_Click"))
-            Request.Dispose()
+            Assert.Equal({"发送成功"}, ClickWith(Of frm_SendRegApply)(Prompt, "btnSendApply_Click",
+                Sub(F)
+                    Find(Of TextBox)(F, "txtCompanyName").Text = "阳光物业"
+                    Find(Of TextBox)(F, "txtUser").Text = "王五"
+                    Find(Of TextBox)(F, "txtPhone").Text = "13800000000"
+                    Find(Of TextBox)(F, "txtAddress").Text = "阳光路1号"
+                    Find(Of TextBox)(F, "txtCode").Text = Find(Of Label)(F, "lblCode").Text
+                    Press(F, "btnSend")
+                End Sub))
+            ' The program keeps the request window (My.Forms) to show it again; the test is done with it.
+            Instance(Of frm_SendRegApply)().Dispose()
         End Using
         Dim Sent = Mails("register@vendor.example")
         Assert.Equal(Before + 1, Sent.Length)
@@ -447,33 +442,16 @@ Public Class LicenceTests
         Using Prompt As New frm_LogonReg
             Prompt.Show()
             Application.DoEvents()
-            Dim Entry = Operate(Of frm_Reg)(Sub(F)
-                                                Find(Of TextBox)(F, "txtCode").Text = "ABCD-1234-EFGH-5678"
-                                                Find(Of Button)(F, "btnReg").PerformClick()
-                                                Find(Of Button)(F, "btnCancel").PerformClick()
-                                            End Sub)
-            Assert.Equal({"无法识别的注册码"}, Click(Prompt, "btnReg_Click"))
-            Entry.Dispose()
+            Assert.Equal({"无法识别的注册码"}, ClickWith(Of frm_Reg)(Prompt, "btnReg_Click",
+                Sub(F)
+                    Find(Of TextBox)(F, "txtCode").Text = "ABCD-1234-EFGH-5678"
+                    Press(F, "btnReg")
+                    Press(F, "btnCancel")
+                End Sub))
+            Instance(Of frm_Reg)().Dispose()
             Assert.True(Prompt.Visible)
         End Using
         Assert.True(Law.IsInTrial)
         Assert.Equal(0, Count("sysPara where Flag=2"))
     End Sub
-
-    ''' <summary>
-    ''' Once a dialog of type T opens (shown modally by the screen), Act works it as the operator would;
-    ''' disposing the returned timer disposes the dialog too.
-    ''' </summary>
-    Private Shared Function Operate(Of T As Form)(ByVal Act As Action(Of T)) As Timer
-        Dim Watch As New Timer With {.Interval = 50}
-        AddHandler Watch.Tick, Sub()
-                                   Dim F = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(X) X.Visible)
-                                   If F Is Nothing Then Return
-                                   Watch.Stop()
-                                   AddHandler Watch.Disposed, Sub() F.Dispose()
-                                   Act(F)
-                               End Sub
-        Watch.Start()
-        Return Watch
-    End Function
 End Class

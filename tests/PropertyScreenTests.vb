@@ -22,49 +22,9 @@ Public Class PropertyScreenTests
         Next
     End Sub
 
-    ''' <summary>
-    ''' Screens.Click; each form the handler opens is handed once to Operate, which works in it
-    ''' (clicks through Run, its message boxes answered by Click) and is closed if Operate leaves it
-    ''' open. They are disposed afterwards (the program leaves its dialogs to the finalizer); the
-    ''' progress windows close themselves and are left as the program leaves them.
-    ''' </summary>
-    Private Shared Function ClickWith(ByVal Screen As Control, ByVal Handler As String, ByVal Operate As Action(Of Form), Optional ByVal Answer As DialogResult = DialogResult.No) As List(Of String)
-        Dim Done As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        Dim Before As New HashSet(Of Form)(Done)
-        Dim Failed As Exception = Nothing
-        Using Timer As New Timer With {.Interval = 50}
-            AddHandler Timer.Tick, Sub()
-                                       For Each F In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso Not TypeOf x Is InputBox AndAlso Not TypeOf x Is frm_AsyncExecuteCommand AndAlso x.GetType.Name <> "MessageBoxForm" AndAlso Done.Add(x)).ToList
-                                           F.BeginInvoke(New MethodInvoker(Sub()
-                                                                               Try
-                                                                                   Operate(F)
-                                                                               Catch ex As Exception
-                                                                                   Failed = If(Failed, ex)
-                                                                               End Try
-                                                                               If F.Visible AndAlso F.Modal Then F.Close()
-                                                                           End Sub))
-                                       Next
-                                   End Sub
-            Timer.Start()
-            ClickWith = Click(Screen, Handler, Answer)
-        End Using
-        For Each F In Done.Except(Before)
-            F.Dispose()
-        Next
-        If Failed IsNot Nothing Then Throw New Exception("In a dialog: " & Failed.Message, Failed)
-    End Function
-
     ''' <summary>Runs a dialog's own handler as a click.</summary>
     Private Shared Sub Run(ByVal Dialog As Control, ByVal Handler As String)
         Dialog.GetType.GetMethod(Handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Dialog, {Dialog, EventArgs.Empty})
-    End Sub
-
-    ''' <summary>Chooses Path in Mono's file dialog (a CommonDialog+DialogForm) and opens it.</summary>
-    Private Shared Sub PickFile(ByVal Dialog As Form, ByVal Path As String)
-        Dim Flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-        Dim Owner = Dialog.GetType.GetField("owner", Flags).GetValue(Dialog)
-        CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(Owner), ComboBox).Text = Path
-        CType(GetType(FileDialog).GetField("openSaveButton", Flags).GetValue(Owner), Button).PerformClick()
     End Sub
 
     ''' <summary>Terminal Tid online, with its door Tid01 (index 1) of the given way in table Door.</summary>
@@ -121,7 +81,7 @@ Public Class PropertyScreenTests
         Using S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
             Tree(S, "阳光小区", "1栋", "1单元")
             Assert.Empty(Click(S, "btnAddHouse_Click", Input:="101"))
-            Assert.Empty(ClickWith(S, "btnAddHouseBatch_Click",
+            Assert.Empty(ClickWith(Of Form)(S, "btnAddHouseBatch_Click",
                 Sub(F)
                     Find(Of TextBox)(F, "txtHouseNo").Text = "A1, A2,,A3"
                     Find(Of TextBox)(F, "txtHouseSize").Text = "88.5"
@@ -155,17 +115,14 @@ Public Class PropertyScreenTests
         IO.File.WriteAllLines(IO.Path.Combine(Folder("IDCARD_DIR"), "idcard.txt"), {"Name=张三", "Sex=女", "Nation=汉", "IDNo=110101199001011234"})
         Using T41 = Door(41, Para.TypeOfDoor.UserWay), S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
             House101(S)
-            Dim Messages = ClickWith(S, "btnAddUser_Click",
+            Dim Messages = ClickWith(Of Form)(S, "btnAddUser_Click",
                 Sub(F)
                     If TypeOf F Is frm_OwnerAdd Then
                         Run(F, "btnGetUserID_Click")
                         Run(F, "btnReadIDCard_Click")
                         Run(F, "btn_FromCamera_Click")
                         Run(F, "Button1_Click")
-                        Assert.True(Until(Function()
-                                              Application.DoEvents()
-                                              Return frm_OwnerAdd.Fp01 IsNot Nothing
-                                          End Function))
+                        Assert.True(Pump(Function() frm_OwnerAdd.Fp01 IsNot Nothing))
                         CType(Find(Of TabPage)(F, "Tab_Door").Controls(0), DoorTreeControl).SetValue(New List(Of Integer) From {4101})
                         Run(F, "btnUpload_Click")
                         Run(F, "btnOK_Click")
@@ -182,20 +139,16 @@ Public Class PropertyScreenTests
             Assert.Equal(New Drawing.Size(640, 480), Module1.DBStore.GetOwnerPhotoByUserID(1).Size)
             Assert.Equal(1, Count("Person_Finger1 where UserID=1"))
             Assert.NotEqual(0, Count("PersonDoorAccession where UserID=1 and DoorID=4101"))
-            ClickWith(S, "btnAddUser_Click", Sub(F)
-                                                 If TypeOf F Is frm_OwnerAdd Then
-                                                     Run(F, "btnGetUserID_Click")
-                                                     Find(Of TextBox)(F, "txtUserName").Text = "王五"
-                                                     Run(F, "btn_SelectPicture_Click")
-                                                     Run(F, "btnOK_Click")
-                                                 Else
-                                                     PickFile(F, Picture)
-                                                 End If
-                                             End Sub)
+            ClickWith(Of frm_OwnerAdd)(S, "btnAddUser_Click", Sub(F)
+                                                         Run(F, "btnGetUserID_Click")
+                                                         Find(Of TextBox)(F, "txtUserName").Text = "王五"
+                                                         Run(F, "btn_SelectPicture_Click")
+                                                         Run(F, "btnOK_Click")
+                                                     End Sub, File:=Picture)
             Assert.Equal(New Drawing.Size(64, 96), Module1.DBStore.GetOwnerPhotoByUserID(2).Size)
             Assert.Equal(0, Count("Person_Finger1 where UserID=2"))
             SelectRow(S, "dgvOwner")
-            ClickWith(S, "btnModifyUser_Click", Sub(F)
+            ClickWith(Of Form)(S, "btnModifyUser_Click", Sub(F)
                                                    Find(Of TextBox)(F, "txtUserName").Text = "张三丰"
                                                    Run(F, "btnOK_Click")
                                                End Sub)
@@ -214,7 +167,7 @@ Public Class PropertyScreenTests
         Using T41 = Door(41, Para.TypeOfDoor.UserWay), S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
             Dim Did = House101(S)
             IO.File.WriteAllText(IO.Path.Combine(Folder("CARDREADER_DIR"), "a.card"), "serial 12345678")
-            Assert.Equal({Refused}, ClickWith(S, "btnAddUser_Click", Sub(F)
+            Assert.Equal({Refused}, ClickWith(Of Form)(S, "btnAddUser_Click", Sub(F)
                                                                          Find(Of TextBox)(F, "txtUserID").Text = "7"
                                                                          Find(Of TextBox)(F, "txtUserName").Text = "李四"
                                                                          Run(F, "btnReadCardNo_Click")
@@ -222,7 +175,7 @@ Public Class PropertyScreenTests
                                                                          Run(F, "btnOK_Click")
                                                                      End Sub))
             Module1.DBStore.AddOwner(New Owner With {.UserID = 7, .UserName = "李四", .Department = Did, .DoorList = New List(Of Integer) From {4101}})
-            Assert.Equal({"编号已存在"}, ClickWith(S, "btnAddUser_Click", Sub(F)
+            Assert.Equal({"编号已存在"}, ClickWith(Of Form)(S, "btnAddUser_Click", Sub(F)
                                                                       Find(Of TextBox)(F, "txtUserID").Text = "7"
                                                                       Find(Of TextBox)(F, "txtUserName").Text = "周八"
                                                                       Run(F, "btnOK_Click")
@@ -230,7 +183,7 @@ Public Class PropertyScreenTests
             Tree(S, "阳光小区", "101")
             Dim Edit = Function(Button As String) As List(Of String)
                            SelectRow(S, "dgvOwner")
-                           Return ClickWith(S, "btnModifyUser_Click", Sub(F)
+                           Return ClickWith(Of Form)(S, "btnModifyUser_Click", Sub(F)
                                                                           If TypeOf F Is frm_OwnerAdd Then Run(F, Button)
                                                                           If TypeOf F Is frmInputCardNo Then
                                                                               Run(F, "btnReadCardNo_Click")
@@ -259,7 +212,7 @@ Public Class PropertyScreenTests
         Module1.DBStore.AddFeeRatioCar(New FeeRatioCar With {.FeeID = 3, .FeeValue = 150, .FeeName = "月租", .Note = "150元/月"})
         Using T42 = Door(42, Para.TypeOfDoor.CarWay), S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
             House101(S)
-            Dim AddCar = Function(CarNo As String) ClickWith(S, "btnAddCar_Click",
+            Dim AddCar = Function(CarNo As String) ClickWith(Of Form)(S, "btnAddCar_Click",
                 Sub(F)
                     Run(F, "btnGetUserID_Click")
                     Find(Of TextBox)(F, "txtCarNo").Text = CarNo
@@ -275,7 +228,7 @@ Public Class PropertyScreenTests
             Assert.Equal({"车牌号已存在"}, AddCar("苏A12345"))
             Assert.Equal(1, Count("Persons where DepType=1"))
             SelectRow(S, "dgvCar")
-            ClickWith(S, "btnModifyCar_Click", Sub(F)
+            ClickWith(Of Form)(S, "btnModifyCar_Click", Sub(F)
                                                   Assert.Equal({"中型车", "3"}, {Find(Of ComboBox)(F, "cmbCarStyle").Text, CStr(Find(Of ComboBox)(F, "cmbHouseFeeRatio").SelectedValue)})
                                                   Find(Of ComboBox)(F, "cmbCarColor").Text = "白色"
                                                   Run(F, "btnOK_Click")
@@ -303,12 +256,12 @@ Public Class PropertyScreenTests
             Find(Of DateTimePicker)(S, "dtpWorkTimeBegin").Value = #1/1/2000 8:30:00 AM#
             Assert.Equal({"保存成功"}, Click(S, "btnSaveHouse_Click"))
             Assert.Equal(1, Count("House where HNo=N'S01' and DepType=1 and HSize=120 and FullName=N'阳光超市有限公司' and BossName=N'赵六' and HFeeRatio=5"))
-            ClickWith(S, "btnAddUser_Click", Sub(F)
+            ClickWith(Of Form)(S, "btnAddUser_Click", Sub(F)
                                                 Find(Of TextBox)(F, "txtUserID").Text = "11"
                                                 Find(Of TextBox)(F, "txtUserName").Text = "店员甲"
                                                 Run(F, "btnOK_Click")
                                             End Sub)
-            ClickWith(S, "btnAddCar_Click", Sub(F)
+            ClickWith(Of Form)(S, "btnAddCar_Click", Sub(F)
                                                Find(Of TextBox)(F, "txtUserID").Text = "12"
                                                Find(Of TextBox)(F, "txtCarNo").Text = "苏B88888"
                                                Run(F, "btnOK_Click")
@@ -337,7 +290,7 @@ Public Class PropertyScreenTests
             Find(Of ComboBox)(S, "cmbHouseFeeRatio").SelectedIndex = 0
             Find(Of TextBox)(S, "txtCarNo").Text = "苏Z00000"
             Assert.Equal({"无法在车辆信息中找到该车牌号的车辆"}, Click(S, "btnSaveHouse_Click"))
-            ClickWith(S, "btnFindCar_Click", Sub(F)
+            ClickWith(Of Form)(S, "btnFindCar_Click", Sub(F)
                                                 Find(Of ComboBox)(F, "cmbBox").SelectedValue = "CarNo"
                                                 Find(Of TextBox)(F, "txtValue").Text = "苏A"
                                                 Run(F, "btnFind_Click")
@@ -357,15 +310,11 @@ Public Class PropertyScreenTests
 
     ''' <summary>Imports the shipped sample workbook File from the screen's import button, Edit changing the rows read first.</summary>
     Private Shared Function Import(ByVal Screen As Form, ByVal Button As String, ByVal File As String, Optional ByVal Edit As Action(Of DataTable) = Nothing) As List(Of String)
-        Return ClickWith(Screen, Button, Sub(F)
-                                             If F.GetType.Name = "DialogForm" Then
-                                                 PickFile(F, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "help", File))
-                                             ElseIf TypeOf F Is frm_InputExcel Then
-                                                 Run(F, "btnSelFilePath_Click")
-                                                 If Edit IsNot Nothing Then Edit(CType(Find(Of DataGridView)(F, "DataGridView1").DataSource, DataTable))
-                                                 Run(F, "btn_input_Click")
-                                             End If
-                                         End Sub, DialogResult.Yes)
+        Return ClickWith(Of frm_InputExcel)(Screen, Button, Sub(F)
+                                                               Run(F, "btnSelFilePath_Click")
+                                                               If Edit IsNot Nothing Then Edit(CType(Find(Of DataGridView)(F, "DataGridView1").DataSource, DataTable))
+                                                               Run(F, "btn_input_Click")
+                                                           End Sub, DialogResult.Yes, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "help", File))
     End Function
 
     <Fact>
@@ -412,7 +361,7 @@ Public Class PropertyScreenTests
         For Each S As Form In {New frm_HouseAndOwner With {.Tag = 201}, New frm_CompanyAndEmployee With {.Tag = 202}, New frm_CarPlace With {.Tag = 203}}
             Using Screen = Host(S), Main = S.Parent
                 Dim Opened As Form = Nothing
-                ClickWith(S, "btnFeilv_Click", Sub(F)
+                ClickWith(Of Form)(S, "btnFeilv_Click", Sub(F)
                                                    Opened = F
                                                    Module1.DBStore.AddFeeRatioHouse(New FeeRatio With {.FeeID = 8, .Note = "住宅"})
                                                    Module1.DBStore.AddFeeRatioCompany(New FeeRatio With {.FeeID = 8, .Note = "商铺"})
@@ -437,14 +386,8 @@ Public Class PropertyScreenTests
                     Progress.TimeOutMiniSecond = 200
                     Progress.Show()
                     Dim Note = Find(Of Label)(Progress, "lbl_Note")
-                    Assert.True(Until(Function()
-                                          Application.DoEvents()
-                                          Return Note.Text.StartsWith("执行成功")
-                                      End Function))
-                    For Wait = 1 To 10
-                        Application.DoEvents()
-                        Threading.Thread.Sleep(50)
-                    Next
+                    Assert.True(Pump(Function() Note.Text.StartsWith("执行成功")))
+                    Pump(Function() False, 500)
                     Assert.StartsWith("执行成功", Note.Text)
                     Progress.Close()
                 End Using

@@ -39,33 +39,14 @@ Public Class ReportTests
 
     ''' <summary>
     ''' Screens.Click that also answers the windows the print, export and snapshot jobs open: the
-    ''' print preview has its printer button clicked and is closed; the save dialog saves to Xls;
-    ''' another window is closed, its title noted among the messages.
+    ''' print preview prints (Screens.Print); the save dialog saves to Xls; another window is closed,
+    ''' its title noted among the messages.
     ''' </summary>
     Private Function Run(ByVal Screen As Control, ByVal Handler As String, Optional ByVal Answer As DialogResult = DialogResult.No) As List(Of String)
         Dim Seen As New List(Of String)
-        Dim Done As New HashSet(Of Form)
-        Using T As New Timer With {.Interval = 50}
-            AddHandler T.Tick,
-                Sub()
-                    For Each W As Form In Application.OpenForms.Cast(Of Form).Where(Function(F) F.Modal AndAlso F.Visible AndAlso Done.Add(F)).ToList
-                        If TypeOf W Is PrintPreviewDialog Then
-                            Dim Bar = W.Controls.OfType(Of ToolBar).First
-                            GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Bar, {New ToolBarButtonClickEventArgs(Bar.Buttons(0))})
-                            W.Close()
-                        ElseIf W.GetType.Name = "DialogForm" Then
-                            Dim Dialog = Field(W, "owner")
-                            CType(Field(Dialog, "fileNameComboBox"), ComboBox).Text = Xls
-                            CType(Field(Dialog, "openSaveButton"), Button).PerformClick()
-                        ElseIf W.GetType.Name <> "MessageBoxForm" Then
-                            Seen.Add(W.Text)
-                            W.Close()
-                        End If
-                    Next
-                End Sub
-            T.Start()
-            Return Click(Screen, Handler, Answer).Concat(Seen).ToList
-        End Using
+        Return ClickWith(Of Form)(Screen, Handler, Sub(W)
+                                                       If TypeOf W Is PrintPreviewDialog Then Print(CType(W, PrintPreviewDialog)) Else Seen.Add(W.Text)
+                                                   End Sub, Answer, Xls).Concat(Seen).ToList
     End Function
 
     ''' <summary>Prints the screen's report and returns the number of pages the PDF printer wrote.</summary>

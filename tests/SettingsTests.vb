@@ -28,23 +28,6 @@ Public Class SettingsTests
         LogOn(New UserEntity With {.UserName = "admin"})
     End Sub
 
-    ''' <summary>Runs Handler on Screen; the dialog of type T it opens gets Fill, and is cancelled if Fill leaves it open.</summary>
-    Private Shared Function ClickWith(Of T As Form)(ByVal Screen As Control, ByVal Handler As String, ByVal Fill As Action(Of T), Optional ByVal Answer As DialogResult = DialogResult.Yes) As List(Of String)
-        Dim Filled As Boolean = False
-        Using Timer As New Timer With {.Interval = 50}
-            AddHandler Timer.Tick,
-                Sub()
-                    Dim Dialog = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(F) F.Visible)
-                    If Filled OrElse Dialog Is Nothing Then Return
-                    Filled = True
-                    Fill(Dialog)
-                    If Dialog.DialogResult = DialogResult.None Then Dialog.Close()
-                End Sub
-            Timer.Start()
-            Return Click(Screen, Handler, Answer)
-        End Using
-    End Function
-
     Private Shared Sub SelectRow(ByVal Screen As Control, ByVal Column As String, ByVal Value As Object)
         Dim Grid = Find(Of DataGridView)(Screen, "DataGridView1")
         Grid.ClearSelection()
@@ -210,23 +193,6 @@ Public Class SettingsTests
         End Using
     End Sub
 
-    ''' <summary>Runs Handler on Screen, typing Path into the file dialog it opens and confirming it.</summary>
-    Private Shared Function ChooseFile(ByVal Screen As Control, ByVal Handler As String, ByVal Path As String) As List(Of String)
-        Using Timer As New Timer With {.Interval = 50}
-            AddHandler Timer.Tick,
-                Sub()
-                    Dim Box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Visible AndAlso F.GetType.Name = "DialogForm")
-                    If Box Is Nothing Then Return
-                    Dim Dialog = Box.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Box)
-                    Dim Field = Function(Name As String) CType(GetType(FileDialog).GetField(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dialog), Control)
-                    Field("fileNameComboBox").Text = Path
-                    CType(Field("openSaveButton"), Button).PerformClick()
-                End Sub
-            Timer.Start()
-            Return Click(Screen, Handler)
-        End Using
-    End Function
-
     <Fact>
     Public Sub AFileThatIsNotAVendorFileIsRefusedByEachImportAndTheViewsShowTheirLists()
         Dim File As String = IO.Path.Combine(IO.Path.GetTempPath, "卡号.txt")
@@ -234,7 +200,7 @@ Public Class SettingsTests
         Using Screen As New frm_SysPara
             Screen.Show()
             For Each Import In {"btnReadCardNo_Click", "btnReadTerminal_Click", "btnReadSysSetting_Click"}
-                Assert.Equal({"数据不完整"}, ChooseFile(Screen, Import, File))
+                Assert.Equal({"数据不完整"}, Click(Screen, Import, File:=File))
             Next
             Dim Shown As New List(Of String)
             For Each View In {"btnViewCardNo_Click", "btnViewTerminal_Click"}

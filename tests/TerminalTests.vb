@@ -78,11 +78,11 @@ Public Class TerminalTests
             T.Send("SWIPE 2 3131") : T.Send("ALARM 3 DoorForcedOpen")
             Assert.True(Until(Function() Count("DoorLog where TerminalID=14") = 2))
             DBCommon.ExecuteNonQuery("delete from DoorLog")
-            Executor.CreateForm(New List(Of ExecuteArgz) From {New ExecuteArgz(Terminal.GetChannelID(14), New CommonRequest(14, SemacV14.Define.CommandType.DOWNLOAD_DOOR_LOG))}).ShowDialog()
+            Doing(Sub() Executor.CreateForm(New List(Of ExecuteArgz) From {New ExecuteArgz(Terminal.GetChannelID(14), New CommonRequest(14, SemacV14.Define.CommandType.DOWNLOAD_DOOR_LOG))}).ShowDialog())
             Assert.Equal(2, Count("DoorLog where TerminalID=14"))
             Assert.Equal(1, Count("DoorLog where EventAlarmCode=N'门被强行打开' and DoorNo=3"))
             Assert.Equal(1, Count("DoorLog where UserID=31 and EventAlarmCode=N'无通行权限' and InOutIndication=N'进'"))
-            RemoteControlClass.RelayControlDoor(New List(Of Integer) From {14}, RelayRemoteControlForDoorLockRequest.LockState.ForceOpen, RemoteControlClass.RelayControlDoorType.SingleDoor, New List(Of Integer) From {2})
+            Doing(Sub() RemoteControlClass.RelayControlDoor(New List(Of Integer) From {14}, RelayRemoteControlForDoorLockRequest.LockState.ForceOpen, RemoteControlClass.RelayControlDoorType.SingleDoor, New List(Of Integer) From {2}))
             T.WaitFor("CMD RelayRemoteControlForDoorLock OK Door 2 ForceOpen")
         End Using
     End Sub
@@ -95,9 +95,11 @@ Public Class TerminalTests
         End Using
         Dim Frm As Form = Nothing
         Frm = Executor.CreateForm(New List(Of ExecuteArgz) From {New ExecuteArgz(Channel, New UserDeletionRequest(15, 1)), New ExecuteArgz(Channel, New UserDeletionRequest(15, 2))}, Sub() Frm.Close())
-        Frm.ShowDialog()
-        Assert.Equal("执行完成", Frm.Text)
-        Assert.Equal("Error:Terminal not connected", Frm.Controls.Find("lbl_Note", True)(0).Text)
+        Using Frm
+            Frm.ShowDialog()
+            Assert.Equal("执行完成", Frm.Text)
+            Assert.Equal("Error:Terminal not connected", Frm.Controls.Find("lbl_Note", True)(0).Text)
+        End Using
     End Sub
 
     <Fact>
@@ -120,7 +122,7 @@ Public Class TerminalTests
             For Each Tid In {17, 18}
                 Assert.True(Run(New RegisterModifyUserDataRequest(Tid) With {.UserID = 7, .CardNo = "7"}).IsCompleted)
             Next
-            ExeCommand.DeleteUser(New List(Of UInteger) From {7})
+            Doing(Sub() ExeCommand.DeleteUser(New List(Of UInteger) From {7}))
             T.WaitFor("CMD UserDeletion OK User 7 deleted")
             U.WaitFor("CMD UserDeletion OK User 7 deleted")
         End Using

@@ -1,54 +1,13 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Pool
 Imports Solledex
 Imports Solledex.DBData
-
-''' <summary>What the visitor and asset tests share: answering the dialogs a screen opens.</summary>
-Public MustInherit Class DialogAnswering
-    ''' <summary>
-    ''' Clicks Handler on Screen as Screens.Click does, while Answer is given each other dialog the
-    ''' handler shows (once each) and says whether it dealt with it.
-    ''' </summary>
-    Protected Shared Function Answering(ByVal Answer As Func(Of Form, Boolean), ByVal Screen As Control, ByVal Handler As String, Optional ByVal Reply As DialogResult = DialogResult.No) As List(Of String)
-        Dim Done As New HashSet(Of Form)
-        Using Timer As New Timer With {.Interval = 100}
-            AddHandler Timer.Tick, Sub()
-                                       For Each F In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal AndAlso Not Done.Contains(x)).ToList
-                                           If Answer(F) Then Done.Add(F)
-                                       Next
-                                   End Sub
-            Timer.Start()
-            Answering = Click(Screen, Handler, Reply)
-        End Using
-        ' The handler dropped them; disposed here, not by Mono's finalizer at unload (which lays out
-        ' a closed dialog owning a message box, and fails). MainForm keeps its one frm_Visitor_Find.
-        For Each F In Done.Where(Function(x) Not TypeOf x Is frm_Visitor_Find)
-            F.Dispose()
-        Next
-    End Function
-
-    ''' <summary>Types Name into an open or save file dialog (Mono's) and confirms it.</summary>
-    Protected Shared Function PickFile(ByVal F As Form, ByVal Name As String) As Boolean
-        If F.GetType.Name <> "DialogForm" Then Return False
-        Dim Dlg = F.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(F)
-        Dim Part = Function(N As String) GetType(FileDialog).GetField(N, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dlg)
-        CType(Part("fileNameComboBox"), ComboBox).Text = Name
-        CType(Part("openSaveButton"), Button).PerformClick()
-        Return True
-    End Function
-
-    Protected Shared Sub Press(ByVal F As Control, ByVal Button As String)
-        Find(Of Button)(F, Button).PerformClick()
-    End Sub
-End Class
 
 ''' <summary>
 ''' 访客登记, 离开 and 访客记录查询 as MainForm opens them (Tags 501, 502, 503), with the card reader,
 ''' ID-card reader and camera stand-ins, on a fresh database holding one house owner to visit.
 ''' </summary>
 Public Class VisitorTests
-    Inherits DialogAnswering
     Implements IDisposable
 
     Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "visitors-" & Guid.NewGuid.ToString("N"))
@@ -75,27 +34,19 @@ Public Class VisitorTests
     End Sub
 
     ''' <summary>frmFindOwner, searched by name for 王 and the first owner taken.</summary>
-    Private Shared Function PickOwner(ByVal F As Form) As Boolean
-        If Not TypeOf F Is frmFindOwner Then Return False
+    Private Shared Sub PickOwner(ByVal F As frmFindOwner)
         Find(Of ComboBox)(F, "cmbBox").SelectedValue = "UserName"
         Find(Of TextBox)(F, "txtValue").Text = "王"
         Press(F, "btnFind")
         Press(F, "btnOK")
-        Return True
-    End Function
-
-    Private Shared Function Grab(ByVal F As Form) As Boolean
-        If Not TypeOf F Is GrabCameraImage Then Return False
-        Press(F, "btnGrab")
-        Return True
-    End Function
+    End Sub
 
     ''' <summary>A visitor signed in as 访客登记 does it: name and card typed, host 王五, the companions by name.</summary>
     Private Function SignIn(ByVal Name As String, ByVal CardNo As String, ParamArray Companions As String()) As frm_Visitor_Add
         Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
         Find(Of TextBox)(Add, "txtUserName_V").Text = Name
         Find(Of TextBox)(Add, "txtCardNo_V").Text = CardNo
-        Answering(AddressOf PickOwner, Add, "btnFindOwner_Click")
+        ClickWith(Of frmFindOwner)(Add, "btnFindOwner_Click", AddressOf PickOwner)
         For Each Companion In Companions
             Find(Of TextBox)(Add, "txtUserName_B").Text = Companion
             Click(Add, "btnAddBelonging_Click")
@@ -109,21 +60,21 @@ Public Class VisitorTests
         Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
         PutIDCard("李丽", "110101199202021234")
         Assert.Empty(Click(Add, "btnReadIDCardV_Click"))
-        Answering(AddressOf Grab, Add, "btn_FromCameraV_Click")
+        ClickWith(Of GrabCameraImage)(Add, "btn_FromCameraV_Click", Sub(F) Press(F, "btnGrab"))
         Find(Of TextBox)(Add, "txtReason_V").Text = "探亲"
         Find(Of TextBox)(Add, "txtUserName_B").Text = "小明"
         Dim PhotoFile = IO.Path.Combine(Folder, "small.png")
         Using Photo As New Drawing.Bitmap(40, 50)
             Photo.Save(PhotoFile, Drawing.Imaging.ImageFormat.Png)
         End Using
-        Answering(Function(F) PickFile(F, PhotoFile), Add, "btnFromFileB_Click")
+        Click(Add, "btnFromFileB_Click", File:=PhotoFile)
         Click(Add, "btnAddBelonging_Click")
         Assert.Empty(Click(Add, "btnReadIDCardB_Click"))
         Click(Add, "btnAddBelonging_Click")
         Dim Grid = Find(Of DataGridView)(Add, "dgvBelonging")
         Grid.Rows(1).Selected = True
         Click(Add, "btnDeleteBelonging_Click")
-        Answering(AddressOf PickOwner, Add, "btnFindOwner_Click")
+        ClickWith(Of frmFindOwner)(Add, "btnFindOwner_Click", AddressOf PickOwner)
         Assert.Equal("阳光小区\1栋101", Find(Of TextBox)(Add, "txtOwnerdep_O").Text)
         Assert.Equal({"添加成功" & vbCrLf & vbCrLf & "是否继续添加?"}, Click(Add, "btnOK_Click", DialogResult.Yes))
         Assert.Equal("", Find(Of TextBox)(Add, "txtUserName_V").Text)
@@ -179,29 +130,28 @@ Public Class VisitorTests
         IO.File.WriteAllText(IO.Path.Combine(Folder, "a.card"), "serial 3003")
         Dim Add = Host(New frm_Visitor_Add With {.Tag = 501})
         Dim Shown As New List(Of String), ByCard As Boolean = True
-        Dim SignOut = Function(F As Form) As Boolean
+        Dim SignOut = Sub(F As Form)
                           If TypeOf F Is frm_Visitor_Find Then
                               If ByCard Then Press(F, "btnReadCard") Else Shown.Add(Find(Of DataGridView)(F, "DataGridView1").RowCount & " listed") : Press(F, "btnOK")
                               If F.Visible Then Shown.Add("none") : F.Close()
                           ElseIf TypeOf F Is frm_Visitor_Add Then
                               Shown.Add(Find(Of TextBox)(F, "txtUserName_V").Text & ":" & String.Join(",", Find(Of DataGridView)(F, "dgvBelonging").Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells("UserName").Value)))
                               Press(F, "btnOK")
-                          Else
-                              Return False
                           End If
-                          Return True
-                      End Function
+                      End Sub
         Dim OutDates = Function() DBCommon.GetDatatable("select OutDate from Visitor order by ID").Rows.Cast(Of DataRow).Select(Function(R) R(0)).ToArray
-        Assert.Equal({"操作成功"}, Answering(SignOut, Add, "btnLeave_Click"))
+        Assert.Equal({"操作成功"}, ClickWith(Of Form)(Add, "btnLeave_Click", SignOut))
         Assert.Equal(0, Count("VisitorCardNoStatus"))
         ByCard = False
-        Assert.Equal({"操作成功"}, Answering(SignOut, Add, "btnLeave_Click"))
+        Assert.Equal({"操作成功"}, ClickWith(Of Form)(Add, "btnLeave_Click", SignOut))
         Dim Left = OutDates()
         Assert.DoesNotContain(DBNull.Value, Left)
         ByCard = True
-        Assert.Empty(Answering(SignOut, Add, "btnLeave_Click"))
+        Assert.Empty(ClickWith(Of Form)(Add, "btnLeave_Click", SignOut))
         Assert.Equal({"赵六:小红", "1 listed", "钱七:", "none"}, Shown)
         Assert.Equal(Left, OutDates())
+        ' The program keeps its search window (My.Forms) to show it again, as the three sign-outs did.
+        Instance(Of frm_Visitor_Find)().Dispose()
     End Sub
 
     <Fact>
@@ -232,7 +182,7 @@ Public Class VisitorTests
         Click(Log, "btnViewDetail_Click")
         Assert.Equal("小红", Find(Of DataGridView)(Log, "dgvDetail").Rows.Cast(Of DataGridViewRow).Single.Cells("UserName").Value)
         Dim Book = IO.Path.Combine(Folder, "log.xls")
-        Assert.Equal({"导出成功"}, Answering(Function(F) PickFile(F, Book), Log, "btnExport_Click"))
+        Assert.Equal({"导出成功"}, Click(Log, "btnExport_Click", File:=Book))
         Using S = IO.File.OpenRead(Book)
             Dim Sheet = New NPOI.HSSF.UserModel.HSSFWorkbook(S).GetSheetAt(0)
             Assert.Equal({"姓名", "钱七", "赵六"}, Enumerable.Range(0, 3).Select(Function(i) Sheet.GetRow(i).GetCell(0).ToString))
@@ -241,13 +191,7 @@ Public Class VisitorTests
         ' (Mono prints text in points on a page of hundredths of an inch, so only the title is read back.)
         Dim PdfDir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim Before = If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir), {})
-        Assert.Empty(Answering(Function(F)
-                                   If Not TypeOf F Is PrintPreviewDialog Then Return False
-                                   Dim Bar = F.Controls.OfType(Of ToolBar).First
-                                   GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Bar, {New ToolBarButtonClickEventArgs(Bar.Buttons(0))})
-                                   F.Close()
-                                   Return True
-                               End Function, Log, "btnPrint_Click"))
+        Assert.Empty(ClickWith(Of PrintPreviewDialog)(Log, "btnPrint_Click", AddressOf Print))
         Assert.True(Until(Function()
                               For Each Pdf In If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir, "*.pdf"), {}).Except(Before)
                                   Using P = Process.Start(New ProcessStartInfo("pdftotext", """" & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
@@ -265,7 +209,6 @@ End Class
 ''' MainForm opens them, each test on a fresh database.
 ''' </summary>
 Public Class AssetTests
-    Inherits DialogAnswering
 
     Public Sub New()
         Dim Started = Ports.Value
@@ -329,13 +272,11 @@ Public Class AssetTests
         Dim Upkeep = Open(New frm_Devices With {.Tag = 802}, "")
         Dim Record = Function(Row As Integer, DaysAgo As Integer) As List(Of String)
                          Find(Of DataGridView)(Upkeep, "dgvOwner").Rows(Row).Selected = True
-                         Return Answering(Function(F)
-                                              If Not TypeOf F Is frm_DevicesAdd Then Return False
-                                              Find(Of DateTimePicker)(F, "edt_Date").Value = Today.AddDays(-DaysAgo)
-                                              Type(F, "edt_DeviceAddr", "泵房")
-                                              Press(F, "btn_ok")
-                                              Return True
-                                          End Function, Upkeep, "btn_WB_Click")
+                         Return ClickWith(Of frm_DevicesAdd)(Upkeep, "btn_WB_Click", Sub(F)
+                                                                                         Find(Of DateTimePicker)(F, "edt_Date").Value = Today.AddDays(-DaysAgo)
+                                                                                         Type(F, "edt_DeviceAddr", "泵房")
+                                                                                         Press(F, "btn_ok")
+                                                                                     End Sub)
                      End Function
         Assert.Equal({"新增成功"}, Record(0, 30))
         Assert.Equal({"新增成功"}, Record(1, 31))
@@ -388,16 +329,13 @@ Public Class AssetTests
         Dim Placements = Open(New frm_DevicesWB With {.Tag = 804}, "")
         Dim Place = Function(Row As Integer, EndsIn As Integer) As List(Of String)
                         Find(Of DataGridView)(Placements, "dgvOwner").Rows(Row).Selected = True
-                        Return Answering(Function(F)
-                                             If Not TypeOf F Is frm_DevicesWBAdd Then Return False
-                                             Find(Of DateTimePicker)(F, "edt_Date").Value = Today.AddDays(-10)
-                                             Find(Of DateTimePicker)(F, "edt_Time").Value = Today.AddDays(EndsIn)
-                                             Type(F, "edt_DeviceCorp", "某饮料公司")
-                                             Type(F, "edt_DeviceMoney", "800")
-                                             Press(F, "btn_ok")
-                                             If F.Visible Then F.Close()
-                                             Return True
-                                         End Function, Placements, "btn_WB_Click")
+                        Return ClickWith(Of frm_DevicesWBAdd)(Placements, "btn_WB_Click", Sub(F)
+                                                                                              Find(Of DateTimePicker)(F, "edt_Date").Value = Today.AddDays(-10)
+                                                                                              Find(Of DateTimePicker)(F, "edt_Time").Value = Today.AddDays(EndsIn)
+                                                                                              Type(F, "edt_DeviceCorp", "某饮料公司")
+                                                                                              Type(F, "edt_DeviceMoney", "800")
+                                                                                              Press(F, "btn_ok")
+                                                                                          End Sub)
                     End Function
         Assert.Equal({"新增成功"}, Place(0, 0))
         Assert.Equal({"新增成功"}, Place(1, 1))

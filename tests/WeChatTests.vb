@@ -28,12 +28,6 @@ Public Class WeChatTests
         Next
     End Sub
 
-    ''' <summary>The program's default instance of a form (My.Forms), through which its screens reach each other.</summary>
-    Private Shared Function Instance(Of T As Form)() As T
-        Dim Forms = GetType(MainForm).Assembly.GetType("Solledex.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-        Return CType(Forms.GetType.GetProperty(GetType(T).Name).GetValue(Forms), T)
-    End Function
-
     Private Shared Function Member(Of T)(ByVal Owner As Object, ByVal Name As String) As T
         Return CType(Owner.GetType.GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Owner), T)
     End Function
@@ -55,17 +49,6 @@ Public Class WeChatTests
         Click(Service, "Button1_Click")
         If Port = 0 Then G.WaitFor("program connected")
         Return Service
-    End Function
-
-    ''' <summary>Runs the window messages until Condition holds or Milliseconds pass.</summary>
-    Private Shared Function Pump(ByVal Condition As Func(Of Boolean), Optional ByVal Milliseconds As Integer = 20000) As Boolean
-        Dim Deadline = Now.AddMilliseconds(Milliseconds)
-        Do
-            Application.DoEvents()
-            If Condition() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Now < Deadline
-        Return False
     End Function
 
     Private Shared Function Wpm(ByVal Sql As String, ByVal OpenId As String) As Object
@@ -148,7 +131,9 @@ Public Class WeChatTests
         Dim OpenId = CStr(DBCommon.ExecuteScalar("select card from wx_fangke where visitorname=N'王五' and UserName=N'张三' and car=N'粤B1'"))
         G.Ask("fangke.submit {""cardNo"":""" & OpenId & """,""weixin"":""v3""}")
         Using T = LineClient.Connect(33, False)
-            Assert.Contains("""res"":""success""", G.Ask("fangke.auth {""uid"":""33"",""weixin"":""v3""}"))
+            Dim Reply As String = Nothing
+            Doing(Sub() Reply = G.Ask("fangke.auth {""uid"":""33"",""weixin"":""v3""}"))
+            Assert.Contains("""res"":""success""", Reply)
             T.WaitFor("CMD PulseOpenDoor OK")
         End Using
     End Sub
