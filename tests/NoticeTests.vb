@@ -414,7 +414,7 @@ Public Class LicenceTests
     <Fact>
     Public Sub TheTrialPromptMailsTheRegistrationRequestWithTheMachineCode()
         SaveEmail(SmtpPort, {})
-        Dim Before = Mails("register@vendor.example").Length
+        Dim Before = Mails("register@vendor.example")
         Using Prompt As New frm_LogonReg
             Prompt.Show()
             Application.DoEvents()
@@ -431,10 +431,10 @@ Public Class LicenceTests
             ' The program keeps the request window (My.Forms) to show it again; the test is done with it.
             Instance(Of frm_SendRegApply)().Dispose()
         End Using
-        Dim Sent = Mails("register@vendor.example")
-        Assert.Equal(Before + 1, Sent.Length)
-        Assert.Contains("公司名称:阳光物业<br />", Sent.Last)
-        Assert.Contains("注册申请码:" & Para.GetDiskSerialNo & "<br />", Sent.Last)
+        ' The Maildir lists files in no order of their own: the new mail is the one that was not there before.
+        Dim Sent = Mails("register@vendor.example").Except(Before).Single
+        Assert.Contains("公司名称:阳光物业<br />", Sent)
+        Assert.Contains("注册申请码:" & Para.GetDiskSerialNo & "<br />", Sent)
     End Sub
 
     <Fact>
