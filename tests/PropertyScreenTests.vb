@@ -113,7 +113,7 @@ Public Class PropertyScreenTests
     Public Sub AResidentIsAddedWithPhotoFingerprintAndDoorRightsUploadedThenEditedRemovedFromTerminalsAndDeleted()
         Dim Picture = IO.Path.Combine(Folder("SUPREMA_FINGER_DIR", "finger.png"), "finger.png")
         IO.File.WriteAllLines(IO.Path.Combine(Folder("IDCARD_DIR"), "idcard.txt"), {"Name=张三", "Sex=女", "Nation=汉", "IDNo=110101199001011234"})
-        Using T41 = Door(41, Para.TypeOfDoor.UserWay), S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
+        Using T52 = Door(52, Para.TypeOfDoor.UserWay), S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
             House101(S)
             Dim Messages = ClickWith(Of Form)(S, "btnAddUser_Click",
                 Sub(F)
@@ -123,7 +123,7 @@ Public Class PropertyScreenTests
                         Run(F, "btn_FromCamera_Click")
                         Run(F, "Button1_Click")
                         Assert.True(Pump(Function() frm_OwnerAdd.Fp01 IsNot Nothing))
-                        CType(Find(Of TabPage)(F, "Tab_Door").Controls(0), DoorTreeControl).SetValue(New List(Of Integer) From {4101})
+                        CType(Find(Of TabPage)(F, "Tab_Door").Controls(0), DoorTreeControl).SetValue(New List(Of Integer) From {5201})
                         Run(F, "btnUpload_Click")
                         Run(F, "btnOK_Click")
                     ElseIf TypeOf F Is GrabCameraImage Then
@@ -134,11 +134,11 @@ Public Class PropertyScreenTests
                     End If
                 End Sub)
             Assert.Equal({"请放上手指", "提取指纹成功,指纹清晰"}, Messages)
-            Assert.StartsWith("CMD RegisterModifyUserData OK User 1", T41.WaitFor("CMD RegisterModifyUserData"))
+            Assert.StartsWith("CMD RegisterModifyUserData OK User 1", T52.WaitFor("CMD RegisterModifyUserData"))
             Assert.Equal(1, Count("Persons where UserID=1 and UserName=N'张三' and Sex=2 and Nation=N'汉' and CredentialNo=N'110101199001011234' and DepType=0"))
             Assert.Equal(New Drawing.Size(640, 480), Module1.DBStore.GetOwnerPhotoByUserID(1).Size)
             Assert.Equal(1, Count("Person_Finger1 where UserID=1"))
-            Assert.NotEqual(0, Count("PersonDoorAccession where UserID=1 and DoorID=4101"))
+            Assert.NotEqual(0, Count("PersonDoorAccession where UserID=1 and DoorID=5201"))
             ClickWith(Of frm_OwnerAdd)(S, "btnAddUser_Click", Sub(F)
                                                          Run(F, "btnGetUserID_Click")
                                                          Find(Of TextBox)(F, "txtUserName").Text = "王五"
@@ -155,7 +155,7 @@ Public Class PropertyScreenTests
             Assert.Equal("张三丰", Find(Of DataGridView)(S, "dgvOwner").Rows(0).Cells("UserName").Value)
             SelectRow(S, "dgvOwner")
             Click(S, "btnDeleteUserFromTerminal_Click")
-            T41.WaitFor("CMD UserDeletion OK User 1 deleted")
+            T52.WaitFor("CMD UserDeletion OK User 1 deleted")
             Assert.Equal({"是否删除选定的人员?"}, Click(S, "btnDeleteUser_Click", DialogResult.Yes))
             Assert.Equal(0, Count("Persons where UserID=1"))
         End Using
@@ -164,7 +164,7 @@ Public Class PropertyScreenTests
     <Fact>
     Public Sub ACardIsReportedLostRestoredAndClosedOnTheTerminalsAndACardNotInTheImportedListOrAnIdInUseIsRefused()
         Const Refused As String = "卡号不能识别。请先通过""系统参数-读入卡资料""导入该卡号"
-        Using T41 = Door(41, Para.TypeOfDoor.UserWay), S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
+        Using T52 = Door(52, Para.TypeOfDoor.UserWay), S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
             Dim Did = House101(S)
             IO.File.WriteAllText(IO.Path.Combine(Folder("CARDREADER_DIR"), "a.card"), "serial 12345678")
             Assert.Equal({Refused}, ClickWith(Of Form)(S, "btnAddUser_Click", Sub(F)
@@ -174,7 +174,7 @@ Public Class PropertyScreenTests
                                                                          Assert.Equal("12345678", Find(Of TextBox)(F, "txtCardNo").Text)
                                                                          Run(F, "btnOK_Click")
                                                                      End Sub))
-            Module1.DBStore.AddOwner(New Owner With {.UserID = 7, .UserName = "李四", .Department = Did, .DoorList = New List(Of Integer) From {4101}})
+            Module1.DBStore.AddOwner(New Owner With {.UserID = 7, .UserName = "李四", .Department = Did, .DoorList = New List(Of Integer) From {5201}})
             Assert.Equal({"编号已存在"}, ClickWith(Of Form)(S, "btnAddUser_Click", Sub(F)
                                                                       Find(Of TextBox)(F, "txtUserID").Text = "7"
                                                                       Find(Of TextBox)(F, "txtUserName").Text = "周八"
@@ -192,17 +192,17 @@ Public Class PropertyScreenTests
                                                                       End Sub)
                        End Function
             Edit("btnReleaseLose_Click")
-            T41.WaitFor("CMD RegisterModifyUserData OK User 7")
+            T52.WaitFor("CMD RegisterModifyUserData OK User 7")
             Edit("btnLose_Click")
-            T41.WaitFor("CMD UserDeletion OK User 7 deleted")
+            T52.WaitFor("CMD UserDeletion OK User 7 deleted")
             Assert.Equal(2, CInt(DBCommon.ExecuteScalar("select CardState from Persons where UserID=7")))
             Assert.Equal({Refused}, Edit("btnChangeCardNo_Click"))
             Assert.Equal(2, CInt(DBCommon.ExecuteScalar("select CardState from Persons where UserID=7")))
             Edit("btnReleaseLose_Click")
-            Assert.StartsWith("CMD RegisterModifyUserData OK User 7", T41.WaitFor("CMD RegisterModifyUserData"))
+            Assert.StartsWith("CMD RegisterModifyUserData OK User 7", T52.WaitFor("CMD RegisterModifyUserData"))
             Assert.Equal(1, CInt(DBCommon.ExecuteScalar("select CardState from Persons where UserID=7")))
             Edit("btnDispose_Click")
-            T41.WaitFor("CMD UserDeletion OK User 7 deleted")
+            T52.WaitFor("CMD UserDeletion OK User 7 deleted")
             Assert.Equal(3, CInt(DBCommon.ExecuteScalar("select CardState from Persons where UserID=7")))
         End Using
     End Sub
@@ -210,7 +210,7 @@ Public Class PropertyScreenTests
     <Fact>
     Public Sub AResidentsCarIsAddedWithItsRateAndCarDoorsUploadedEditedRemovedFromTerminalsAndDeletedAndAPlateInUseIsRefused()
         Module1.DBStore.AddFeeRatioCar(New FeeRatioCar With {.FeeID = 3, .FeeValue = 150, .FeeName = "月租", .Note = "150元/月"})
-        Using T42 = Door(42, Para.TypeOfDoor.CarWay), S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
+        Using T53 = Door(53, Para.TypeOfDoor.CarWay), S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
             House101(S)
             Dim AddCar = Function(CarNo As String) ClickWith(Of Form)(S, "btnAddCar_Click",
                 Sub(F)
@@ -218,12 +218,12 @@ Public Class PropertyScreenTests
                     Find(Of TextBox)(F, "txtCarNo").Text = CarNo
                     Find(Of ComboBox)(F, "cmbCarStyle").SelectedIndex = 1
                     Find(Of ComboBox)(F, "cmbHouseFeeRatio").SelectedValue = 3
-                    CType(Find(Of GroupBox)(F, "grpDoor").Controls(0), DoorTreeControl).SetValue(New List(Of Integer) From {4201})
+                    CType(Find(Of GroupBox)(F, "grpDoor").Controls(0), DoorTreeControl).SetValue(New List(Of Integer) From {5301})
                     Run(F, "btnUpload_Click")
                     Run(F, "btnOK_Click")
                 End Sub)
             Assert.Empty(AddCar("苏A12345"))
-            Assert.StartsWith("CMD RegisterModifyUserData OK User 1", T42.WaitFor("CMD RegisterModifyUserData"))
+            Assert.StartsWith("CMD RegisterModifyUserData OK User 1", T53.WaitFor("CMD RegisterModifyUserData"))
             Assert.Equal(1, Count("Persons where UserID=1 and CarNo=N'苏A12345' and CarStyle=1 and carFeeRatiobz=3 and DepType=1"))
             Assert.Equal({"车牌号已存在"}, AddCar("苏A12345"))
             Assert.Equal(1, Count("Persons where DepType=1"))
@@ -236,7 +236,7 @@ Public Class PropertyScreenTests
             Assert.Equal(1, Count("Persons where UserID=1 and CarColor=N'白色' and CarStyle=1 and carFeeRatiobz=3"))
             SelectRow(S, "dgvCar")
             Click(S, "btnDeleteCarFromTerminal_Click")
-            T42.WaitFor("CMD UserDeletion OK User 1 deleted")
+            T53.WaitFor("CMD UserDeletion OK User 1 deleted")
             Assert.Equal({"是否删除选定的车辆?"}, Click(S, "btnDeleteCar_Click", DialogResult.Yes))
             Assert.Equal(0, Count("Persons"))
         End Using
@@ -377,10 +377,10 @@ Public Class PropertyScreenTests
 
     <Fact>
     Public Sub AFinishedRowOfTheUploadProgressWindowStaysFinishedPastTheTimeout()
-        Using T = LineClient.Connect(43, False)
+        Using T = LineClient.Connect(54, False)
             For i = 1 To 5
-                Dim Request As New SemacV14.Request.RegisterModifyUserDataRequest(43) With {.UserID = 7, .CardNo = "7"}
-                Dim Batch As New List(Of SemacV14.Service.ExecuteArgz) From {New SemacV14.Service.ExecuteArgz(Terminal.GetChannelID(43), Request)}
+                Dim Request As New SemacV14.Request.RegisterModifyUserDataRequest(54) With {.UserID = 7, .CardNo = "7"}
+                Dim Batch As New List(Of SemacV14.Service.ExecuteArgz) From {New SemacV14.Service.ExecuteArgz(Terminal.GetChannelID(54), Request)}
                 Using Progress = CType(Executor.CreateForm(Batch, Sub()
                                                                   End Sub), frm_AsyncExecuteCommand)
                     Progress.TimeOutMiniSecond = 200

@@ -199,14 +199,14 @@ Public Class ReportTests
 
     <Fact>
     Public Sub TheCarLogFiltersByDateAndFieldsShowsTheSnapshotPrintsAndExports()
-        DBCommon.ExecuteNonQuery("insert into Door(DoorID,DoorName,TerminalID,DoorIndex,DoorType,CameraIN,CameraOut,Note,DefaultCamera) values(6201,N'车道',62,1,1,'10.0.0.8','','',0)")
+        DBCommon.ExecuteNonQuery("insert into Door(DoorID,DoorName,TerminalID,DoorIndex,DoorType,CameraIN,CameraOut,Note,DefaultCamera) values(6401,N'车道',64,1,1,'10.0.0.8','','',0)")
         DBCommon.ExecuteNonQuery("insert into Persons(UserID,UserName,CardNo,CheckExpire,CardExpireFrom,CardExpireDate,CardState,PersonalPassword,LiftGroup,Department,DepType) values(7,N'王五','12345678',0,'20200101','20990101',1,'',0,'3',1)")
-        Using T = LineClient.Connect(62)
-            Dim Register As New SemacV14.Request.RegisterModifyUserDataRequest(62) With {.UserID = 7, .CardNo = "12345678", .EnabledStatus = True, .Group01 = 251}
-            Assert.True(New ExecuteOneCommand(New SemacV14.Service.ExecuteArgz(Terminal.GetChannelID(62), Register)).SendAndReceive.IsCompleted)
+        Using T = LineClient.Connect(64)
+            Dim Register As New SemacV14.Request.RegisterModifyUserDataRequest(64) With {.UserID = 7, .CardNo = "12345678", .EnabledStatus = True, .Group01 = 251}
+            Assert.True(New ExecuteOneCommand(New SemacV14.Service.ExecuteArgz(Terminal.GetChannelID(64), Register)).SendAndReceive.IsCompleted)
             T.Send("SWIPE 1 12345678 IN")
             T.WaitFor("CMD RealtimeTransactionAck OK")
-            Assert.True(Until(Function() Count("DoorCaptured where TerminalID=62") = 1))
+            Assert.True(Until(Function() Count("DoorCaptured where TerminalID=64") = 1))
         End Using
         Dim F = Host(New frmReportCar_Log(0))
         Dim Dgv = Grid(F)
