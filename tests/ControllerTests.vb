@@ -7,9 +7,16 @@ Imports Solledex
 ''' terminals on loopback; each test has a fresh database and terminal IDs of its own.
 ''' </summary>
 Public Class ControllerTests
+    Implements IDisposable
+    Private ReadOnly Config As String = IO.File.ReadAllText(ConfigFile)
+
     Public Sub New()
         Dim Started = Ports.Value
         NewDatabase()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        IO.File.WriteAllText(ConfigFile, Config)
     End Sub
 
     Private Shared Function Text(ByVal Screen As Control, ByVal Name As String) As String

@@ -17,6 +17,9 @@ Public Module Fixtures
             Return P
         End Function)
 
+    ''' <summary>Config.xml beside the tests, where the screens save their settings; a class whose screens save some puts it back after each test.</summary>
+    Public ReadOnly ConfigFile As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Config.xml")
+
     Public Function FreePort() As Integer
         Dim L As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         L.Start()

@@ -12,6 +12,7 @@ Imports Solledex
 Public Class MonitorTests
     Implements IDisposable
     Private ReadOnly Opened As New List(Of Form)
+    Private ReadOnly Config As String = IO.File.ReadAllText(ConfigFile)
 
     Public Sub New()
         Dim Started = Ports.Value
@@ -30,6 +31,7 @@ Public Class MonitorTests
             Screen.Close()
             Main.Dispose()
         Next
+        IO.File.WriteAllText(ConfigFile, Config)
     End Sub
 
     Private Shared Sub AddDoor(ByVal DoorID As Integer, ByVal Tid As Integer, ByVal Index As Integer, Optional ByVal Type As Integer = 0, Optional ByVal BindInfo As String = Nothing)

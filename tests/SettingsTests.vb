@@ -11,6 +11,7 @@ Imports Solledex.DBData
 ''' </summary>
 Public Class SettingsTests
     Implements IDisposable
+    Private ReadOnly Config As String = IO.File.ReadAllText(ConfigFile)
 
     Public Sub New()
         Dim Started = Ports.Value
@@ -26,6 +27,7 @@ Public Class SettingsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         LogOn(New UserEntity With {.UserName = "admin"})
+        IO.File.WriteAllText(ConfigFile, Config)
     End Sub
 
     Private Shared Sub SelectRow(ByVal Screen As Control, ByVal Column As String, ByVal Value As Object)

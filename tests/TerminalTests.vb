@@ -10,9 +10,16 @@ Imports Solledex
 ''' line protocols over loopback. Each test has a fresh database and terminal IDs of its own.
 ''' </summary>
 Public Class TerminalTests
+    Implements IDisposable
+    Private ReadOnly Config As String = IO.File.ReadAllText(ConfigFile)
+
     Public Sub New()
         Dim Started = Ports.Value
         NewDatabase()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        IO.File.WriteAllText(ConfigFile, Config)
     End Sub
 
     Private Shared Sub AddDoor(ByVal DoorID As Integer, ByVal Tid As Integer, ByVal Index As Integer, Optional ByVal Camera As String = "")
