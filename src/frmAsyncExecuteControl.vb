@@ -102,12 +102,13 @@ Public Class AsyncExecuteControl
     End Sub
     ''' <summary>
     ''' Receives both send errors and single-entity replies. Only the current command's type for
-    ''' this terminal is handled. An incomplete result ends the batch with its error message.
+    ''' this terminal is handled, so nothing before the first send. An incomplete result ends the
+    ''' batch with its error message.
     ''' </summary>
     Public Sub HandleCommand(ByVal exec As ExecuteArgz)
         Try
             If exec.TerminalID <> _TerminalID Then Exit Sub
-            If exec.CommandType <> _CmdList(_CurrentIndex).CommandType Then Exit Sub
+            If _CurrentIndex < 0 OrElse exec.CommandType <> _CmdList(_CurrentIndex).CommandType Then Exit Sub
             Select Case exec.IsCompleted
                 Case False
                     DoFinished("Error:" & exec.ErrorMessage)

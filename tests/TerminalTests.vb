@@ -109,6 +109,19 @@ Public Class TerminalTests
         End Using
     End Sub
 
+    ''' <summary>A row listens from its creation: a reply of the terminal's that comes before the row's first send is not its own.</summary>
+    <Fact>
+    Public Sub ARowOfTheProgressWindowTakesNoReplyBeforeItsFirstCommand()
+        Using T = LineClient.Connect(21, False), Main As New Form
+            Dim Row As New AsyncExecuteControl(New List(Of ExecuteArgz) From {New ExecuteArgz(Terminal.GetChannelID(21), New RegisterModifyUserDataRequest(21) With {.UserID = 7, .CardNo = "7"})}, 21)
+            Assert.True(Run(New RegisterModifyUserDataRequest(21) With {.UserID = 8, .CardNo = "8"}).IsCompleted)
+            Main.Show()
+            Main.Controls.Add(Row)
+            Dim Note = Find(Of Label)(Row, "lbl_Note")
+            Assert.True(Pump(Function() Note.Text.StartsWith("执行成功")), Note.Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ASingleCommandWithoutAnAnswerTimesOut()
         Using T = LineClient.Connect(16, False)
