@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
@@ -26,16 +25,6 @@ Public Class ReportTests
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.Delete(Xls)
     End Sub
-
-    ''' <summary>A private field or WithEvents control of Obj, declared in its class or a base class.</summary>
-    Private Shared Function Field(ByVal Obj As Object, ByVal Name As String) As Object
-        Dim Flags = BindingFlags.Instance Or BindingFlags.NonPublic
-        Dim T As Type = Obj.GetType
-        Do Until T.GetField(Name, Flags) IsNot Nothing OrElse T.GetProperty(Name, Flags) IsNot Nothing
-            T = T.BaseType
-        Loop
-        Return If(T.GetField(Name, Flags) IsNot Nothing, T.GetField(Name, Flags).GetValue(Obj), T.GetProperty(Name, Flags).GetValue(Obj))
-    End Function
 
     ''' <summary>
     ''' Screens.Click that also answers the windows the print, export and snapshot jobs open: the

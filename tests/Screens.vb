@@ -133,6 +133,15 @@ Public Module Screens
         Return CType(MyForms.GetType.GetProperty(GetType(T).Name).GetValue(MyForms), T)
     End Function
 
+    ''' <summary>A private field or WithEvents control of Obj, declared in its class or a base class.</summary>
+    Public Function Field(ByVal Obj As Object, ByVal Name As String) As Object
+        Dim T As Type = Obj.GetType
+        Do Until T.GetField(Name, Flags) IsNot Nothing OrElse T.GetProperty(Name, Flags) IsNot Nothing
+            T = T.BaseType
+        Loop
+        Return If(T.GetField(Name, Flags) IsNot Nothing, T.GetField(Name, Flags).GetValue(Obj), T.GetProperty(Name, Flags).GetValue(Obj))
+    End Function
+
     Private ReadOnly Property MyForms As Object
         Get
             Return GetType(Solledex.frm_About).Assembly.GetType("Solledex.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 Imports Pool
@@ -28,12 +27,8 @@ Public Class WeChatTests
         Next
     End Sub
 
-    Private Shared Function Member(Of T)(ByVal Owner As Object, ByVal Name As String) As T
-        Return CType(Owner.GetType.GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Owner), T)
-    End Function
-
     Private Shared Function Status() As String
-        Return Member(Of ToolStripStatusLabel)(Instance(Of MainForm)(), "ToolStripStatusLabel1").Text
+        Return CType(Field(Instance(Of MainForm)(), "ToolStripStatusLabel1"), ToolStripStatusLabel).Text
     End Function
 
     ''' <summary>Starts the service as 启动微信服务 does: a new frm_wxsetting shown, user number and key typed, 连接微信服务器.</summary>
@@ -42,7 +37,7 @@ Public Class WeChatTests
         Pool.Func.WriteConfig("WeChat/Port", If(Port = 0, G.Port, Port).ToString)
         Service = New frm_wxsetting With {.urlser = G.Url}
         Instance(Of frm_wxsetting)().urlser = G.Url
-        Member(Of Timer)(Service, "Timer1").Interval = Heartbeat
+        CType(Field(Service, "Timer1"), Timer).Interval = Heartbeat
         Service.Show()
         Find(Of TextBox)(Service, "TextBox2").Text = "test"
         Find(Of TextBox)(Service, "TextBox3").Text = Key
@@ -274,8 +269,8 @@ Public Class WeChatTests
             Boxes(Choice(0)).SelectedIndex = Boxes(Choice(0)).FindStringExact(Choice(1))
         Next
         Assert.Equal({34, 21, 12}, Boxes.Select(Function(B) B.Items.Count).ToArray)
-        For Each Field In {({"txtCompanyName", "阳光物业19"}), ({"txtUser", "王五"}), ({"txtPhone", "13800000000"}), ({"txtAddress", "天河路1号"})}
-            Find(Of TextBox)(Screen, Field(0)).Text = Field(1)
+        For Each Entry In {({"txtCompanyName", "阳光物业19"}), ({"txtUser", "王五"}), ({"txtPhone", "13800000000"}), ({"txtAddress", "天河路1号"})}
+            Find(Of TextBox)(Screen, Entry(0)).Text = Entry(1)
         Next
         Assert.Equal({"发送成功"}, Click(Screen, "btnSend_Click"))
         Dim Sent = Mails("register@vendor.example").Single(Function(M) M.Contains("公司名称:阳光物业19<br />"))
