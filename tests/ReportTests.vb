@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
@@ -27,45 +26,16 @@ Public Class ReportTests
         IO.File.Delete(Xls)
     End Sub
 
-    ''' <summary>A private field or WithEvents control of Obj, declared in its class or a base class.</summary>
-    Private Shared Function Field(ByVal Obj As Object, ByVal Name As String) As Object
-        Dim Flags = BindingFlags.Instance Or BindingFlags.NonPublic
-        Dim T As Type = Obj.GetType
-        Do Until T.GetField(Name, Flags) IsNot Nothing OrElse T.GetProperty(Name, Flags) IsNot Nothing
-            T = T.BaseType
-        Loop
-        Return If(T.GetField(Name, Flags) IsNot Nothing, T.GetField(Name, Flags).GetValue(Obj), T.GetProperty(Name, Flags).GetValue(Obj))
-    End Function
-
     ''' <summary>
     ''' Screens.Click that also answers the windows the print, export and snapshot jobs open: the
-    ''' print preview has its printer button clicked and is closed; the save dialog saves to Xls;
-    ''' another window is closed, its title noted among the messages.
+    ''' print preview prints (Screens.Print); the save dialog saves to Xls; another window is closed,
+    ''' its title noted among the messages.
     ''' </summary>
     Private Function Run(ByVal Screen As Control, ByVal Handler As String, Optional ByVal Answer As DialogResult = DialogResult.No) As List(Of String)
         Dim Seen As New List(Of String)
-        Dim Done As New HashSet(Of Form)
-        Using T As New Timer With {.Interval = 50}
-            AddHandler T.Tick,
-                Sub()
-                    For Each W As Form In Application.OpenForms.Cast(Of Form).Where(Function(F) F.Modal AndAlso F.Visible AndAlso Done.Add(F)).ToList
-                        If TypeOf W Is PrintPreviewDialog Then
-                            Dim Bar = W.Controls.OfType(Of ToolBar).First
-                            GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Bar, {New ToolBarButtonClickEventArgs(Bar.Buttons(0))})
-                            W.Close()
-                        ElseIf W.GetType.Name = "DialogForm" Then
-                            Dim Dialog = Field(W, "owner")
-                            CType(Field(Dialog, "fileNameComboBox"), ComboBox).Text = Xls
-                            CType(Field(Dialog, "openSaveButton"), Button).PerformClick()
-                        ElseIf W.GetType.Name <> "MessageBoxForm" Then
-                            Seen.Add(W.Text)
-                            W.Close()
-                        End If
-                    Next
-                End Sub
-            T.Start()
-            Return Click(Screen, Handler, Answer).Concat(Seen).ToList
-        End Using
+        Return ClickWith(Of Form)(Screen, Handler, Sub(W)
+                                                       If TypeOf W Is PrintPreviewDialog Then Print(CType(W, PrintPreviewDialog)) Else Seen.Add(W.Text)
+                                                   End Sub, Answer, Xls).Concat(Seen).ToList
     End Function
 
     ''' <summary>Prints the screen's report and returns the number of pages the PDF printer wrote.</summary>
@@ -218,14 +188,14 @@ Public Class ReportTests
 
     <Fact>
     Public Sub TheCarLogFiltersByDateAndFieldsShowsTheSnapshotPrintsAndExports()
-        DBCommon.ExecuteNonQuery("insert into Door(DoorID,DoorName,TerminalID,DoorIndex,DoorType,CameraIN,CameraOut,Note,DefaultCamera) values(6201,N'车道',62,1,1,'10.0.0.8','','',0)")
+        DBCommon.ExecuteNonQuery("insert into Door(DoorID,DoorName,TerminalID,DoorIndex,DoorType,CameraIN,CameraOut,Note,DefaultCamera) values(6401,N'车道',64,1,1,'10.0.0.8','','',0)")
         DBCommon.ExecuteNonQuery("insert into Persons(UserID,UserName,CardNo,CheckExpire,CardExpireFrom,CardExpireDate,CardState,PersonalPassword,LiftGroup,Department,DepType) values(7,N'王五','12345678',0,'20200101','20990101',1,'',0,'3',1)")
-        Using T = LineClient.Connect(62)
-            Dim Register As New SemacV14.Request.RegisterModifyUserDataRequest(62) With {.UserID = 7, .CardNo = "12345678", .EnabledStatus = True, .Group01 = 251}
-            Assert.True(New ExecuteOneCommand(New SemacV14.Service.ExecuteArgz(Terminal.GetChannelID(62), Register)).SendAndReceive.IsCompleted)
+        Using T = LineClient.Connect(64)
+            Dim Register As New SemacV14.Request.RegisterModifyUserDataRequest(64) With {.UserID = 7, .CardNo = "12345678", .EnabledStatus = True, .Group01 = 251}
+            Assert.True(New ExecuteOneCommand(New SemacV14.Service.ExecuteArgz(Terminal.GetChannelID(64), Register)).SendAndReceive.IsCompleted)
             T.Send("SWIPE 1 12345678 IN")
             T.WaitFor("CMD RealtimeTransactionAck OK")
-            Assert.True(Until(Function() Count("DoorCaptured where TerminalID=62") = 1))
+            Assert.True(Until(Function() Count("DoorCaptured where TerminalID=64") = 1))
         End Using
         Dim F = Host(New frmReportCar_Log(0))
         Dim Dgv = Grid(F)

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 Imports Pool
@@ -29,18 +28,8 @@ Public Class WeChatTests
         Next
     End Sub
 
-    ''' <summary>The program's default instance of a form (My.Forms), through which its screens reach each other.</summary>
-    Private Shared Function Instance(Of T As Form)() As T
-        Dim Forms = GetType(MainForm).Assembly.GetType("Solledex.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-        Return CType(Forms.GetType.GetProperty(GetType(T).Name).GetValue(Forms), T)
-    End Function
-
-    Private Shared Function Member(Of T)(ByVal Owner As Object, ByVal Name As String) As T
-        Return CType(Owner.GetType.GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Owner), T)
-    End Function
-
     Private Shared Function Status() As String
-        Return Member(Of ToolStripStatusLabel)(Instance(Of MainForm)(), "ToolStripStatusLabel1").Text
+        Return CType(Field(Instance(Of MainForm)(), "ToolStripStatusLabel1"), ToolStripStatusLabel).Text
     End Function
 
     ''' <summary>Starts the service as 启动微信服务 does: a new frm_wxsetting shown, user number and key typed, 连接微信服务器.</summary>
@@ -49,24 +38,13 @@ Public Class WeChatTests
         Pool.Func.WriteConfig("WeChat/Port", If(Port = 0, G.Port, Port).ToString)
         Service = New frm_wxsetting With {.urlser = G.Url}
         Instance(Of frm_wxsetting)().urlser = G.Url
-        Member(Of Timer)(Service, "Timer1").Interval = Heartbeat
+        CType(Field(Service, "Timer1"), Timer).Interval = Heartbeat
         Service.Show()
         Find(Of TextBox)(Service, "TextBox2").Text = "test"
         Find(Of TextBox)(Service, "TextBox3").Text = Key
         Click(Service, "Button1_Click")
         If Port = 0 Then G.WaitFor("program connected")
         Return Service
-    End Function
-
-    ''' <summary>Runs the window messages until Condition holds or Milliseconds pass.</summary>
-    Private Shared Function Pump(ByVal Condition As Func(Of Boolean), Optional ByVal Milliseconds As Integer = 20000) As Boolean
-        Dim Deadline = Now.AddMilliseconds(Milliseconds)
-        Do
-            Application.DoEvents()
-            If Condition() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Now < Deadline
-        Return False
     End Function
 
     Private Shared Function Wpm(ByVal Sql As String, ByVal OpenId As String) As Object
@@ -149,7 +127,9 @@ Public Class WeChatTests
         Dim OpenId = CStr(DBCommon.ExecuteScalar("select card from wx_fangke where visitorname=N'王五' and UserName=N'张三' and car=N'粤B1'"))
         G.Ask("fangke.submit {""cardNo"":""" & OpenId & """,""weixin"":""v3""}")
         Using T = LineClient.Connect(33, False)
-            Assert.Contains("""res"":""success""", G.Ask("fangke.auth {""uid"":""33"",""weixin"":""v3""}"))
+            Dim Reply As String = Nothing
+            Doing(Sub() Reply = G.Ask("fangke.auth {""uid"":""33"",""weixin"":""v3""}"))
+            Assert.Contains("""res"":""success""", Reply)
             T.WaitFor("CMD PulseOpenDoor OK")
         End Using
     End Sub
@@ -290,8 +270,8 @@ Public Class WeChatTests
             Boxes(Choice(0)).SelectedIndex = Boxes(Choice(0)).FindStringExact(Choice(1))
         Next
         Assert.Equal({34, 21, 12}, Boxes.Select(Function(B) B.Items.Count).ToArray)
-        For Each Field In {({"txtCompanyName", "阳光物业19"}), ({"txtUser", "王五"}), ({"txtPhone", "13800000000"}), ({"txtAddress", "天河路1号"})}
-            Find(Of TextBox)(Screen, Field(0)).Text = Field(1)
+        For Each Entry In {({"txtCompanyName", "阳光物业19"}), ({"txtUser", "王五"}), ({"txtPhone", "13800000000"}), ({"txtAddress", "天河路1号"})}
+            Find(Of TextBox)(Screen, Entry(0)).Text = Entry(1)
         Next
         Assert.Equal({"发送成功"}, Click(Screen, "btnSend_Click"))
         Dim Sent = Mails("register@vendor.example").Single(Function(M) M.Contains("公司名称:阳光物业19<br />"))
