@@ -302,6 +302,7 @@ Public Class MainFormTests
         Dim Before = W.HostedScreen
         Dim Opened As New List(Of String)
         Dim Shown As List(Of String)
+        Dim Showing = Application.OpenForms.Cast(Of Form).Where(Function(F) F.Visible).ToList
         Using Watch = StartTests.Operate(Sub(F)
                                              Opened.Add(F.GetType.Name)
                                              F.Close()
@@ -310,7 +311,7 @@ Public Class MainFormTests
             ' a window shown without waiting for it (启动微信服务) is closed here
             Until(Function()
                       Application.DoEvents()
-                      Return Not Application.OpenForms.Cast(Of Form).Any(Function(F) F.Visible AndAlso F.TopLevel AndAlso F IsNot W.Main AndAlso F IsNot W.Splash)
+                      Return Not Application.OpenForms.Cast(Of Form).Any(Function(F) F.Visible AndAlso F.TopLevel AndAlso F IsNot W.Main AndAlso F IsNot W.Splash AndAlso Not Showing.Contains(F))
                   End Function)
         End Using
         If W.HostedScreen IsNot Before Then Opened.Add(W.HostedScreen.GetType.Name)
