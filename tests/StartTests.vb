@@ -65,7 +65,7 @@ Public Class StartTests
     End Sub
 
     ''' <summary>
-    ''' Each window that shows and is not behind a dialog goes to Act, until the timer is disposed; message boxes
+    ''' Each window that shows and is not behind a dialog goes to Act once, until the timer is disposed; message boxes
     ''' (Screens.Click answers them) and the windows in Skip aside.
     ''' </summary>
     Friend Shared Function Operate(ByVal Act As Action(Of Form), ParamArray Skip As Form()) As Timer
@@ -75,6 +75,8 @@ Public Class StartTests
         AddHandler Watch.Tick, Sub()
                                    For Each F In Application.OpenForms.Cast(Of Form).Where(Function(X) X.Visible AndAlso X.Enabled AndAlso X.TopLevel AndAlso Not Open.Contains(X) AndAlso X.GetType.Name <> "MessageBoxForm").ToList
                                        Act(F)
+                                       ' a closed dialog stays visible until its modal loop ends
+                                       Open.Add(F)
                                    Next
                                End Sub
         Watch.Start()
