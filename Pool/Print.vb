@@ -43,7 +43,7 @@ Namespace Pool
         ''' <summary>
         ''' Shows a print preview whose printer button prints the document to the default printer.
         ''' Mono's preview has that button do nothing and leaves its own preview controller on the
-        ''' document, so the click is handled here with the standard controller.
+        ''' document, so the click is handled here with a printer page controller.
         ''' </summary>
         Public Shared Function ShowPreview(ByVal Preview As PrintPreviewDialog) As DialogResult
             For Each Bar As ToolBar In Preview.Controls.OfType(Of ToolBar)()
@@ -51,7 +51,7 @@ Namespace Pool
                     Sub(sender, e)
                         If Not Equals(e.Button.Tag, 0) Then Exit Sub
                         Try
-                            Preview.Document.PrintController = New StandardPrintController
+                            Preview.Document.PrintController = New PrinterPageController
                             Preview.Document.Print()
                         Catch ex As InvalidPrinterException
                             MessageBox.Show("没有安装打印机,无法打印", Preview.Document.DocumentName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -60,6 +60,22 @@ Namespace Pool
             Next
             Return Preview.ShowDialog()
         End Function
+
+        ''' <summary>
+        ''' The standard controller, with each printer page drawn in hundredths of an inch for text too:
+        ''' Mono's printer graphics place and size text in points but lines in hundredths of an inch, so
+        ''' the page is drawn in points scaled by 72/100, which both follow.
+        ''' </summary>
+        Private Class PrinterPageController
+            Inherits StandardPrintController
+
+            Public Overrides Function OnStartPage(ByVal Document As PrintDocument, ByVal e As PrintPageEventArgs) As Graphics
+                Dim G As Graphics = MyBase.OnStartPage(Document, e)
+                G.PageUnit = GraphicsUnit.Point
+                G.ScaleTransform(0.72F, 0.72F)
+                Return G
+            End Function
+        End Class
 
         Private Sub BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs)
             NextRow = 0

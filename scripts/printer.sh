@@ -11,3 +11,6 @@ if ! running; then
 fi
 lpstat -v PDF > /dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd -E 2> /dev/null
 LC_ALL=C lpstat -d | grep -q ': PDF$' || lpadmin -d PDF
+# cairo names every subset of a font alike and Ghostscript merges them, so glyphs that clash lose their text in the
+# PDF (a receipt's 0 read as \x01): each TrueType font is named by its own key before Ghostscript takes it.
+grep -q '^GSCall' /etc/cups/cups-pdf.conf || echo 'GSCall %s -q -dCompatibilityLevel=%s -dNOPAUSE -dBATCH -dSAFER -sDEVICE=pdfwrite -sOutputFile="%s" -dAutoRotatePages=/PageByPage -dAutoFilterColorImages=false -dColorImageFilter=/FlateEncode -dPDFSETTINGS=/prepress -c "/definefont { dup /FontType get 42 eq { dup /FontName 3 index put } if //definefont } bind def" -f %s' >> /etc/cups/cups-pdf.conf

@@ -188,7 +188,6 @@ Public Class VisitorTests
             Assert.Equal({"姓名", "钱七", "赵六"}, Enumerable.Range(0, 3).Select(Function(i) Sheet.GetRow(i).GetCell(0).ToString))
         End Using
         ' Printed from the preview's printer button to the PDF printer; other runs print to the same folder.
-        ' (Mono prints text in points on a page of hundredths of an inch, so only the title is read back.)
         Dim PdfDir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim Before = If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir), {})
         Assert.Empty(ClickWith(Of PrintPreviewDialog)(Log, "btnPrint_Click", AddressOf Print))
@@ -196,7 +195,7 @@ Public Class VisitorTests
                               For Each Pdf In If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir, "*.pdf"), {}).Except(Before)
                                   Using P = Process.Start(New ProcessStartInfo("pdftotext", """" & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
                                       Dim Found = P.StandardOutput.ReadToEnd
-                                      If Found.Contains("访客报表") Then IO.File.Delete(Pdf) : Return True
+                                      If Found.Contains("访客报表") AndAlso Found.Contains("钱七") AndAlso Found.Contains("赵六") Then IO.File.Delete(Pdf) : Return True
                                   End Using
                               Next
                               Return False
