@@ -120,7 +120,7 @@ Public Class FeeTests
             Assert.Equal({"只能撤销最后一次的缴费记录，确定撤销最后一次缴费吗?" & vbCrLf & vbCrLf & "阳光小区\101", "撤销成功"}, Click(Screen, "btnUnFee_Click", DialogResult.Yes))
             Assert.Equal("2027/1/31", Find(Of TextBox)(Screen, "txtHouseExpireDate").Text)
             Assert.Equal(1, Count("DetailFeeOwner where Amount=-200 and Flag=2"))
-            Assert.Matches("^住宅物业缴费凭条 打印日期:\S+ 物业地址:阳光小区\\101\\张三 .* 2500.00 固定规则 ", Receipt(Screen, "btnPrint_Click"))
+            Assert.Matches("^住宅物业缴费凭条 打印日期:\S+ 物业地址:阳光小区\\101\\张三 .* 2500.00 固定规则 ", Printed(Screen, "btnPrint_Click", "凭条"))
         End Using
     End Sub
 
@@ -190,13 +190,13 @@ Public Class FeeTests
             Assert.Equal({"只能撤销最后一次缴费记录，真的撤销缴费吗?" & vbCrLf & vbCrLf & "阳光小区\101", "撤销成功"}, Click(Screen, "btn_feeWaterUn_Click", DialogResult.Yes))
             Assert.Equal(1, Count("DetailFeeOwnerWater where AmountTotal=-160 and Flag=2"))
             Assert.Equal(1, Count("DetailFeeOwnerWater where AmountTotal=160 and Flag=1"))
-            Assert.Matches("^住宅水费缴费凭条 打印日期:\S+ 物业地址:.* 9950.00 水费 ", Receipt(Screen, "btnPrintWater_Click"))
+            Assert.Matches("^住宅水费缴费凭条 打印日期:\S+ 物业地址:.* 9950.00 水费 ", Printed(Screen, "btnPrintWater_Click", "凭条"))
             Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 2
             Type(Screen, "edtFeeValuePower", "120", "edtAmountPower", "0.6", "edtFeeValueGuPower", "50", "edtAmountGuPower", "0.3")
             Assert.Equal({"120", "50", "87.00"}, Texts(Screen, "edtFeePowerValue", "edtFeePowerValueGu", "edtAmountTotalPower"))
             Assert.Equal(2, Click(Screen, "btn_feePower_Click", DialogResult.Yes).Count)
             Assert.Equal(1, Count("DetailFeeOwnerPower where FeePowerValue=120 and FeePowerValueGu=50 and AmountTotal=87 and Flag=0"))
-            Assert.Matches("^住宅电费缴费凭条 打印日期:\S+ 物业地址:.* 87.00 电费 ", Receipt(Screen, "btnPrintPower_Click"))
+            Assert.Matches("^住宅电费缴费凭条 打印日期:\S+ 物业地址:.* 87.00 电费 ", Printed(Screen, "btnPrintPower_Click", "凭条"))
             Assert.Equal(2, Click(Screen, "btn_feePowerUn_Click", DialogResult.Yes).Count)
             Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feePowerUn_Click"))
         End Using
@@ -225,7 +225,7 @@ Public Class FeeTests
             Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feeGongtanPrint_Click"))
             Assert.Equal(1, Count("DetaiFeeCommon where feeStyle='取暖费' and fcFee=-500 and flag=2"))
             Find(Of RadioButton)(Screen, "rbtn_water").Checked = True
-            Assert.Matches("^住宅缴费凭条 打印日期:\S+ 物业地址:.* 30.00 公摊水费 ", Receipt(Screen, "btn_feeGongtanPrint_Click"))
+            Assert.Matches("^住宅缴费凭条 打印日期:\S+ 物业地址:.* 30.00 公摊水费 ", Printed(Screen, "btn_feeGongtanPrint_Click", "凭条"))
         End Using
     End Sub
     <Fact>
@@ -242,7 +242,7 @@ Public Class FeeTests
             Assert.Equal({"缴费成功！"}, Click(Screen, "btnFee_Click"))
             Assert.Equal(1, Count("DetailFeeOwner where DepType=1 and Amount=500 and Memo='优惠1个月' and ExpireDate='2026-04-01'"))
             Assert.Equal(#4/1/2026#, CDate(DBCommon.ExecuteScalar("select CardExpireDate from Persons")))
-            Assert.Matches("^商铺物业缴费凭条 打印日期:\S+ 物业地址:.* 500.00 固定规则 ", Receipt(Screen, "btnPrint_Click"))
+            Assert.Matches("^商铺物业缴费凭条 打印日期:\S+ 物业地址:.* 500.00 固定规则 ", Printed(Screen, "btnPrint_Click", "凭条"))
             Assert.Equal("撤销成功", Click(Screen, "btnUnFee_Click", DialogResult.Yes)(1))
             Assert.Equal({"无缴费记录"}, Click(Screen, "btnUnFee_Click"))
             Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 1
@@ -253,7 +253,7 @@ Public Class FeeTests
             Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 2
             Type(Screen, "edtFeeValuePower", "100", "edtAmountPower", "1")
             Assert.Equal("缴费成功", Click(Screen, "btn_feePower_Click", DialogResult.Yes)(1))
-            Assert.Matches("^商铺电费缴费凭条 打印日期:\S+ 物业地址:.* 100.00 电费 ", Receipt(Screen, "btnPrintPower_Click"))
+            Assert.Matches("^商铺电费缴费凭条 打印日期:\S+ 物业地址:.* 100.00 电费 ", Printed(Screen, "btnPrintPower_Click", "凭条"))
             Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 3
             Find(Of DateTimePicker)(Screen, "edtfcIndate").Value = #9/1/2026#
             Find(Of DateTimePicker)(Screen, "edtfcoutdate").Value = #10/31/2026#
@@ -261,7 +261,7 @@ Public Class FeeTests
             Type(Screen, "edtfcFee", "40")
             Assert.Equal("缴费成功", Click(Screen, "btn_feeGongtan_Click", DialogResult.Yes)(1))
             Assert.Equal(1, Count("DetaiFeeCommon where feeStyle='1' and fcFee=40 and flag=0"))
-            Assert.Matches("^商铺缴费凭条 打印日期:\S+ 物业地址:.* 40.00 公摊电费 ", Receipt(Screen, "btn_feeGongtanPrint_Click"))
+            Assert.Matches("^商铺缴费凭条 打印日期:\S+ 物业地址:.* 40.00 公摊电费 ", Printed(Screen, "btn_feeGongtanPrint_Click", "凭条"))
             Assert.Equal("撤销成功", Click(Screen, "btn_feeGongtanUn_Click", DialogResult.Yes)(1))
             Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feeGongtanUn_Click"))
         End Using
@@ -302,7 +302,7 @@ Public Class FeeTests
             Assert.Equal({"缴费成功！"}, Click(Screen, "btnFee_Click"))
             Assert.Equal(1, Count("DetailFeeStaticCar where Amount=830 and FeeID=1 and ExpireDate='2027-01-01' and Memo='优惠2个月'"))
             Assert.Equal(#1/1/2027#, CDate(DBCommon.ExecuteScalar("select CardExpireDate from Persons")))
-            Assert.Matches("^固定车辆物业缴费凭条 打印日期:\S+ 物业地址:.* 830.00 固定规则 ", Receipt(Screen, "btnPrint_Click"))
+            Assert.Matches("^固定车辆物业缴费凭条 打印日期:\S+ 物业地址:.* 830.00 固定规则 ", Printed(Screen, "btnPrint_Click", "凭条"))
             Assert.Equal("撤销成功", Click(Screen, "btnUnFee_Click", DialogResult.Yes)(1))
             Assert.Equal({"无缴费记录"}, Click(Screen, "btnUnFee_Click"))
             Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 1
@@ -312,7 +312,7 @@ Public Class FeeTests
             Type(Screen, "edtfcFee", "60")
             Assert.Equal("缴费成功", Click(Screen, "btn_feeGongtan_Click", DialogResult.Yes)(1))
             Assert.Equal(1, Count("DetaiFeeCommonStaticCar where HouseID=1 and feeStyle=0 and fcFee=60 and flag=0"))
-            Assert.Matches("^车位公摊费缴费凭条 打印日期:\S+ 物业地址:.* 60.00 公摊水费 ", Receipt(Screen, "btn_feeGongtanPrint_Click"))
+            Assert.Matches("^车位公摊费缴费凭条 打印日期:\S+ 物业地址:.* 60.00 公摊水费 ", Printed(Screen, "btn_feeGongtanPrint_Click", "凭条"))
             Assert.Equal("撤销成功", Click(Screen, "btn_feeGongtanUn_Click", DialogResult.Yes)(1))
             Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feeGongtanUn_Click"))
         End Using
@@ -406,27 +406,4 @@ Public Class FeeTests
         End Using
         Assert.Equal(0, Count("DetailFeeTempCar where CardNo='1004'"))
     End Sub
-
-    ''' <summary>
-    ''' Runs a print handler, prints from the print preview as the operator does (Screens.Print), and
-    ''' returns the text of the receipt the PDF printer wrote (pdftotext).
-    ''' </summary>
-    Private Shared Function Receipt(ByVal Screen As Form, ByVal Handler As String) As String
-        Dim PdfDir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim Before = If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir), {})
-        Assert.Empty(ClickWith(Of PrintPreviewDialog)(Screen, Handler, AddressOf Print))
-        Dim Found As String = Nothing
-        Assert.True(Until(Function()
-                              For Each Pdf In If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir, "*.pdf"), {}).Except(Before)
-                                  Using P = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .StandardOutputEncoding = Text.Encoding.UTF8})
-                                      Found = String.Join(" ", P.StandardOutput.ReadToEnd.Split({" "c, vbLf(0), vbCr(0), vbFormFeed(0)}, StringSplitOptions.RemoveEmptyEntries))
-                                      P.WaitForExit()
-                                  End Using
-                                  ' Other runs on this machine print to the same folder: a receipt is the file with 凭条.
-                                  If Found.Contains("凭条") Then IO.File.Delete(Pdf) : Return True
-                              Next
-                              Return False
-                          End Function), "No receipt in " & PdfDir)
-        Return Found
-    End Function
 End Class

@@ -117,6 +117,29 @@ Public Module Screens
         Preview.Close()
     End Sub
 
+    ''' <summary>
+    ''' Runs a print handler, prints from the print preview as the operator does (Print), and returns the text
+    ''' (pdftotext, blanks collapsed) of the new PDF holding Mark that the PDF printer wrote: other runs on this
+    ''' machine print to the same folder.
+    ''' </summary>
+    Public Function Printed(ByVal Screen As Control, ByVal Handler As String, ByVal Mark As String) As String
+        Dim PdfDir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim Before = If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir), {})
+        Assert.Empty(ClickWith(Of PrintPreviewDialog)(Screen, Handler, AddressOf Print))
+        Dim Found As String = Nothing
+        Assert.True(Until(Function()
+                              For Each Pdf In If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir, "*.pdf"), {}).Except(Before)
+                                  Using P = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+                                      Found = String.Join(" ", P.StandardOutput.ReadToEnd.Split({" "c, vbLf(0), vbCr(0), vbFormFeed(0)}, StringSplitOptions.RemoveEmptyEntries))
+                                      P.WaitForExit()
+                                  End Using
+                                  If Found.Contains(Mark) Then IO.File.Delete(Pdf) : Return True
+                              Next
+                              Return False
+                          End Function), "No " & Mark & " in " & PdfDir)
+        Return Found
+    End Function
+
     ''' <summary>Runs the window messages until Condition holds or Milliseconds pass.</summary>
     Public Function Pump(ByVal Condition As Func(Of Boolean), Optional ByVal Milliseconds As Integer = 20000) As Boolean
         Dim Deadline = Now.AddMilliseconds(Milliseconds)

@@ -187,19 +187,10 @@ Public Class VisitorTests
             Dim Sheet = New NPOI.HSSF.UserModel.HSSFWorkbook(S).GetSheetAt(0)
             Assert.Equal({"姓名", "钱七", "赵六"}, Enumerable.Range(0, 3).Select(Function(i) Sheet.GetRow(i).GetCell(0).ToString))
         End Using
-        ' Printed from the preview's printer button to the PDF printer; other runs print to the same folder.
-        Dim PdfDir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim Before = If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir), {})
-        Assert.Empty(ClickWith(Of PrintPreviewDialog)(Log, "btnPrint_Click", AddressOf Print))
-        Assert.True(Until(Function()
-                              For Each Pdf In If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir, "*.pdf"), {}).Except(Before)
-                                  Using P = Process.Start(New ProcessStartInfo("pdftotext", """" & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
-                                      Dim Found = P.StandardOutput.ReadToEnd
-                                      If Found.Contains("访客报表") AndAlso Found.Contains("钱七") AndAlso Found.Contains("赵六") Then IO.File.Delete(Pdf) : Return True
-                                  End Using
-                              Next
-                              Return False
-                          End Function), "No 访客报表 in " & PdfDir)
+        ' Printed from the preview's printer button to the PDF printer.
+        Dim Report = Printed(Log, "btnPrint_Click", "访客报表")
+        Assert.Contains("钱七", Report)
+        Assert.Contains("赵六", Report)
     End Sub
 End Class
 
