@@ -194,6 +194,7 @@ Public Class AutoSyncPersonControl
 
             ' OnUserIDList compares terminal IDs against this list, so it must be filled before
             ' any ID-list request is sent. A repeated ID is kept once.
+            EaList.Clear()
             UserIDList.Clear()
             For Index As Integer = 0 To PersonDt.Rows.Count - 1
                 Dim pID As UInt32 = CType(PersonDt.Rows(Index)("UserID"), UInt32)

@@ -36,7 +36,7 @@ Partial Class OwnerFeeDetailControl
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.ReadOnly = True
         Me.DataGridView1.RowHeadersVisible = False
-        Me.DataGridView1.RowTemplate.Height = 18
+        Me.DataGridView1.RowTemplate.Height = 19
         Me.DataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.DataGridView1.Size = New System.Drawing.Size(725, 248)
         Me.DataGridView1.TabIndex = 0

@@ -50,7 +50,7 @@ Partial Class frmReportDoor_Access
         Me.dgvUser.Name = "dgvUser"
         Me.dgvUser.ReadOnly = True
         Me.dgvUser.RowHeadersVisible = False
-        Me.dgvUser.RowTemplate.Height = 18
+        Me.dgvUser.RowTemplate.Height = 19
         Me.dgvUser.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgvUser.Size = New System.Drawing.Size(447, 386)
         Me.dgvUser.TabIndex = 1

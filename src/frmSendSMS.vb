@@ -202,6 +202,8 @@ Public Class frmSendSMS
 				x.Note = "未找到相关信息"
 			Else
 				x.Memo = row("Department")
+				' The log names the house (or place) by its ID, as the reminders of AutoSMSControl read it.
+				x.PersonID = row("ID")
 				Select Case Me.SendT
 					Case SMSLog.TypeOfLog.SMS
 						x.Phone = row("OwnerPhone")

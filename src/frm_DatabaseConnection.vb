@@ -228,6 +228,7 @@ Public Class frm_DatabaseConnection
             Me.Close()
             If MessageBox.Show("保存成功,是否立即重启?", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
                 Application.Restart()
+                End
             End If
 
         Catch Exp As Exception

@@ -857,7 +857,7 @@ Partial Class frm_Fee_CarStatic
         Me.dgv_commonlist.ReadOnly = True
         Me.dgv_commonlist.RowHeadersVisible = False
         Me.dgv_commonlist.RowHeadersWidth = 20
-        Me.dgv_commonlist.RowTemplate.Height = 18
+        Me.dgv_commonlist.RowTemplate.Height = 19
         Me.dgv_commonlist.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgv_commonlist.Size = New System.Drawing.Size(703, 363)
         Me.dgv_commonlist.TabIndex = 25

@@ -908,7 +908,7 @@ Partial Class frm_Fee_Company
         Me.dgv_waterlist.ReadOnly = True
         Me.dgv_waterlist.RowHeadersVisible = False
         Me.dgv_waterlist.RowHeadersWidth = 20
-        Me.dgv_waterlist.RowTemplate.Height = 18
+        Me.dgv_waterlist.RowTemplate.Height = 19
         Me.dgv_waterlist.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgv_waterlist.Size = New System.Drawing.Size(749, 267)
         Me.dgv_waterlist.TabIndex = 23
@@ -1109,7 +1109,7 @@ Partial Class frm_Fee_Company
         Me.dgv_powerlist.ReadOnly = True
         Me.dgv_powerlist.RowHeadersVisible = False
         Me.dgv_powerlist.RowHeadersWidth = 20
-        Me.dgv_powerlist.RowTemplate.Height = 18
+        Me.dgv_powerlist.RowTemplate.Height = 19
         Me.dgv_powerlist.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgv_powerlist.Size = New System.Drawing.Size(749, 260)
         Me.dgv_powerlist.TabIndex = 24
@@ -1384,7 +1384,7 @@ Partial Class frm_Fee_Company
         Me.dgv_commonlist.ReadOnly = True
         Me.dgv_commonlist.RowHeadersVisible = False
         Me.dgv_commonlist.RowHeadersWidth = 20
-        Me.dgv_commonlist.RowTemplate.Height = 18
+        Me.dgv_commonlist.RowTemplate.Height = 19
         Me.dgv_commonlist.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgv_commonlist.Size = New System.Drawing.Size(749, 301)
         Me.dgv_commonlist.TabIndex = 25

@@ -871,7 +871,7 @@ Partial Class frm_Fee_Owner
         Me.dgv_waterlist.ReadOnly = True
         Me.dgv_waterlist.RowHeadersVisible = False
         Me.dgv_waterlist.RowHeadersWidth = 20
-        Me.dgv_waterlist.RowTemplate.Height = 18
+        Me.dgv_waterlist.RowTemplate.Height = 19
         Me.dgv_waterlist.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgv_waterlist.Size = New System.Drawing.Size(773, 212)
         Me.dgv_waterlist.TabIndex = 20
@@ -1072,7 +1072,7 @@ Partial Class frm_Fee_Owner
         Me.dgv_powerlist.ReadOnly = True
         Me.dgv_powerlist.RowHeadersVisible = False
         Me.dgv_powerlist.RowHeadersWidth = 20
-        Me.dgv_powerlist.RowTemplate.Height = 18
+        Me.dgv_powerlist.RowTemplate.Height = 19
         Me.dgv_powerlist.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgv_powerlist.Size = New System.Drawing.Size(773, 205)
         Me.dgv_powerlist.TabIndex = 23
@@ -1347,7 +1347,7 @@ Partial Class frm_Fee_Owner
         Me.dgv_commonlist.ReadOnly = True
         Me.dgv_commonlist.RowHeadersVisible = False
         Me.dgv_commonlist.RowHeadersWidth = 20
-        Me.dgv_commonlist.RowTemplate.Height = 18
+        Me.dgv_commonlist.RowTemplate.Height = 19
         Me.dgv_commonlist.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgv_commonlist.Size = New System.Drawing.Size(773, 246)
         Me.dgv_commonlist.TabIndex = 24

@@ -81,7 +81,7 @@ Partial Class frm_InputExcel
         Me.DataGridView1.ReadOnly = True
         Me.DataGridView1.RowHeadersVisible = False
         Me.DataGridView1.RowHeadersWidth = 20
-        Me.DataGridView1.RowTemplate.Height = 18
+        Me.DataGridView1.RowTemplate.Height = 19
         Me.DataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.DataGridView1.Size = New System.Drawing.Size(676, 358)
         Me.DataGridView1.TabIndex = 5

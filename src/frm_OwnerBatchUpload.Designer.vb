@@ -234,7 +234,7 @@ Partial Class frm_OwnerBatchUpload
         Me.dgvDetail.Name = "dgvDetail"
         Me.dgvDetail.ReadOnly = True
         Me.dgvDetail.RowHeadersVisible = False
-        Me.dgvDetail.RowTemplate.Height = 18
+        Me.dgvDetail.RowTemplate.Height = 19
         Me.dgvDetail.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgvDetail.Size = New System.Drawing.Size(226, 347)
         Me.dgvDetail.TabIndex = 0

@@ -9,9 +9,9 @@ Public Class frm_Ownerreg2
 
     Private Sub frm_Ownerreg2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        ' Row 0 is the grid's blank new row, which exists only while the grid is editable; nothing
-        ' else adds rows.
+        ' Row 0 is the applicant's row, added here; nothing else adds rows.
         DataGridView1.ReadOnly = False
+        DataGridView1.Rows.Add()
         DataGridView1.Rows(0).Cells(0).Value = frm_Ownerreg.UserName
         DataGridView1.Rows(0).Cells(1).Value = frm_Ownerreg.Sex
         DataGridView1.Rows(0).Cells(2).Value = frm_Ownerreg.PersonalPhone

@@ -181,6 +181,7 @@ Public Class frm_SysPara
                     ' The restart happens only after the batch returns without error. On failure
                     ' the message is shown and the application keeps running.
                     Application.Restart()
+                    End
                 Catch ex As Exception
                     MessageBox.Show(ex.Message())
                 Finally

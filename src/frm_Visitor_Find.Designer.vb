@@ -329,7 +329,7 @@ Partial Class frm_Visitor_Find
         Me.dgvDetail.Name = "dgvDetail"
         Me.dgvDetail.ReadOnly = True
         Me.dgvDetail.RowHeadersVisible = False
-        Me.dgvDetail.RowTemplate.Height = 18
+        Me.dgvDetail.RowTemplate.Height = 19
         Me.dgvDetail.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgvDetail.Size = New System.Drawing.Size(96, 100)
         Me.dgvDetail.TabIndex = 0

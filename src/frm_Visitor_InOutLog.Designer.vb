@@ -344,7 +344,7 @@ Partial Class frm_Visitor_InOutLog
         Me.dgvDetail.Name = "dgvDetail"
         Me.dgvDetail.ReadOnly = True
         Me.dgvDetail.RowHeadersVisible = False
-        Me.dgvDetail.RowTemplate.Height = 18
+        Me.dgvDetail.RowTemplate.Height = 19
         Me.dgvDetail.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgvDetail.Size = New System.Drawing.Size(363, 462)
         Me.dgvDetail.TabIndex = 0

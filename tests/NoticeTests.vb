@@ -152,6 +152,45 @@ Public Class NoticeTests
         Return Rows
     End Function
 
+    ''' <summary>Saves the arrears and pre-expiry (3 days) reminders, both due now, early enough in the minute for the checks.</summary>
+    Private Sub SaveReminders()
+        Do While Now.Second >= 40
+            Threading.Thread.Sleep(500)
+        Loop
+        SaveSms(Sub(F)
+                    Find(Of CheckBox)(F, "chkEnableOweFee").Checked = True
+                    Find(Of TextBox)(F, "txtOweFeeMessage").Text = "请缴物业费"
+                    Find(Of DateTimePicker)(F, "dtpZQ1").Value = Now
+                    Find(Of CheckBox)(F, "chkEnablePreoweFee").Checked = True
+                    Find(Of TextBox)(F, "txtPreoweMessage").Text = "物业费将到期"
+                    Find(Of NumericUpDown)(F, "numPreoweDay").Value = 3
+                    Find(Of DateTimePicker)(F, "dtpZQ2").Value = Now
+                End Sub)
+    End Sub
+
+    ''' <summary>Runs Act with an SMS AutoSMSControl on a shown form, as MainForm hosts it, and releases the control.</summary>
+    Private Shared Sub Reminders(ByVal Act As Action(Of AutoSMSControl))
+        Using Main As New Form
+            Dim Sms As New AutoSMSControl(SMSLog.TypeOfLog.SMS)
+            Main.Controls.Add(Sms)
+            Main.Show()
+            Try
+                Act(Sms)
+            Finally
+                Release(Sms)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Runs the control's check Name on a worker thread, as its timer runs it; returns the send window's rows.</summary>
+    Private Shared Function Check(ByVal Sms As AutoSMSControl, ByVal Name As String) As List(Of String)
+        Return Sent(Sub()
+                        Dim Tick As New Threading.Thread(Sub() Sms.GetType.GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Sms, {Nothing}))
+                        Tick.Start()
+                        Tick.Join()
+                    End Sub)
+    End Function
+
     ''' <summary>A test's AutoSMSControls are stopped and unhooked from the shared setting events at its end.</summary>
     Private Shared Sub Release(ParamArray Controls As AutoSMSControl())
         For Each C In Controls
@@ -225,36 +264,12 @@ Public Class NoticeTests
         AddHouse("103", Number(3), "")
         AddPlace("P1", Number(4))
         DBCommon.ExecuteNonQuery("insert into DetailFeeOwner(HouseID,ExpireDate,Flag) values(2,'" & Today.AddYears(1).ToString("yyyyMMdd") & "',0) insert into DetailFeeOwner(HouseID,ExpireDate,Flag) values(3,'" & Today.AddDays(2).ToString("yyyyMMdd") & "',0)")
-        Do While Now.Second >= 40
-            Threading.Thread.Sleep(500)
-        Loop
-        SaveSms(Sub(F)
-                    Find(Of CheckBox)(F, "chkEnableOweFee").Checked = True
-                    Find(Of TextBox)(F, "txtOweFeeMessage").Text = "请缴物业费"
-                    Find(Of DateTimePicker)(F, "dtpZQ1").Value = Now
-                    Find(Of CheckBox)(F, "chkEnablePreoweFee").Checked = True
-                    Find(Of TextBox)(F, "txtPreoweMessage").Text = "物业费将到期"
-                    Find(Of NumericUpDown)(F, "numPreoweDay").Value = 3
-                    Find(Of DateTimePicker)(F, "dtpZQ2").Value = Now
-                End Sub)
-        Using Main As New Form
-            Dim Sms As New AutoSMSControl(SMSLog.TypeOfLog.SMS)
-            Main.Controls.Add(Sms)
-            Main.Show()
-            ' A check runs on a worker thread, as the control's timer runs it.
-            Dim Check = Function(Name As String) Sent(Sub()
-                                                          Dim Tick As New Threading.Thread(Sub() Sms.GetType.GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Sms, {Nothing}))
-                                                          Tick.Start()
-                                                          Tick.Join()
-                                                      End Sub)
-            Try
-                Assert.Equal({Number(1) & " 成功", Number(4) & " 成功"}, Check("OweCheck"))
-                Assert.Empty(Check("OweCheck"))
-                Assert.Equal({Number(3) & " 成功"}, Check("PreOweCheck"))
-            Finally
-                Release(Sms)
-            End Try
-        End Using
+        SaveReminders()
+        Reminders(Sub(Sms)
+                      Assert.Equal({Number(1) & " 成功", Number(4) & " 成功"}, Check(Sms, "OweCheck"))
+                      Assert.Empty(Check(Sms, "OweCheck"))
+                      Assert.Equal({Number(3) & " 成功"}, Check(Sms, "PreOweCheck"))
+                  End Sub)
         Assert.Equal({"请缴物业费"}, Texts(Number(1)))
         Assert.Equal({"请缴物业费"}, Texts(Number(4)))
         Assert.Equal({"物业费将到期"}, Texts(Number(3)))
@@ -286,8 +301,26 @@ Public Class NoticeTests
         For i = 1 To 4
             Assert.Equal({"明日停水"}, Texts(Number(i)))
         Next
-        Assert.Equal({House & " 0 True", NoPhone & " 0 False", Shop & " 1 True", Place & " 2 True", "0 0 True"},
+        Assert.Equal({"1 0 True", "2 0 False", "3 1 True", "1 2 True", "0 0 True"},
                      DBCommon.GetDatatable("select PersonID,DepType,IsSuccess from SMSLog where LogType=0 and SendReason=N'手动批量发送' order by ID").Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)))
+    End Sub
+
+    ''' <summary>The bulk send logs the house by its House.ID, which the reminders read, not by its tree node.</summary>
+    <Fact>
+    Public Sub ABulkMessageToOneHouseLeavesTheOtherOverdueHouseReminded()
+        Dim Messaged = AddHouse("101", Number(1), "")
+        AddHouse("102", Number(2), "")
+        Assert.Equal(2, CInt(Messaged))
+        SaveReminders()
+        Using F As New frm_SMS
+            F.Show()
+            Application.DoEvents()
+            Tick(F, "TabHouse", Messaged)
+            Find(Of TextBox)(F, "txtSMSMessage").Text = "明日停水"
+            Assert.Equal({Number(1) & " 成功"}, Sent(Sub() Click(F, "btnSendSMS_Click")))
+        End Using
+        Reminders(Sub(Sms) Assert.Equal({Number(2) & " 成功"}, Check(Sms, "OweCheck")))
+        Assert.Equal({"请缴物业费"}, Texts(Number(2)))
     End Sub
 
     <Fact>

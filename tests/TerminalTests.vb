@@ -182,6 +182,28 @@ Public Class TerminalTests
     End Sub
 
     <Fact>
+    Public Sub EachAutoSyncRunSendsOnlyTheRequestsItFound()
+        AddDoor(2201, 22, 1)
+        AddPerson(31, "3131", 2201)
+        AddPerson(32, "3232", 2201)
+        Using Ctl As New AutoSyncPersonControl, T = LineClient.Connect(22)
+            For Each RunNo In {1, 2}
+                ' A run on a worker thread of this control, as its timer runs it; a swipe afterwards marks its end.
+                Dim Run As New Threading.Thread(Sub() Ctl.GetType.GetMethod("DoWork", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctl, {Nothing}))
+                Run.Start()
+                Run.Join()
+                T.Send("SWIPE 1 3131")
+                Dim Registered As Integer = 0, Line As String
+                Do
+                    Line = T.WaitFor("")
+                    If Line.StartsWith("CMD RegisterModifyUserData OK") Then Registered += 1
+                Loop Until Line.StartsWith("LOG ")
+                Assert.Equal(2, Registered)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SnapshotsOlderThanTheConfiguredMonthsAreDeleted()
         Func.WriteConfig("CapturedImage/DeleteMonth", "6")
         DBCommon.ExecuteNonQuery("insert into DoorCaptured([DateTime],TerminalID,DoorNo,LogIndex,UserID) values('" & Now.AddMonths(-7).ToString("yyyyMMdd") & "',1,1,1,0) insert into DoorCaptured([DateTime],TerminalID,DoorNo,LogIndex,UserID) values('" & Now.AddMonths(-5).ToString("yyyyMMdd") & "',1,1,2,0)")

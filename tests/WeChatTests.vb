@@ -97,6 +97,9 @@ Public Class WeChatTests
         Assert.Equal({"等待审核", "等待审核"}, Find(Of DataGridView)(List, "DataGridView1").Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells("status").Value).ToArray)
 
         Dim Approve = Review(List, "张三")
+        Dim Applied = Find(Of DataGridView)(Approve, "DataGridView1").Rows(0)
+        Assert.False(Applied.IsNewRow)
+        Assert.Equal({"张三", "男", "13800000000", "440100", "1栋101"}, Applied.Cells.Cast(Of DataGridViewCell).Select(Function(C) CStr(C.Value)))
         Find(Of DataGridView)(Approve, "DataGridView2").Rows(0).Selected = True
         Assert.Empty(Click(Approve, "Button1_Click_1"))
         G.WaitFor("HTTP GET /wpm/property/audit/pass?openid=o1&cardNo=1001")
