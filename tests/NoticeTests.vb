@@ -184,11 +184,7 @@ Public Class NoticeTests
 
     ''' <summary>Runs the control's check Name on a worker thread, as its timer runs it; returns the send window's rows.</summary>
     Private Shared Function Check(ByVal Sms As AutoSMSControl, ByVal Name As String) As List(Of String)
-        Return Sent(Sub()
-                        Dim Tick As New Threading.Thread(Sub() Sms.GetType.GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Sms, {Nothing}))
-                        Tick.Start()
-                        Tick.Join()
-                    End Sub)
+        Return Sent(Sub() OnTimer(Sms, Name))
     End Function
 
     ''' <summary>A test's AutoSMSControls are stopped and unhooked from the shared setting events at its end.</summary>

@@ -165,6 +165,13 @@ Public Module Screens
         Return If(T.GetField(Name, Flags) IsNot Nothing, T.GetField(Name, Flags).GetValue(Obj), T.GetProperty(Name, Flags).GetValue(Obj))
     End Function
 
+    ''' <summary>Runs Obj's private timer callback Name (one state argument) on a worker thread, as its timer runs it, and waits for it.</summary>
+    Public Sub OnTimer(ByVal Obj As Object, ByVal Name As String)
+        Dim Tick As New Threading.Thread(Sub() Obj.GetType.GetMethod(Name, Flags).Invoke(Obj, {Nothing}))
+        Tick.Start()
+        Tick.Join()
+    End Sub
+
     Private ReadOnly Property MyForms As Object
         Get
             Return GetType(Solledex.frm_About).Assembly.GetType("Solledex.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)

@@ -188,10 +188,8 @@ Public Class TerminalTests
         AddPerson(32, "3232", 2201)
         Using Ctl As New AutoSyncPersonControl, T = LineClient.Connect(22)
             For Each RunNo In {1, 2}
-                ' A run on a worker thread of this control, as its timer runs it; a swipe afterwards marks its end.
-                Dim Run As New Threading.Thread(Sub() Ctl.GetType.GetMethod("DoWork", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctl, {Nothing}))
-                Run.Start()
-                Run.Join()
+                ' A run of this control, as its timer runs it; a swipe afterwards marks its end.
+                OnTimer(Ctl, "DoWork")
                 T.Send("SWIPE 1 3131")
                 Dim Registered As Integer = 0, Line As String
                 Do
