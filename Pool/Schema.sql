@@ -165,11 +165,17 @@ GO
 -- P Products, Q WorkTimeBegin, R WorkTimeEnd, S BossName, T BossPhone.
 -- Empty cells of number and date columns are stored as NULL.
 -- Each new house gets its tree node (A\B, Level1, DepartmentHouse.Flag = @Type); a node that
--- already has a house is left as it is.
+-- already has a house is left as it is. A and each of its parent paths (阳光小区, 阳光小区\1栋, …) that is
+-- not yet a node becomes one, as the tree's 新建子级 makes it (DType 0, Did = ID).
 if object_id(N'calcInputExcel') is not null drop procedure calcInputExcel
 GO
 create procedure calcInputExcel @Type int
 as
+with Paths(P) as (select A from tbInput where isnull(A,N'') <> N'' and isnull(B,N'') <> N''
+union all select cast(left(P,len(P) - charindex(N'\',reverse(P))) as nvarchar(500)) from Paths where charindex(N'\',P) > 0)
+insert into DepartmentHouse(Department,DType,Did,Flag)
+select distinct P,0,N'#' + P,@Type from Paths
+where P not in (select Department from DepartmentHouse where Flag=@Type and Department is not null)
 insert into DepartmentHouse(Department,DType,Did,Flag)
 select distinct A + N'\' + B,1,N'#' + A + N'\' + B,@Type from tbInput
 where isnull(A,N'') <> N'' and isnull(B,N'') <> N''
@@ -186,10 +192,16 @@ GO
 -- F HStyle, G HJFDate, H HLife, I HFeeRatio, J HRentState, K Note, L CarNo, M CarStyle, N CarColor,
 -- O CarUserName, P CarUserPhone, Q CarUserEmail. Cards are not imported (they are issued on the
 -- parking screen), so CardNo is empty and CardState 0. Empty number and date cells become NULL.
+-- A and each of its parent paths that is not yet a node becomes one, as in calcInputExcel.
 if object_id(N'calcInputExcelCar') is not null drop procedure calcInputExcelCar
 GO
 create procedure calcInputExcelCar
 as
+with Paths(P) as (select A from tbInput where isnull(A,N'') <> N'' and isnull(B,N'') <> N''
+union all select cast(left(P,len(P) - charindex(N'\',reverse(P))) as nvarchar(500)) from Paths where charindex(N'\',P) > 0)
+insert into DepartmentCar(Department,DType,Did)
+select distinct P,0,N'#' + P from Paths
+where P not in (select Department from DepartmentCar where Department is not null)
 insert into DepartmentCar(Department,DType,Did)
 select distinct A + N'\' + B,1,N'#' + A + N'\' + B from tbInput
 where isnull(A,N'') <> N'' and isnull(B,N'') <> N''

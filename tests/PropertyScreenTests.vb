@@ -357,6 +357,16 @@ Public Class PropertyScreenTests
     End Sub
 
     <Fact>
+    Public Sub AnImportedHouseShowsInTheTreeUnderItsParentPathThatNoNodeHadYet()
+        Using S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
+            Import(S, "btn_inputZF_Click", "住宅信息导入样表.xlsx")
+            Dim House = Tree(S).Nodes.Find(CStr(DBCommon.ExecuteScalar("select Department from House where HNo=N'101'")), True).Single
+            Assert.Equal({"101", "1单元", "1栋", "阳光小区"}, {House, House.Parent, House.Parent.Parent, House.Parent.Parent.Parent}.Select(Function(N) N.Text))
+            Assert.Equal({0, 0, 0}, {House.Parent, House.Parent.Parent, House.Parent.Parent.Parent}.Select(Function(N) CInt(N.Tag)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheFeeRateEditorOpensFromEachScreenAndItsRatesAreOfferedAfterwards()
         For Each S As Form In {New frm_HouseAndOwner With {.Tag = 201}, New frm_CompanyAndEmployee With {.Tag = 202}, New frm_CarPlace With {.Tag = 203}}
             Using Screen = Host(S), Main = S.Parent

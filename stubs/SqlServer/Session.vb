@@ -659,7 +659,7 @@ Public Class Session
                 names = cols.Keys.Where(Function(c) Not String.Equals(c, ident, StringComparison.OrdinalIgnoreCase)).ToList()
             End If
             Dim isDate = names.Select(Function(cn) cols.ContainsKey(cn) AndAlso Translator.IsDate(cols(cn))).ToList()
-            sql = $"INSERT INTO {Translator.Quote(target)} ({String.Join(", ", names.Select(Function(cn) Translator.Quote(cn)))}) "
+            sql = tr.Emit(DirectCast(st, InsertStatement).WithCtesAndXmlNamespaces) & $" INSERT INTO {Translator.Quote(target)} ({String.Join(", ", names.Select(Function(cn) Translator.Quote(cn)))}) "
             Select Case True
                 Case TypeOf spec.InsertSource Is ValuesInsertSource
                     Dim rows = DirectCast(spec.InsertSource, ValuesInsertSource).RowValues

@@ -28,6 +28,9 @@ Module SqlFunctions
                                         If AsText(find) = "" Then Return AsText(s)
                                         Return AsText(s).Replace(AsText(find), AsText(repl), StringComparison.OrdinalIgnoreCase)
                                     End Function, True)
+        c.CreateFunction("reverse", Function(x As Object) As Object
+                                        Return If(IsNull(x), Nothing, New String(AsText(x).Reverse().ToArray()))
+                                    End Function, True)
         c.CreateFunction("tsqldate", Function(x As Object) As Object
                                          Dim d As DateTime
                                          If TypeOf x Is String AndAlso ParseDate(CStr(x), d) Then Return d.ToString(DateFormat, Inv)
