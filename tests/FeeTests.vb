@@ -156,13 +156,7 @@ Public Class FeeTests
         NewHouse()
         Dim Screen = Host(New frm_Fee_Owner)
         Using Screen.Parent
-            ClickWith(Of frmFindHouse)(Screen, "btnFind_Click", Sub(Dialog)
-                                                                    Find(Of ComboBox)(Dialog, "cmbBox").SelectedValue = "HNo"
-                                                                    Type(Dialog, "txtValue", "10")
-                                                                    Click(Dialog, "btnFind_Click")
-                                                                    Find(Of DataGridView)(Dialog, "DataGridView1").Rows(0).Selected = True
-                                                                    Click(Dialog, "btnOK_Click")
-                                                                End Sub)
+            Search(Of frmFindHouse)(Screen, "HNo", "10")
             Assert.Equal({"101", "张三", "标准 2.5元/㎡"}, Texts(Screen, "txtHouseNo", "txtHouseUsername", "txtHouseFeeRatio"))
             Assert.Equal({"读卡器上没有卡，请放卡"}, Click(Screen, "btnReadCard_Click"))
             IO.File.WriteAllText(IO.Path.Combine(Cards, "1001.card"), "serial 1001")
@@ -274,15 +268,15 @@ Public Class FeeTests
         Module1.DBStore.AddOwner(New Owner With {.UserID = 2, .UserName = "李四", .DepType = Para.TypeOfPerson.HouseCar, .CarNo = "粤A12345", .CarPlaceNo = "A01", .CheckExpire = True, .CardExpireDate = #1/1/2026#})
     End Sub
 
-    ''' <summary>Finds the car through the screen's search dialog, as the operator does.</summary>
-    Private Shared Sub FindCar(ByVal Screen As Form)
-        ClickWith(Of frmFindOwner)(Screen, "btnFind_Click", Sub(Dialog)
-                                                                Find(Of ComboBox)(Dialog, "cmbBox").SelectedValue = "CarNo"
-                                                                Type(Dialog, "txtValue", "粤A")
-                                                                Click(Dialog, "btnFind_Click")
-                                                                Find(Of DataGridView)(Dialog, "DataGridView1").Rows(0).Selected = True
-                                                                Click(Dialog, "btnOK_Click")
-                                                            End Sub)
+    ''' <summary>Picks the first row that the screen's search dialog T finds by Field and Value, as the operator does.</summary>
+    Private Shared Sub Search(Of T As Form)(ByVal Screen As Form, ByVal Field As String, ByVal Value As String)
+        ClickWith(Of T)(Screen, "btnFind_Click", Sub(Dialog)
+                                                     Find(Of ComboBox)(Dialog, "cmbBox").SelectedValue = Field
+                                                     Type(Dialog, "txtValue", Value)
+                                                     Click(Dialog, "btnFind_Click")
+                                                     Find(Of DataGridView)(Dialog, "DataGridView1").Rows(0).Selected = True
+                                                     Click(Dialog, "btnOK_Click")
+                                                 End Sub)
     End Sub
 
     <Fact>
@@ -290,7 +284,7 @@ Public Class FeeTests
         NewCar()
         Dim Screen = Host(New frm_Fee_CarStatic)
         Using Screen.Parent
-            FindCar(Screen)
+            Search(Of frmFindOwner)(Screen, "CarNo", "粤A")
             Assert.Equal({"A01", "年租 每1年应缴1000元"}, Texts(Screen, "txtCarPlaceNo", "txtFee"))
             Find(Of DateTimePicker)(Screen, "dtpStartDate").Value = #1/1/2026#
             Type(Screen, "txtMonthCount", "6")
@@ -327,7 +321,7 @@ Public Class FeeTests
         Dim Screen = Host(New frm_Fee_CarStatic)
         Using Screen.Parent
             Assert.Equal({"未找到相关信息"}, Click(Screen, "btnReadCard_Click"))
-            FindCar(Screen)
+            Search(Of frmFindOwner)(Screen, "CarNo", "粤A")
             Type(Screen, "txtMonthCount", "12")
             Assert.Equal({"缴费成功！", "请在发卡器上放好蓝牙卡"}, Click(Screen, "btnFee_Click"))
             Assert.Equal({"card 197121"}, IO.File.ReadAllLines(CardFile))
