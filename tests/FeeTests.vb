@@ -121,6 +121,11 @@ Public Class FeeTests
             Assert.Equal("2027/1/31", Find(Of TextBox)(Screen, "txtHouseExpireDate").Text)
             Assert.Equal(1, Count("DetailFeeOwner where Amount=-200 and Flag=2"))
             Assert.Matches("^住宅物业缴费凭条 打印日期:\S+ 物业地址:阳光小区\\101\\张三 .* 2500.00 固定规则 ", Printed(Screen, "btnPrint_Click", "凭条"))
+            Find(Of RadioButton)(Screen, "radFee2").Checked = True
+            Find(Of DateTimePicker)(Screen, "dtpExpireDate").Value = #6/30/2027#
+            Type(Screen, "txtFeeValue2", "300")
+            Assert.Equal({"缴费成功！"}, Click(Screen, "btnFee_Click"))
+            Assert.Matches("^住宅物业缴费凭条 .* 300.00 自由缴费 ", Printed(Screen, "btnPrint_Click", "凭条"))
         End Using
     End Sub
 
