@@ -45,7 +45,9 @@ export SMTP_PORT SMTP_MAILDIR SMSGATEWAY_PORT SMSGATEWAY_LOG
 trap 'kill $server ${writer:-} ${hosts:-} 2>/dev/null || true; [ -z "$wpm_started" ] || service mariadb stop > /dev/null' EXIT
 runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48" -name xunit.console.exe)
 status=0
-SQLSERVER_PORT=$port LANG=zh_CN.UTF-8 MONO_IOMAP=all LD_PRELOAD=$PWD/stubs/SerialCardWriter/bin/modemlines.so xvfb-run -a mono "$runner" tests/bin/Debug/Solledex.Tests.dll \
+# Mono's file dialog starts in the folder it last used (kept in ~/.mono/mwf_config), or in Desktop once that folder is
+# gone, and refuses to save from a folder that does not exist: XDG_DESKTOP_DIR gives it a Desktop that does.
+SQLSERVER_PORT=$port LANG=zh_CN.UTF-8 MONO_IOMAP=all XDG_DESKTOP_DIR=$work LD_PRELOAD=$PWD/stubs/SerialCardWriter/bin/modemlines.so xvfb-run -a mono "$runner" tests/bin/Debug/Solledex.Tests.dll \
   -noshadow -parallel none -xml "$work/results.xml" "$@" || status=$?
 python3 - "$work/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
