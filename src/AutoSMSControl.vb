@@ -18,6 +18,7 @@ Public Class AutoSMSControl
     ''' </summary>
     ReadOnly CheckInterval As Integer = 60000
     Dim IsRunning As Boolean = False
+    ReadOnly RunLock As New Object
 
     Dim myT As DBData.SMSLog.TypeOfLog = DBData.SMSLog.TypeOfLog.SMS
 
@@ -162,6 +163,7 @@ Public Class AutoSMSControl
 
 
     Private Sub OweCheck(ByVal obj As Object)
+        Dim Owned As Boolean = False
         Try
             If Not IsEnabled Then Return
             If Not myEn.IsEnableOweFeeNotify Then Return
@@ -173,12 +175,15 @@ Public Class AutoSMSControl
 
             ' IsRunning is shared with PreOweCheck because both rebuild the same tmp tables. If
             ' both are set to the same minute, the later one is skipped and only logged.
-            If IsRunning Then
-                Func.WriteLog(sTitle & ".OweCheck", "系统忙,跳过本次检查")
-                Return
-            End If
+            SyncLock RunLock
+                If IsRunning Then
+                    Func.WriteLog(sTitle & ".OweCheck", "系统忙,跳过本次检查")
+                    Return
+                End If
 
-            IsRunning = True
+                IsRunning = True
+                Owned = True
+            End SyncLock
             ' Stop the timer for the whole run so a slow query or send cannot overlap the next
             ' tick; the Finally block restarts it.
             OweTimer.Change(-1, -1)
@@ -240,7 +245,7 @@ Public Class AutoSMSControl
                       "CarPlace.ID NOT IN(select distinct PersonID from tmpCarSMSLog SMSLog inner join tmpDetailFeeStaticCar DetailFeeStaticCar ON SMSLog.PersonID=DetailFeeStaticCar.HouseID " & _
                       "where SMSLog.AddDate>DetailFeeStaticCar.ExpireDate AND IsSuccess=1 AND LogType=" & myT & " AND SMSLog.DepType=2 " & _
                       "union " & _
-                      "select distinct PersonID from tmpCarSMSLog SMSLog where PersonID NOT IN(select distinct HouseID from DetailFeeStaticCar) AND IsSuccess=1 AND LogType=" & myT & " AND SMSLog.DepType=2)"
+                      "select distinct PersonID from tmpCarSMSLog SMSLog where PersonID NOT IN(select distinct HouseID from tmpDetailFeeStaticCar) AND IsSuccess=1 AND LogType=" & myT & " AND SMSLog.DepType=2)"
             Else
                 Dim LimitDT As Date = Now
                 Select Case myEn.OweFeeEveryUnit
@@ -260,7 +265,7 @@ Public Class AutoSMSControl
                       "CarPlace.ID NOT IN(select distinct PersonID from tmpCarSMSLog SMSLog inner join tmpDetailFeeStaticCar DetailFeeStaticCar ON SMSLog.PersonID=DetailFeeStaticCar.HouseID " & _
                       "where SMSLog.AddDate>='" & LimitT & "' AND SMSLog.AddDate>DetailFeeStaticCar.ExpireDate AND IsSuccess=1 AND LogType=" & myT & " AND SMSLog.DepType=2 " & _
                       "union " & _
-                      "select distinct PersonID from tmpCarSMSLog SMSLog where PersonID NOT IN(select distinct HouseID from DetailFeeStaticCar) AND SMSLog.AddDate>='" & LimitT & "' AND IsSuccess=1 AND LogType=" & myT & " AND SMSLog.DepType=2)"
+                      "select distinct PersonID from tmpCarSMSLog SMSLog where PersonID NOT IN(select distinct HouseID from tmpDetailFeeStaticCar) AND SMSLog.AddDate>='" & LimitT & "' AND IsSuccess=1 AND LogType=" & myT & " AND SMSLog.DepType=2)"
             End If
             PotentialList2 = DBCommon.GetDatatable(SQL)
 
@@ -270,7 +275,7 @@ Public Class AutoSMSControl
         Catch ex As Exception
             Func.WriteLog(sTitle & ".OweCheck", ex.Message)
         Finally
-            IsRunning = False
+            If Owned Then IsRunning = False
             Try
                 ' Kept in its own Try because DoDispose may have disposed the timer or set it to
                 ' Nothing during this run; the restart then fails silently.
@@ -281,6 +286,7 @@ Public Class AutoSMSControl
     End Sub
 
     Private Sub PreOweCheck(ByVal obj As Object)
+        Dim Owned As Boolean = False
         Try
             If Not IsEnabled Then Return
             If Not myEn.IsEnablePreOweFeeNotify Then Return
@@ -289,12 +295,15 @@ Public Class AutoSMSControl
 
             If myEn.PreOweFeeSendHour <> Now.Hour OrElse myEn.PreOweFeeSendMinute <> Now.Minute Then Return
 
-            If IsRunning Then
-                Func.WriteLog(sTitle & ".PreOweCheck", "系统忙,跳过本次检查")
-                Return
-            End If
+            SyncLock RunLock
+                If IsRunning Then
+                    Func.WriteLog(sTitle & ".PreOweCheck", "系统忙,跳过本次检查")
+                    Return
+                End If
 
-            IsRunning = True
+                IsRunning = True
+                Owned = True
+            End SyncLock
             PreOweTimer.Change(-1, -1)
 
             Dim NowDT As Date = Now
@@ -370,7 +379,7 @@ Public Class AutoSMSControl
         Catch ex As Exception
             Func.WriteLog(sTitle & ".PreOweCheck", ex.Message)
         Finally
-            IsRunning = False
+            If Owned Then IsRunning = False
             Try
                 PreOweTimer.Change(CheckInterval, CheckInterval)
             Catch
@@ -411,9 +420,9 @@ Public Class AutoSMSControl
 
 
     Private Sub Send(ByVal Tbl As DataTable, ByVal Flag As Integer, ByVal Tbl2 As DataTable, ByVal Flag2 As Integer, ByVal Msg As String, ByVal SendReason As String)
-        ' Nothing is shown when the house list is empty; the parking-space list is only handed
-        ' over as the second list.
-        If Tbl.Rows.Count > 0 Then
+        ' Nothing is shown when both lists are empty; the parking-space list is handed over as
+        ' the second list.
+        If Tbl.Rows.Count > 0 OrElse Tbl2.Rows.Count > 0 Then
             Dim tmpForm As New frmSendSMS(Tbl, Flag, Msg, myT)
             tmpForm.IsBackground = False
             tmpForm.UserInfo2 = Tbl2
@@ -434,5 +443,6 @@ Public Class AutoSMSControl
             Return
         End If
         DirectCast(sender, frmSendSMS).ShowDialog()
+        DirectCast(sender, frmSendSMS).Dispose()
     End Sub
 End Class
