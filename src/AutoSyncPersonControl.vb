@@ -21,6 +21,7 @@ Public Class AutoSyncPersonControl
     Private EaList As New List(Of ExecuteArgz)
     Private Shared UserIDList As New List(Of UInt32)
     Private Shared _IsRunning As Boolean = False
+    Private Shared ReadOnly RunLock As New Object
 
     Private Delegate Sub ExecuteNowEventHandler()
     Private Shared Event ExecuteNow As ExecuteNowEventHandler
@@ -162,13 +163,18 @@ Public Class AutoSyncPersonControl
     Private Sub DoWork(ByVal obj As Object)
         If Para.IsBuse Then
             WriteLog("Begin", "Busy,Skipped")
+            DoCheck()
             Exit Sub
         End If
 
-        If IsRunning Then
-            WriteLog("Begin", "Busy,is running.Skipped")
-            Exit Sub
-        End If
+        SyncLock RunLock
+            If IsRunning Then
+                WriteLog("Begin", "Busy,is running.Skipped")
+                DoCheck()
+                Exit Sub
+            End If
+            _IsRunning = True
+        End SyncLock
 
         If IsNothing(myTimer) = False Then
             myTimer.Change(-1, -1)
@@ -376,6 +382,8 @@ Public Class AutoSyncPersonControl
     ''' </summary>
     Private Sub AutoSyncPersonControl_ParentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ParentChanged
         If IsNothing(Me.Parent) = False Then
+            RemoveHandler ExecuteNow, AddressOf OnExecuteNow
+            AddHandler ExecuteNow, AddressOf OnExecuteNow
             LoadData()
         Else
             DoDispose()
@@ -388,6 +396,7 @@ Public Class AutoSyncPersonControl
             myTimer = Nothing
         End If
         RemoveHandler frm_Sync.OnRefresh, AddressOf LoadData
+        RemoveHandler ExecuteNow, AddressOf OnExecuteNow
     End Sub
 
     Private Sub DisposeTimer()
