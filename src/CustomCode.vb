@@ -146,6 +146,10 @@ Public Class WelsarexEventCenter
                 rtd.EntryDate = e.EntryDate
                 rtd.TerminalID = e.TerminalID
                 rtd.DoorNo = e.DoorNo
+                rtd.DoorID = e.DoorID
+                rtd.DoorName = e.DoorName
+                rtd.UserName = e.UserName
+                rtd.Department = e.Department
                 rtd.LogIndex = e.LogIndex
                 rtd.UserID = e.UserID
                 rtd.CardNo = e.CardNo
@@ -319,6 +323,7 @@ Public Class CloudHelper
         Try
             Terminal.LoadTerminalFromDB()
         Catch ex As Exception
+            Pool.Func.WriteLog("CloudHelper.ReloadTerminalInfoFromDatabase", ex.Message)
         End Try
     End Sub
 
@@ -333,6 +338,7 @@ Public Class CloudHelper
                     Pool.SMSCenter.UpdateSetting()
             End Select
         Catch ex As Exception
+            Pool.Func.WriteLog("CloudHelper.SetSysPara", ex.Message)
 
         End Try
     End Sub
