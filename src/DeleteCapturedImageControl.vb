@@ -50,7 +50,18 @@ Public Class DeleteCapturedImageControl
         Catch ex As Exception
             WriteLog("DeleteCapturedImageControl.DoWork", ex.Message)
         Finally
-            myTimer.Change(iInterval, iInterval)
+            SyncLock Me
+                If myTimer IsNot Nothing Then myTimer.Change(iInterval, iInterval)
+            End SyncLock
         End Try
+    End Sub
+
+    Private Sub DeleteCapturedImageControl_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        SyncLock Me
+            If myTimer IsNot Nothing Then
+                myTimer.Dispose()
+                myTimer = Nothing
+            End If
+        End SyncLock
     End Sub
 End Class
