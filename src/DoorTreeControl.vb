@@ -372,6 +372,7 @@ Public Class DoorTreeControl
             Next
             Dim P As Form = Executor.CreateForm(ELst, Nothing, "")
             P.ShowDialog()
+            P.Dispose()
 
             ' Saved after the dialog closes, whatever the terminals returned.
             En.DoorList = GetValue()
