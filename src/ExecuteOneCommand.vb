@@ -82,8 +82,8 @@ Public Class ExecuteOneCommand
             Else
                 RaiseEvent OnExecuteArgzArrival(TimeoutEa)
             End If
+            IsFinished = True
         End If
-        IsFinished = True
 
     End Sub
 End Class
