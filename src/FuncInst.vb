@@ -54,24 +54,29 @@ Public Class FuncInst
     Public Function GetGroupIDByUserID(ByVal UserID As UInt32, ByVal Tid As Integer, ByVal DoorIndex As Integer) As Integer
         If IsNothing(Me.GroupDic) Then
             Me.GroupDic = New Dictionary(Of UInt32, Dictionary(Of Integer, List(Of Integer)))
-            Using T As DataTable = Pool.DBCommon.GetDatatable("select P.UserID,P.DoorID,D.TerminalID,D.DoorIndex from PersonDoorAccession P inner join Door D ON P.DoorID=D.DoorID")
-                With Me.GroupDic
-                    For Each R As DataRow In T.Rows
-                        Dim Tid1 As Integer = CType(R.Item("TerminalID"), Integer)
-                        Dim UserID1 As UInt32 = CType(R.Item("UserID"), UInt32)
-                        Dim DoorIndex1 As Integer = CType(R.Item("DoorIndex"), Integer)
-                        If .ContainsKey(UserID1) = False Then
-                            .Add(UserID1, New Dictionary(Of Integer, List(Of Integer)))
-                        End If
-                        If Not Me.GroupDic(UserID1).ContainsKey(Tid1) Then
-                            Me.GroupDic(UserID1).Add(Tid1, New List(Of Integer))
-                        End If
-                        If Not Me.GroupDic(UserID1)(Tid1).Contains(DoorIndex1) Then
-                            Me.GroupDic(UserID1)(Tid1).Add(DoorIndex1)
-                        End If
-                    Next
-                End With
-            End Using
+            Try
+                Using T As DataTable = Pool.DBCommon.GetDatatable("select P.UserID,P.DoorID,D.TerminalID,D.DoorIndex from PersonDoorAccession P inner join Door D ON P.DoorID=D.DoorID")
+                    With Me.GroupDic
+                        For Each R As DataRow In T.Rows
+                            Dim Tid1 As Integer = CType(R.Item("TerminalID"), Integer)
+                            Dim UserID1 As UInt32 = CType(R.Item("UserID"), UInt32)
+                            Dim DoorIndex1 As Integer = CType(R.Item("DoorIndex"), Integer)
+                            If .ContainsKey(UserID1) = False Then
+                                .Add(UserID1, New Dictionary(Of Integer, List(Of Integer)))
+                            End If
+                            If Not Me.GroupDic(UserID1).ContainsKey(Tid1) Then
+                                Me.GroupDic(UserID1).Add(Tid1, New List(Of Integer))
+                            End If
+                            If Not Me.GroupDic(UserID1)(Tid1).Contains(DoorIndex1) Then
+                                Me.GroupDic(UserID1)(Tid1).Add(DoorIndex1)
+                            End If
+                        Next
+                    End With
+                End Using
+            Catch
+                Me.GroupDic = Nothing
+                Throw
+            End Try
         End If
         If Not Me.GroupDic.ContainsKey(UserID) Then
             Return 0
