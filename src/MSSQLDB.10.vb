@@ -20,30 +20,34 @@ Partial Class MSSQLDB
         pa.DbType = DbType.String
         pa.Value = UserName
         cmd.Parameters.Add(pa)
-        cnt.Open()
-        Dim reader As DbDataReader = cmd.ExecuteReader
-        While reader.Read
-            User = New Solledex.DBData.UserEntity()
-            User.UserName = reader("UserName")
-            User.RoleID = reader("RoleID")
-            User.NickName = reader("NickName")
-            If reader("RoleName") IsNot DBNull.Value Then
-                User.Note = reader("RoleName")
-            Else
-                If User.UserName.ToLower = "admin" Then
-                    User.Note = "默认帐号"
+        Dim reader As DbDataReader = Nothing
+        Try
+            cnt.Open()
+            reader = cmd.ExecuteReader
+            While reader.Read
+                User = New Solledex.DBData.UserEntity()
+                User.UserName = reader("UserName")
+                User.RoleID = reader("RoleID")
+                User.NickName = reader("NickName")
+                If reader("RoleName") IsNot DBNull.Value Then
+                    User.Note = reader("RoleName")
                 Else
-                    User.Note = String.Empty
-                End If
+                    If User.UserName.ToLower = "admin" Then
+                        User.Note = "默认帐号"
+                    Else
+                        User.Note = String.Empty
+                    End If
                
-            End If
+                End If
 
 
-        End While
-        reader.Close()
-        cnt.Close()
-        cnt.Dispose()
-        cnt = Nothing
+            End While
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            cnt.Close()
+            cnt.Dispose()
+            cnt = Nothing
+        End Try
         Return User
     End Function
 
@@ -461,45 +465,51 @@ Partial Class MSSQLDB
     Public Function GetCapturedLatestImageInByUserID(ByVal UserID As ULong, ByVal CurrentDate As DateTime) As Image Implements Solledex.iDBStore.GetCapturedLatestImageInByUserID
         Dim img As Image = Nothing
         Dim cnt As DbConnection = Pool.DBFactory.CreateConnection()
-        cnt.Open()
-        Dim cmd3 As DbCommand = cnt.CreateCommand()
-        cmd3.CommandText = "SELECT TOP 2 DateTime,LogIndex,TerminalID,DoorNo,InOutID FROM DoorLog WHERE UserID=" & UserID.ToString & " ORDER BY LogArrivalDateTime DESC"
-        Dim reader3 As DbDataReader = cmd3.ExecuteReader
-        Dim LogIndex As Integer = 0
-        Dim LogDate As DateTime = Nothing
-        Dim TerminalID As Integer = Integer.MinValue
-        Dim DoorNo As Integer = 0
-        While reader3.Read
-
-
-            If Not reader3("DateTime") = CurrentDate Then
-                LogIndex = reader3("LogIndex")
-                LogDate = reader3("DateTime")
-                TerminalID = reader3("TerminalID")
-                DoorNo = reader3("DoorNo")
-                Exit While
-            End If
-        End While
-        reader3.Close()
-
-
-        If TerminalID > Integer.MinValue Then
-            cmd3.Parameters.Clear()
-            CreateParaOfDoorlogPKey(cmd3, LogDate, TerminalID, DoorNo, LogIndex)
-            cmd3.CommandText = "SELECT TOP 1 CapturedImage FROM DoorCaptured WHERE TerminalID=@TerminalID AND DoorNo=@DoorNo AND DateTime=@DateTime AND LogIndex=@LogIndex"
+        Dim reader3 As DbDataReader = Nothing
+        Try
+            cnt.Open()
+            Dim cmd3 As DbCommand = cnt.CreateCommand()
+            cmd3.CommandText = "SELECT TOP 2 DateTime,LogIndex,TerminalID,DoorNo,InOutID FROM DoorLog WHERE UserID=" & UserID.ToString & " ORDER BY LogArrivalDateTime DESC"
             reader3 = cmd3.ExecuteReader
+            Dim LogIndex As Integer = 0
+            Dim LogDate As DateTime = Nothing
+            Dim TerminalID As Integer = Integer.MinValue
+            Dim DoorNo As Integer = 0
             While reader3.Read
-                Dim bytes() As Byte = reader3(0)
-                img = Bitmap.FromStream(New IO.MemoryStream(bytes))
-                Exit While
+
+
+                If Not reader3("DateTime") = CurrentDate Then
+                    LogIndex = reader3("LogIndex")
+                    LogDate = reader3("DateTime")
+                    TerminalID = reader3("TerminalID")
+                    DoorNo = reader3("DoorNo")
+                    Exit While
+                End If
             End While
             reader3.Close()
-        End If
 
 
-        reader3 = Nothing
-        cnt.Close()
-        cnt = Nothing
+            If TerminalID > Integer.MinValue Then
+                cmd3.Parameters.Clear()
+                CreateParaOfDoorlogPKey(cmd3, LogDate, TerminalID, DoorNo, LogIndex)
+                cmd3.CommandText = "SELECT TOP 1 CapturedImage FROM DoorCaptured WHERE TerminalID=@TerminalID AND DoorNo=@DoorNo AND DateTime=@DateTime AND LogIndex=@LogIndex"
+                reader3 = cmd3.ExecuteReader
+                While reader3.Read
+                    Dim bytes() As Byte = reader3(0)
+                    img = Bitmap.FromStream(New IO.MemoryStream(bytes))
+                    Exit While
+                End While
+                reader3.Close()
+            End If
+
+
+        Finally
+            If reader3 IsNot Nothing AndAlso Not reader3.IsClosed Then reader3.Close()
+            reader3 = Nothing
+            cnt.Close()
+            cnt.Dispose()
+            cnt = Nothing
+        End Try
         Return img
     End Function
 
@@ -590,15 +600,18 @@ Partial Class MSSQLDB
 
         Dim cmd As DbCommand = cnt.CreateCommand
         cmd.CommandText = "SELECT COUNT(*) From Doorlog  WHERE Doorlog.DepType " & DepStr & FindStr
-        cnt.Open()
-        TotalCount = cmd.ExecuteScalar
-        Dim da As DbDataAdapter = DBFactory.CreateDataAdapter(sql, cnt)
-        da.Fill(ds)
-        sql = Nothing
-        If cnt.State <> ConnectionState.Closed Then cnt.Close()
+        Try
+            cnt.Open()
+            TotalCount = cmd.ExecuteScalar
+            Dim da As DbDataAdapter = DBFactory.CreateDataAdapter(sql, cnt)
+            da.Fill(ds)
+            sql = Nothing
+        Finally
+            If cnt.State <> ConnectionState.Closed Then cnt.Close()
 
-        cnt.Dispose()
-        cnt = Nothing
+            cnt.Dispose()
+            cnt = Nothing
+        End Try
 
         Return ds.Tables(0)
     End Function
@@ -618,18 +631,29 @@ Partial Class MSSQLDB
         Dim cnt As DbConnection = Pool.DBFactory.CreateConnection()
         Dim cmd As DbCommand = cnt.CreateCommand
         cnt.Open()
+        Dim tran As DbTransaction = cnt.BeginTransaction()
+        cmd.Transaction = tran
         Dim UIDStr As String = String.Empty
-        For Each UID As ULong In EmpList
-            cmd.CommandText = "DELETE FROM PersonFloorAccession WHERE UserID =" & UID.ToString
-            cmd.ExecuteNonQuery()
-            If String.IsNullOrEmpty(UIDStr) Then
-                UIDStr &= UID
-            Else
-                UIDStr &= "," & UID
-            End If
-        Next
-        cnt.Close()
-        cnt = Nothing
+        Try
+            For Each UID As ULong In EmpList
+                cmd.CommandText = "DELETE FROM PersonFloorAccession WHERE UserID =" & UID.ToString
+                cmd.ExecuteNonQuery()
+                If String.IsNullOrEmpty(UIDStr) Then
+                    UIDStr &= UID
+                Else
+                    UIDStr &= "," & UID
+                End If
+            Next
+            tran.Commit()
+        Catch ex As Exception
+            tran.Rollback()
+            Throw
+        Finally
+            tran.Dispose()
+            cnt.Close()
+            cnt.Dispose()
+            cnt = Nothing
+        End Try
         Pool.Func.WriteLog("删除人员楼层权限", "Success.UserID List:" & UIDStr)
         Return EmpList.Count
     End Function
