@@ -53,6 +53,7 @@ Partial Friend Class MSSQLDB
         Catch ex As Exception
             tran.Rollback()
             tran = Nothing
+            conn.Close()
             conn = Nothing
             Throw ex
         End Try
@@ -137,6 +138,8 @@ Partial Friend Class MSSQLDB
             Pool.Func.WriteLog("访客登记", En.UserName)
         Catch ex As Exception
             tran.Rollback()
+            cmd.Dispose()
+            conn.Close()
             Throw ex
         End Try
     End Sub
@@ -180,11 +183,14 @@ Partial Friend Class MSSQLDB
         Dim cmd As DbCommand = conn.CreateCommand
         cmd.CommandText = "SELECT COUNT(*) From Visitor where 1=1 " & FindStr
         conn.Open()
-        TotalCount = cmd.ExecuteScalar
-        Dim da As DbDataAdapter = Pool.DBFactory.CreateDataAdapter(strsql, conn)
-        da.Fill(ds)
-        strsql = Nothing
-        If conn.State <> ConnectionState.Closed Then conn.Close()
+        Try
+            TotalCount = cmd.ExecuteScalar
+            Dim da As DbDataAdapter = Pool.DBFactory.CreateDataAdapter(strsql, conn)
+            da.Fill(ds)
+            strsql = Nothing
+        Finally
+            If conn.State <> ConnectionState.Closed Then conn.Close()
+        End Try
         conn.Dispose()
         conn = Nothing
         Return ds.Tables(0)
@@ -367,59 +373,63 @@ Partial Friend Class MSSQLDB
     Public Function GetVisitorOneAvailableUserID(ByVal CardNo As String) As UInteger Implements iDBStore.GetVisitorOneAvailableUserID
         Dim conn As DbConnection = Pool.DBFactory.CreateConnection
         conn.Open()
-        Dim cmd As DbCommand = conn.CreateCommand
-        Dim UID As UInteger = 0
-        Dim cardPara As DbParameter = cmd.CreateParameter
-        cardPara.DbType = DbType.String
-        cardPara.ParameterName = "@CardNo"
-        cardPara.Value = If(CardNo, String.Empty)
-        cmd.Parameters.Add(cardPara)
-        cmd.CommandText = "select UserID from Persons where CardNo=@CardNo"
-        Dim o As Object = cmd.ExecuteScalar
-        If o IsNot DBNull.Value AndAlso Not IsNothing(o) Then
-            UID = o
-            conn.Close()
-            conn = Nothing
-            Return UID
-        End If
-        cmd.CommandText = "select UserID from VisitorCardNoStatus where CardNo=@CardNo"
-        o = cmd.ExecuteScalar
-        If o IsNot DBNull.Value AndAlso Not IsNothing(o) Then
-            UID = o
-            conn.Close()
-            conn = Nothing
-            Return UID
-        End If
-
-        cmd.CommandText = "select Max(UserID) from VisitorCardNoStatus"
-        o = cmd.ExecuteScalar
-        If o IsNot DBNull.Value AndAlso Not IsNothing(o) Then
-            UID = o
-            UID = UID + 1
-            If UID > MaxVisitorUserID Then
-                UID = 0
-                For i As Integer = MinVisitorUserID To MaxVisitorUserID
-                    cmd.CommandText = "select UserID from VisitorCardNoStatus where UserID=" & i.ToString
-                    o = cmd.ExecuteScalar
-                    If o Is DBNull.Value OrElse o Is Nothing Then
-                        UID = i
-                        Exit For
-                    End If
-                Next
+        Try
+            Dim cmd As DbCommand = conn.CreateCommand
+            Dim UID As UInteger = 0
+            Dim cardPara As DbParameter = cmd.CreateParameter
+            cardPara.DbType = DbType.String
+            cardPara.ParameterName = "@CardNo"
+            cardPara.Value = If(CardNo, String.Empty)
+            cmd.Parameters.Add(cardPara)
+            cmd.CommandText = "select UserID from Persons where CardNo=@CardNo"
+            Dim o As Object = cmd.ExecuteScalar
+            If o IsNot DBNull.Value AndAlso Not IsNothing(o) Then
+                UID = o
+                conn.Close()
+                conn = Nothing
+                Return UID
             End If
-        Else
-            UID = MinVisitorUserID
-        End If
+            cmd.CommandText = "select UserID from VisitorCardNoStatus where CardNo=@CardNo"
+            o = cmd.ExecuteScalar
+            If o IsNot DBNull.Value AndAlso Not IsNothing(o) Then
+                UID = o
+                conn.Close()
+                conn = Nothing
+                Return UID
+            End If
 
-        If UID = 0 Then
-            Throw New Exception("找不到可用的访客卡编号")
-        End If
+            cmd.CommandText = "select Max(UserID) from VisitorCardNoStatus"
+            o = cmd.ExecuteScalar
+            If o IsNot DBNull.Value AndAlso Not IsNothing(o) Then
+                UID = o
+                UID = UID + 1
+                If UID > MaxVisitorUserID Then
+                    UID = 0
+                    For i As Integer = MinVisitorUserID To MaxVisitorUserID
+                        cmd.CommandText = "select UserID from VisitorCardNoStatus where UserID=" & i.ToString
+                        o = cmd.ExecuteScalar
+                        If o Is DBNull.Value OrElse o Is Nothing Then
+                            UID = i
+                            Exit For
+                        End If
+                    Next
+                End If
+            Else
+                UID = MinVisitorUserID
+            End If
 
-        cmd.CommandText = "insert into VisitorCardNoStatus(UserID,CardNo) values(" & UID.ToString & ",@CardNo)"
-        cmd.ExecuteNonQuery()
-        conn.Close()
-        conn = Nothing
-        Return UID
+            If UID = 0 Then
+                Throw New Exception("找不到可用的访客卡编号")
+            End If
+
+            cmd.CommandText = "insert into VisitorCardNoStatus(UserID,CardNo) values(" & UID.ToString & ",@CardNo)"
+            cmd.ExecuteNonQuery()
+            conn.Close()
+            conn = Nothing
+            Return UID
+        Finally
+            If conn IsNot Nothing Then conn.Close()
+        End Try
 
     End Function
 #End Region
@@ -463,8 +473,11 @@ Partial Friend Class MSSQLDB
         Dim cmd As DbCommand = conn.CreateCommand
         cmd.CommandText = "SELECT COUNT(*) From SMSLog where " & TypeFindstr & FindStr
         conn.Open()
-        TotalCount = cmd.ExecuteScalar
-        conn.Close()
+        Try
+            TotalCount = cmd.ExecuteScalar
+        Finally
+            conn.Close()
+        End Try
 
         Dim da As DbDataAdapter = Pool.DBFactory.CreateDataAdapter(strsql, conn)
         da.Fill(ds)
@@ -484,13 +497,16 @@ Partial Friend Class MSSQLDB
     Public Sub WriteSMSLog(ByVal En As DBData.SMSLog) Implements iDBStore.WriteSMSLog
         Dim conn As DbConnection = Pool.DBFactory.CreateConnection
         conn.Open()
-        Dim cmd As DbCommand = conn.CreateCommand
-        CreateSMSLogPara(cmd, En)
-        cmd.CommandText = "insert into SMSLog(Phone,Memo,IsSuccess,Message,SendReason,PersonID,DepType,Note,LogType) " & _
-            " values(@Phone,@Memo,@IsSuccess,@Message,@SendReason,@PersonID,@DepType,@Note,@LogType) "
-        cmd.ExecuteNonQuery()
-        cmd.Dispose()
-        conn.Close()
+        Try
+            Dim cmd As DbCommand = conn.CreateCommand
+            CreateSMSLogPara(cmd, En)
+            cmd.CommandText = "insert into SMSLog(Phone,Memo,IsSuccess,Message,SendReason,PersonID,DepType,Note,LogType) " & _
+                " values(@Phone,@Memo,@IsSuccess,@Message,@SendReason,@PersonID,@DepType,@Note,@LogType) "
+            cmd.ExecuteNonQuery()
+            cmd.Dispose()
+        Finally
+            conn.Close()
+        End Try
     End Sub
     Public Sub DeleteSMSLog(ByVal IDList As List(Of System.UInt64), ByVal LogType As DBData.SMSLog.TypeOfLog) Implements iDBStore.DeleteSMSLog
         Dim conn As DbConnection = Pool.DBFactory.CreateConnection
