@@ -23,33 +23,37 @@ Partial Class MSSQLDB
                 Dim cn As DbConnection = DBFactory.CreateConnection
                 Dim cmd As DbCommand = cn.CreateCommand
                 cn.Open()
+                Try
 
-                ' The scan includes Para.MaxUserID and runs one query per ID on a single open
-                ' connection. The first ID with no Persons row is remembered and returned.
-                For i As Integer = LatestUserID To Para.MaxUserID
-                    cmd.CommandText = "select top 1 UserID from Persons where UserID=" + i.ToString
+                    ' The scan includes Para.MaxUserID and runs one query per ID on a single open
+                    ' connection. The first ID with no Persons row is remembered and returned.
+                    For i As Integer = LatestUserID To Para.MaxUserID
+                        cmd.CommandText = "select top 1 UserID from Persons where UserID=" + i.ToString
+                        va = cmd.ExecuteScalar
+                        If va Is Nothing OrElse va Is DBNull.Value Then
+                            cn.Close()
+                            LatestUserID = CType(i, UInt32)
+                            Return CType(i, UInt32)
+                        End If
+                    Next
+                    ' No gap was found from LatestUserID upward. If Persons still holds fewer rows
+                    ' than Para.MaxUserID, a gap must lie below the start point, so the scan restarts
+                    ' from 1. E.g. with a limit of 1000, a start of 900, IDs 900–1000 all taken and a
+                    ' count of 950, the next call scans from 1.
+                    cmd.CommandText = "select count(*) from Persons"
                     va = cmd.ExecuteScalar
-                    If va Is Nothing OrElse va Is DBNull.Value Then
+                    ' va is an Object, so this comparison is resolved at run time.
+                    If va < Para.MaxUserID Then
                         cn.Close()
-                        LatestUserID = CType(i, UInt32)
-                        Return CType(i, UInt32)
+                        LatestUserID = 1
+                        Return GetOneAvailableUserID()
                     End If
-                Next
-                ' No gap was found from LatestUserID upward. If Persons still holds fewer rows
-                ' than Para.MaxUserID, a gap must lie below the start point, so the scan restarts
-                ' from 1. E.g. with a limit of 1000, a start of 900, IDs 900–1000 all taken and a
-                ' count of 950, the next call scans from 1.
-                cmd.CommandText = "select count(*) from Persons"
-                va = cmd.ExecuteScalar
-                ' va is an Object, so this comparison is resolved at run time.
-                If va < Para.MaxUserID Then
                     cn.Close()
-                    LatestUserID = 1
-                    Return GetOneAvailableUserID()
-                End If
-                cn.Close()
-                ' Reached only when the row count is at or above Para.MaxUserID.
-                Throw New Exception("超出用户数范围")
+                    ' Reached only when the row count is at or above Para.MaxUserID.
+                    Throw New Exception("超出用户数范围")
+                Finally
+                    cn.Close()
+                End Try
             Else
                 Return TheID
             End If
@@ -104,6 +108,7 @@ Partial Class MSSQLDB
         Catch ex As Exception
             ' Undoes the partial write before the exception goes back to the caller.
             ts.Rollback()
+            If cn IsNot Nothing Then cn.Close()
             Throw ex
         End Try
     End Sub
@@ -121,6 +126,7 @@ Partial Class MSSQLDB
             cn = Nothing
             Func.WriteLog("系统参数.设置卡片类型", "成功")
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Close()
             Throw ex
         End Try
     End Sub
@@ -346,13 +352,16 @@ Partial Class MSSQLDB
         Dim cn As DbConnection = DBFactory.CreateConnection
         cn.Open()
         Dim cmd As DbCommand = cn.CreateCommand
+        Try
 
-        ' The parameters are named, so adding them before CommandText is set works.
-        CreateInputExcelPara(cmd, En)
-        cmd.CommandText = str
-        cmd.ExecuteNonQuery()
-        cmd.Dispose()
+            ' The parameters are named, so adding them before CommandText is set works.
+            CreateInputExcelPara(cmd, En)
+            cmd.CommandText = str
+            cmd.ExecuteNonQuery()
+            cmd.Dispose()
 
-        cn.Close()
+        Finally
+            cn.Close()
+        End Try
     End Sub
 End Class
