@@ -25,9 +25,9 @@ Partial Class MSSQLDB
         comm.Parameters.Add(para)
 
         Try
-            comm.CommandText = "delete from CarPlace where Department IN(select Did from DepartmentCar where Department like @Dep + '%')"
+            comm.CommandText = "delete from CarPlace where Department IN(select Did from DepartmentCar where Department=@Dep or Department like @Dep + '\%')"
             comm.ExecuteNonQuery()
-            comm.CommandText = "delete from DepartmentCar where Department like @Dep + '%'"
+            comm.CommandText = "delete from DepartmentCar where Department=@Dep or Department like @Dep + '\%'"
             comm.ExecuteNonQuery()
             trans.Commit()
             WriteLog("删除车位", En.Department)
@@ -71,7 +71,7 @@ Partial Class MSSQLDB
         comm.Parameters.Add(para)
 
         Try
-            comm.CommandText = "update DepartmentCar set Department=Replace([Department],@OldDep,@NewDep)   where Department like @OldDep + '%'"
+            comm.CommandText = "update DepartmentCar set Department=STUFF([Department],1,LEN(@OldDep),@NewDep)   where Department=@OldDep or Department like @OldDep + '\%'"
             comm.ExecuteNonQuery()
             trans.Commit()
             WriteLog("修改商铺名称", "原:" & OldDep & ",新:" & En.Department)
@@ -110,7 +110,7 @@ Partial Class MSSQLDB
         comm.Parameters.Add(para)
 
         Try
-            Dim Str As String = "delete from Terminal where Department In(select Did from DepartmentTerminal where Department like @Dep + '%') delete from DepartmentTerminal where  Department like @Dep + '%'"
+            Dim Str As String = "delete from Terminal where Department In(select Did from DepartmentTerminal where Department=@Dep or Department like @Dep + '\%') delete from DepartmentTerminal where  Department=@Dep or Department like @Dep + '\%'"
             comm.CommandText = Str
             comm.ExecuteNonQuery()
             trans.Commit()
@@ -164,7 +164,7 @@ Partial Class MSSQLDB
         comm.Parameters.Add(para)
 
         Try
-            comm.CommandText = "update DepartmentTerminal set Department=Replace([Department],@OldDep,@NewDep)   where Department like @OldDep + '%'"
+            comm.CommandText = "update DepartmentTerminal set Department=STUFF([Department],1,LEN(@OldDep),@NewDep)   where Department=@OldDep or Department like @OldDep + '\%'"
             comm.ExecuteNonQuery()
             trans.Commit()
             WriteLog("修改终端机节点名称", "原:" & OldDep & ",新:" & En.Department)
@@ -186,11 +186,14 @@ Partial Class MSSQLDB
         Dim conn As Common.DbConnection = DBFactory.CreateConnection
         conn.Open()
         Dim comm As Common.DbCommand = conn.CreateCommand
-        CreateHousePara(comm, En)
-        comm.CommandText = sql
-        comm.ExecuteNonQuery()
-        comm.Dispose()
-        conn.Close()
+        Try
+            CreateHousePara(comm, En)
+            comm.CommandText = sql
+            comm.ExecuteNonQuery()
+        Finally
+            comm.Dispose()
+            conn.Close()
+        End Try
         WriteLog("新增住宅", En.Department)
     End Sub
 
@@ -240,13 +243,16 @@ Partial Class MSSQLDB
         End Select
         Dim coms As Common.DbCommand = conn.CreateCommand
         coms.CommandText = "SELECT COUNT(*) From House left join (select HouseID,MAX(ExpireDate) as endDate from DetailFeeOwner group by HouseID) df on House.ID=df.HouseID where DepType=" & DepType & FindStr
-        conn.Open()
-        TotalCount = coms.ExecuteScalar
-        Dim dbda As Common.DbDataAdapter = DBFactory.CreateDataAdapter(sql, conn)
-        dbda.Fill(ds)
-        sql = Nothing
-        If conn.State <> ConnectionState.Closed Then conn.Close()
-        conn.Dispose() : conn = Nothing
+        Try
+            conn.Open()
+            TotalCount = coms.ExecuteScalar
+            Dim dbda As Common.DbDataAdapter = DBFactory.CreateDataAdapter(sql, conn)
+            dbda.Fill(ds)
+            sql = Nothing
+        Finally
+            If conn.State <> ConnectionState.Closed Then conn.Close()
+            conn.Dispose() : conn = Nothing
+        End Try
         Return ds.Tables(0)
     End Function
 
@@ -267,10 +273,13 @@ Partial Class MSSQLDB
         Dim comm As Common.DbCommand = conn.CreateCommand
         CreateHousePara(comm, En)
         Dim Str As String = "update House set  HSize=@HSize,OwnerName=@OwnerName,OwnerPhone=@OwnerPhone,HStyle=@HStyle,HJFDate=@HJFDate,HLife=@HLife,HFeeRatio=@HFeeRatio,HRentState=@HRentState,Note=@Note,FamilyPhone=@FamilyPhone,Email=@Email, FullName=@FullName,ShortName=@ShortName,Products=@Products,WorkTimeBegin=@WorkTimeBegin,WorkTimeEnd=@WorkTimeEnd,BossName=@BossName,BossPhone=@BossPhone   where Department=@Department"
-        comm.CommandText = Str
-        comm.ExecuteNonQuery()
-        comm.Dispose()
-        conn.Close()
+        Try
+            comm.CommandText = Str
+            comm.ExecuteNonQuery()
+        Finally
+            comm.Dispose()
+            conn.Close()
+        End Try
         WriteLog("修改住宅", En.Department)
     End Sub
 
@@ -405,7 +414,7 @@ Partial Class MSSQLDB
         cmd.Parameters.Add(para)
 
         para = cmd.CreateParameter
-        para.DbType = DbType.Date
+        para.DbType = DbType.DateTime
         para.ParameterName = "@WorkTimeBegin"
         If En.WorkTimeBegin = Nothing Then
             para.Value = DBNull.Value
@@ -415,7 +424,7 @@ Partial Class MSSQLDB
         cmd.Parameters.Add(para)
 
         para = cmd.CreateParameter
-        para.DbType = DbType.Date
+        para.DbType = DbType.DateTime
         para.ParameterName = "@WorkTimeEnd"
         If En.WorkTimeEnd = Nothing Then
             para.Value = DBNull.Value
@@ -442,11 +451,14 @@ Partial Class MSSQLDB
         Dim conn As Common.DbConnection = DBFactory.CreateConnection
         conn.Open()
         Dim comm As Common.DbCommand = conn.CreateCommand
-        CreateCarPlacePara(comm, En)
-        comm.CommandText = sql
-        comm.ExecuteNonQuery()
-        comm.Dispose()
-        conn.Close()
+        Try
+            CreateCarPlacePara(comm, En)
+            comm.CommandText = sql
+            comm.ExecuteNonQuery()
+        Finally
+            comm.Dispose()
+            conn.Close()
+        End Try
         WriteLog("新增车位", En.Department)
     End Sub
 
@@ -470,13 +482,16 @@ Partial Class MSSQLDB
         End Select
         Dim coms As Common.DbCommand = conn.CreateCommand
         coms.CommandText = "SELECT COUNT(*) From CarPlace left join Persons ON Persons.CarPlaceNo=CarPlace.PlaceNo left join (select HouseID,MAX(ExpireDate) as endDate from DetailFeeStaticCar group by HouseID) df on df.HouseID=Persons.id and Persons.CarPlaceNo=CarPlace.PlaceNo Where 1=1 " & FindStr
-        conn.Open()
-        TotalCount = coms.ExecuteScalar
-        Dim dbda As Common.DbDataAdapter = DBFactory.CreateDataAdapter(sql, conn)
-        dbda.Fill(ds)
-        sql = Nothing
-        If conn.State <> ConnectionState.Closed Then conn.Close()
-        conn.Dispose() : conn = Nothing
+        Try
+            conn.Open()
+            TotalCount = coms.ExecuteScalar
+            Dim dbda As Common.DbDataAdapter = DBFactory.CreateDataAdapter(sql, conn)
+            dbda.Fill(ds)
+            sql = Nothing
+        Finally
+            If conn.State <> ConnectionState.Closed Then conn.Close()
+            conn.Dispose() : conn = Nothing
+        End Try
         Return ds.Tables(0)
     End Function
 
@@ -494,17 +509,20 @@ Partial Class MSSQLDB
         Dim comm As Common.DbCommand = conn.CreateCommand
         CreateCarPlacePara(comm, En)
         Dim Str As String = "update CarPlace set  HSize=@HSize,OwnerName=@OwnerName,OwnerPhone=@OwnerPhone,HStyle=@HStyle,HJFDate=@HJFDate,HLife=@HLife,HFeeRatio=@HFeeRatio,HRentState=@HRentState,Note=@Note,CarNo=@CarNo,CarStyle=@CarStyle,CarColor=@CarColor, CarUserName=@CarUserName,CarUserPhone=@CarUserPhone,CarUserEmail=@CarUserEmail,CardNo=@CardNo,CardState=@CardState,CardExpireDate=@CardExpireDate   where PlaceNo=@PlaceNo"
-        comm.CommandText = Str
-        comm.ExecuteNonQuery()
-        If String.IsNullOrEmpty(En.CarNo) Then
-            comm.CommandText = "Update Persons set CarPlaceNo='' where CarPlaceNo=@PlaceNo"
+        Try
+            comm.CommandText = Str
             comm.ExecuteNonQuery()
-        Else
-            comm.CommandText = "Update Persons set CarPlaceNo=@PlaceNo where ID=" & OwnerID.ToString()
-            comm.ExecuteNonQuery()
-        End If
-        comm.Dispose()
-        conn.Close()
+            If String.IsNullOrEmpty(En.CarNo) Then
+                comm.CommandText = "Update Persons set CarPlaceNo='' where CarPlaceNo=@PlaceNo"
+                comm.ExecuteNonQuery()
+            Else
+                comm.CommandText = "Update Persons set CarPlaceNo=@PlaceNo where ID=" & OwnerID.ToString()
+                comm.ExecuteNonQuery()
+            End If
+        Finally
+            comm.Dispose()
+            conn.Close()
+        End Try
         WriteLog("修改车位", En.Department)
     End Sub
 

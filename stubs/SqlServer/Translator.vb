@@ -254,6 +254,7 @@ Public Class Translator
             Case "len" : Return "length(rtrim(" & Args(f) & "))"
             Case "datalength" : Return "length(" & Args(f) & ")"
             Case "substring" : Return "substr(" & Args(f) & ")"
+            Case "stuff" : Return "(substr(" & Emit(p(0)) & ", 1, " & Emit(p(1)) & " - 1) || " & Emit(p(3)) & " || substr(" & Emit(p(0)) & ", " & Emit(p(1)) & " + " & Emit(p(2)) & "))"
             Case "charindex" : Return "instr(" & Emit(p(1)) & ", " & Emit(p(0)) & ")"
             Case "newid" : Return "tsql_newid()"
             Case "db_name" : Return Lit(s.CurrentDb)
@@ -372,7 +373,7 @@ Public Class Translator
                         Return If(t IsNot Nothing AndAlso Session.KindOf(t) = ColKind.Int, "int", If(t, "float"))
                     Case "sum", "max", "min", "abs", "round", "isnull", "coalesce", "floor", "ceiling"
                         Return f.Parameters.Select(Function(x) StaticType(x)).FirstOrDefault(Function(t) t IsNot Nothing)
-                    Case "replace", "substring", "upper", "lower", "ltrim", "rtrim", "db_name", "str", "space", "reverse" : Return "nvarchar"
+                    Case "replace", "substring", "stuff", "upper", "lower", "ltrim", "rtrim", "db_name", "str", "space", "reverse" : Return "nvarchar"
                 End Select
         End Select
         Return Nothing
