@@ -16,17 +16,18 @@ Partial Friend Class MSSQLDB
         cmd.Parameters.Add(dbp)
     End Sub
     Private Shared Sub ExecuteSqlWithParams(sqlstr As String, ParamArray values() As Object)
-        Dim con As DbConnection = DBFactory.CreateConnection()
-        con.Open()
-        Dim cmd As DbCommand = con.CreateCommand
-        cmd.CommandText = sqlstr
-        For i As Integer = 0 To values.Length - 1
-            AddSqlParam(cmd, "@p" & i, values(i))
-        Next
-        cmd.ExecuteNonQuery()
-        cmd.Dispose()
-        con.Close()
-        con.Dispose()
+        Using con As DbConnection = DBFactory.CreateConnection()
+            con.Open()
+            Dim cmd As DbCommand = con.CreateCommand
+            cmd.CommandText = sqlstr
+            For i As Integer = 0 To values.Length - 1
+                AddSqlParam(cmd, "@p" & i, values(i))
+            Next
+            cmd.ExecuteNonQuery()
+            cmd.Dispose()
+            con.Close()
+            con.Dispose()
+        End Using
     End Sub
 
     ''' <summary>
@@ -35,19 +36,20 @@ Partial Friend Class MSSQLDB
     ''' read and the update run on separate connections.
     ''' </summary>
     Private Sub update_weixinbaoxiuInfobyweixin(weixin As String) Implements iDBStore.baoxiuupdatebyweixin
-        Dim con As DbConnection = DBFactory.CreateConnection()
-        con.Open()
-        Dim da As DbDataAdapter = DBFactory.CreateDataAdapter("select UserName,PersonalPhone from wx_yezhu where weixin=@p0", con)
-        AddSqlParam(da.SelectCommand, "@p0", weixin)
-        Dim ds As New DataSet
-        da.Fill(ds)
-        Dim dt As DataTable = ds.Tables(0)
-        Dim UserName As String = dt.Rows(0)("UserName").ToString
-        Dim PersonalPhone As String = dt.Rows(0)("PersonalPhone").ToString
-        da.Dispose()
-        ds.Dispose()
-        con.Close()
-        ExecuteSqlWithParams("update wx_baoxiu set UserName=@p0,PersonalPhone=@p1  where weixin=@p2", UserName, PersonalPhone, weixin)
+        Using con As DbConnection = DBFactory.CreateConnection()
+            con.Open()
+            Dim da As DbDataAdapter = DBFactory.CreateDataAdapter("select UserName,PersonalPhone from wx_yezhu where weixin=@p0", con)
+            AddSqlParam(da.SelectCommand, "@p0", weixin)
+            Dim ds As New DataSet
+            da.Fill(ds)
+            Dim dt As DataTable = ds.Tables(0)
+            Dim UserName As String = dt.Rows(0)("UserName").ToString
+            Dim PersonalPhone As String = dt.Rows(0)("PersonalPhone").ToString
+            da.Dispose()
+            ds.Dispose()
+            con.Close()
+            ExecuteSqlWithParams("update wx_baoxiu set UserName=@p0,PersonalPhone=@p1  where weixin=@p2", UserName, PersonalPhone, weixin)
+        End Using
     End Sub
     Private Sub update_doorchannel(tid As Integer, channel As String) Implements iDBStore.doorchannel
         Dim sqlstr As String = "update wx_terminal set channel=@p0 where door='" & tid & "'"
@@ -94,19 +96,20 @@ Partial Friend Class MSSQLDB
     ''' Works the same as baoxiuupdatebyweixin, but the copy goes to wx_fangke.
     ''' </summary>
     Private Sub update_weixinfangkeInfobyweixin(weixin As String) Implements iDBStore.fangkeupdatebyweixin
-        Dim con As DbConnection = DBFactory.CreateConnection()
-        con.Open()
-        Dim da As DbDataAdapter = DBFactory.CreateDataAdapter("select UserName,PersonalPhone from wx_yezhu where weixin= @p0", con)
-        AddSqlParam(da.SelectCommand, "@p0", weixin)
-        Dim ds As New DataSet
-        da.Fill(ds)
-        Dim dt As DataTable = ds.Tables(0)
-        Dim UserName As String = dt.Rows(0)("UserName").ToString
-        Dim PersonalPhone As String = dt.Rows(0)("PersonalPhone").ToString
-        da.Dispose()
-        ds.Dispose()
-        con.Close()
-        ExecuteSqlWithParams("update wx_fangke set UserName=@p0,PersonalPhone=@p1  where weixin= @p2", UserName, PersonalPhone, weixin)
+        Using con As DbConnection = DBFactory.CreateConnection()
+            con.Open()
+            Dim da As DbDataAdapter = DBFactory.CreateDataAdapter("select UserName,PersonalPhone from wx_yezhu where weixin= @p0", con)
+            AddSqlParam(da.SelectCommand, "@p0", weixin)
+            Dim ds As New DataSet
+            da.Fill(ds)
+            Dim dt As DataTable = ds.Tables(0)
+            Dim UserName As String = dt.Rows(0)("UserName").ToString
+            Dim PersonalPhone As String = dt.Rows(0)("PersonalPhone").ToString
+            da.Dispose()
+            ds.Dispose()
+            con.Close()
+            ExecuteSqlWithParams("update wx_fangke set UserName=@p0,PersonalPhone=@p1  where weixin= @p2", UserName, PersonalPhone, weixin)
+        End Using
     End Sub
     Private Sub yezhuReject_weixininfobyweixin(weixin As String) Implements iDBStore.yezhurejectbyweixin
         ' Removes every wx_yezhu row carrying this weixin, not just one.
@@ -515,58 +518,61 @@ Partial Friend Class MSSQLDB
         Dim houseid As String = Nothing
         Try
             ' userid
-            Dim con1 As DbConnection = DBFactory.CreateConnection()
-            con1.Open()
-            Dim da1 As DbDataAdapter = DBFactory.CreateDataAdapter("select UserID from wx_yezhu where weixin=@p0", con1)
-            AddSqlParam(da1.SelectCommand, "@p0", weixin)
-            Dim ds1 As New DataSet
-            da1.Fill(ds1)
-            ' With no matching row, Rows(0) throws inside the Try and userid stays Nothing.
-            userid = ds1.Tables(0).Rows(0)("UserID")
-            da1.Dispose()
-            ds1.Dispose()
-            con1.Close()
+            Using con1 As DbConnection = DBFactory.CreateConnection()
+                con1.Open()
+                Dim da1 As DbDataAdapter = DBFactory.CreateDataAdapter("select UserID from wx_yezhu where weixin=@p0", con1)
+                AddSqlParam(da1.SelectCommand, "@p0", weixin)
+                Dim ds1 As New DataSet
+                da1.Fill(ds1)
+                ' With no matching row, Rows(0) throws inside the Try and userid stays Nothing.
+                userid = ds1.Tables(0).Rows(0)("UserID")
+                da1.Dispose()
+                ds1.Dispose()
+                con1.Close()
+            End Using
         Catch ex As Exception
 
         End Try
         Try
             ' department
-            Dim con2 As DbConnection = DBFactory.CreateConnection()
-            con2.Open()
-            ' UserID is narrowed to Integer before it goes into the SQL text. A value outside the
-            ' Int32 range raises an overflow, which this Try absorbs, leaving department as
-            ' Nothing.
-            Dim userid2 As Integer = CInt(CLng(userid))
-            Dim sqlstr = "select Department from Persons where UserID=" & userid2
-            Dim da = DBFactory.CreateDataAdapter(sqlstr, con2)
-            Dim ds2 As New DataSet
-            Dim da2 As DataAdapter = DBFactory.CreateDataAdapter(sqlstr, con2)
-            da2.Fill(ds2)
-            department = ds2.Tables(0).Rows(0)("Department")
+            Using con2 As DbConnection = DBFactory.CreateConnection()
+                con2.Open()
+                ' UserID is narrowed to Integer before it goes into the SQL text. A value outside the
+                ' Int32 range raises an overflow, which this Try absorbs, leaving department as
+                ' Nothing.
+                Dim userid2 As Integer = CInt(CLng(userid))
+                Dim sqlstr = "select Department from Persons where UserID=" & userid2
+                Dim da = DBFactory.CreateDataAdapter(sqlstr, con2)
+                Dim ds2 As New DataSet
+                Dim da2 As DataAdapter = DBFactory.CreateDataAdapter(sqlstr, con2)
+                da2.Fill(ds2)
+                department = ds2.Tables(0).Rows(0)("Department")
 
-            da2.Dispose()
-            ds2.Dispose()
-            con2.Close()
+                da2.Dispose()
+                ds2.Dispose()
+                con2.Close()
+            End Using
         Catch ex As Exception
 
         End Try
         Try
             ' houseid
-            Dim con3 As DbConnection = DBFactory.CreateConnection()
-            con3.Open()
-            Dim sqlstr = "select ID from House where Department=@p0"
-            Dim da = DBFactory.CreateDataAdapter(sqlstr, con3)
-            Dim ds3 As New DataSet
-            Dim da3 As DbDataAdapter = DBFactory.CreateDataAdapter(sqlstr, con3)
-            ' A Nothing department from the previous step is bound here as an empty string, not as
-            ' NULL.
-            AddSqlParam(da3.SelectCommand, "@p0", department)
+            Using con3 As DbConnection = DBFactory.CreateConnection()
+                con3.Open()
+                Dim sqlstr = "select ID from House where Department=@p0"
+                Dim da = DBFactory.CreateDataAdapter(sqlstr, con3)
+                Dim ds3 As New DataSet
+                Dim da3 As DbDataAdapter = DBFactory.CreateDataAdapter(sqlstr, con3)
+                ' A Nothing department from the previous step is bound here as an empty string, not as
+                ' NULL.
+                AddSqlParam(da3.SelectCommand, "@p0", department)
 
-            da3.Fill(ds3)
-            houseid = ds3.Tables(0).Rows(0)("ID").ToString
-            da3.Dispose()
-            ds3.Dispose()
-            con3.Close()
+                da3.Fill(ds3)
+                houseid = ds3.Tables(0).Rows(0)("ID").ToString
+                da3.Dispose()
+                ds3.Dispose()
+                con3.Close()
+            End Using
         Catch ex As Exception
 
         End Try
@@ -705,20 +711,21 @@ Partial Friend Class MSSQLDB
         Dim hsize As Double
         Dim hfeevalue As Integer
         Try
-            Dim con1 As DbConnection = DBFactory.CreateConnection()
-            con1.Open()
-            Dim da1 As DbDataAdapter = DBFactory.CreateDataAdapter("select HSize,HFeeRatio from House where ID=@p0", con1)
-            AddSqlParam(da1.SelectCommand, "@p0", houseid)
-            Dim ds1 As New DataSet
-            da1.Fill(ds1)
-            Dim dt1 As DataTable = ds1.Tables(0)
-            ' HSize is assigned before HFeeRatio. If only the ratio read fails, hsize keeps its
-            ' value and the rate query below runs with FID 0.
-            hsize = dt1.Rows(0)("HSize")
-            hfeevalue = dt1.Rows(0)("HFeeRatio")
-            da1.Dispose()
-            ds1.Dispose()
-            con1.Close()
+            Using con1 As DbConnection = DBFactory.CreateConnection()
+                con1.Open()
+                Dim da1 As DbDataAdapter = DBFactory.CreateDataAdapter("select HSize,HFeeRatio from House where ID=@p0", con1)
+                AddSqlParam(da1.SelectCommand, "@p0", houseid)
+                Dim ds1 As New DataSet
+                da1.Fill(ds1)
+                Dim dt1 As DataTable = ds1.Tables(0)
+                ' HSize is assigned before HFeeRatio. If only the ratio read fails, hsize keeps its
+                ' value and the rate query below runs with FID 0.
+                hsize = dt1.Rows(0)("HSize")
+                hfeevalue = dt1.Rows(0)("HFeeRatio")
+                da1.Dispose()
+                ds1.Dispose()
+                con1.Close()
+            End Using
         Catch ex As Exception
 
         End Try
@@ -728,18 +735,19 @@ Partial Friend Class MSSQLDB
                 wuyefei = 0
                 Return wuyefei
             End If
-            Dim con2 As DbConnection = DBFactory.CreateConnection()
-            con2.Open()
-            Dim sqlstr = "select FValue from FeeHouse where FID=" & hfeevalue
-            Dim da = DBFactory.CreateDataAdapter(sqlstr, con2)
-            Dim ds2 As New DataSet
-            Dim da2 As DataAdapter = DBFactory.CreateDataAdapter(sqlstr, con2)
-            da2.Fill(ds2)
-            Dim price As Double = CDbl(ds2.Tables(0).Rows(0)("FValue"))
-            wuyefei = (hsize * price).ToString
-            da2.Dispose()
-            ds2.Dispose()
-            con2.Close()
+            Using con2 As DbConnection = DBFactory.CreateConnection()
+                con2.Open()
+                Dim sqlstr = "select FValue from FeeHouse where FID=" & hfeevalue
+                Dim da = DBFactory.CreateDataAdapter(sqlstr, con2)
+                Dim ds2 As New DataSet
+                Dim da2 As DataAdapter = DBFactory.CreateDataAdapter(sqlstr, con2)
+                da2.Fill(ds2)
+                Dim price As Double = CDbl(ds2.Tables(0).Rows(0)("FValue"))
+                wuyefei = (hsize * price).ToString
+                da2.Dispose()
+                ds2.Dispose()
+                con2.Close()
+            End Using
         Catch ex As Exception
 
         End Try
