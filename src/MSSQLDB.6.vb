@@ -68,12 +68,16 @@ Partial Class MSSQLDB
         cmd = con.CreateCommand
         cmd.CommandText = "SELECT COUNT(*) From Persons LEFT JOIN FeeCar ON Persons.carFeeRatiobz=FeeCar.FID  left join (select HouseID,MAX(ExpireDate) as endDate from DetailFeeStaticCar group by HouseID) df on df.HouseID=Persons.id  where DepType IN " & InStr & FindStr
 
-        con.Open()
-        TotalCount = cmd.ExecuteScalar
-        DBFactory.CreateDataAdapter(SqlStr, con).Fill(ds)
-        SqlStr = Nothing
-        If con.State <> ConnectionState.Closed Then con.Close()
-        con.Dispose()
+        Try
+            con.Open()
+            TotalCount = cmd.ExecuteScalar
+            DBFactory.CreateDataAdapter(SqlStr, con).Fill(ds)
+            SqlStr = Nothing
+        Finally
+            cmd.Dispose()
+            If con.State <> ConnectionState.Closed Then con.Close()
+            con.Dispose()
+        End Try
         con = Nothing
 
         Return ds.Tables(0)
