@@ -295,47 +295,51 @@ Partial Friend Class MSSQLDB
             '群组依照群组内的楼层判断相同则返回已有的groupid
             Dim conn As System.Data.Common.DbConnection = DBFactory.CreateConnection
             conn.Open()
-            Dim cmd As System.Data.Common.DbCommand = conn.CreateCommand
-            cmd.CommandText = "select top 1 GroupID from FloorAccession where FloorStr=N'" & Replace(FloorStr, "'", "''") & "'"
-            Dim o As Object = cmd.ExecuteScalar
-            If o IsNot DBNull.Value AndAlso o IsNot Nothing Then
-                conn.Close()
-                conn = Nothing
-                Return CInt(o)
-            End If
-            Dim gpid As Integer = 0
-            For ID As Integer = 2 To 254
-                cmd.CommandText = "select count(*) from FloorAccession where GroupID=" & ID.ToString
-                If cmd.ExecuteScalar <= 0 Then
-                    gpid = ID
-                    Exit For
+            Try
+                Dim cmd As System.Data.Common.DbCommand = conn.CreateCommand
+                cmd.CommandText = "select top 1 GroupID from FloorAccession where FloorStr=N'" & Replace(FloorStr, "'", "''") & "'"
+                Dim o As Object = cmd.ExecuteScalar
+                If o IsNot DBNull.Value AndAlso o IsNot Nothing Then
+                    conn.Close()
+                    conn = Nothing
+                    Return CInt(o)
                 End If
-            Next
-            If gpid <= 0 Then
+                Dim gpid As Integer = 0
+                For ID As Integer = 2 To 254
+                    cmd.CommandText = "select count(*) from FloorAccession where GroupID=" & ID.ToString
+                    If cmd.ExecuteScalar <= 0 Then
+                        gpid = ID
+                        Exit For
+                    End If
+                Next
+                If gpid <= 0 Then
+                    conn.Close()
+                    Throw New Exception("群组编号已满")
+                End If
+                Dim p As System.Data.Common.DbParameter
+                p = cmd.CreateParameter
+                p = cmd.CreateParameter
+                p.ParameterName = "@GroupID"
+                p.DbType = DbType.Int32
+                p.Value = gpid
+                cmd.Parameters.Add(p)
+                p = cmd.CreateParameter
+                p.ParameterName = "@FloorData"
+                p.DbType = DbType.Binary
+                p.Value = FloorData
+                cmd.Parameters.Add(p)
+                p = cmd.CreateParameter
+                p.ParameterName = "@FloorStr"
+                p.DbType = DbType.String
+                p.Value = FloorStr
+                cmd.Parameters.Add(p)
+                cmd.CommandText = "INSERT INTO FloorAccession(GroupID,FloorData,FloorStr) VALUES(@GroupID,@FloorData,@FloorStr)"
+                cmd.ExecuteNonQuery()
                 conn.Close()
-                Throw New Exception("群组编号已满")
-            End If
-            Dim p As System.Data.Common.DbParameter
-            p = cmd.CreateParameter
-            p = cmd.CreateParameter
-            p.ParameterName = "@GroupID"
-            p.DbType = DbType.Int32
-            p.Value = gpid
-            cmd.Parameters.Add(p)
-            p = cmd.CreateParameter
-            p.ParameterName = "@FloorData"
-            p.DbType = DbType.Binary
-            p.Value = FloorData
-            cmd.Parameters.Add(p)
-            p = cmd.CreateParameter
-            p.ParameterName = "@FloorStr"
-            p.DbType = DbType.String
-            p.Value = FloorStr
-            cmd.Parameters.Add(p)
-            cmd.CommandText = "INSERT INTO FloorAccession(GroupID,FloorData,FloorStr) VALUES(@GroupID,@FloorData,@FloorStr)"
-            cmd.ExecuteNonQuery()
-            conn.Close()
-            Return gpid
+                Return gpid
+            Finally
+                If conn IsNot Nothing Then conn.Dispose()
+            End Try
         End If
     End Function
 
