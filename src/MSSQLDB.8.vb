@@ -157,6 +157,10 @@ Partial Class MSSQLDB
         Catch ex As Exception
             trac.Rollback()
             Throw ex
+        Finally
+            cmd.Dispose()
+            trac.Dispose()
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
     End Sub
 
@@ -227,6 +231,10 @@ Partial Class MSSQLDB
         Catch ex As Exception
             trac.Rollback()
             Throw ex
+        Finally
+            cmd.Dispose()
+            trac.Dispose()
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
     End Sub
     Sub DeleteStaticCarLatestFee(ByVal HouseID As ULong, ByVal Memo As String) Implements iDBStore.DeleteStaticCarLatestFee
@@ -388,13 +396,17 @@ Partial Class MSSQLDB
         Catch ex As Exception
             trac.Rollback()
             Throw ex
+        Finally
+            cmd.Dispose()
+            trac.Dispose()
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
     End Sub
     Sub DeleteTempCarLatestFee(ByVal ID As ULong, ByVal CardNo As String) Implements iDBStore.DeleteTempCarLatestFee
         Dim sqltext As String
         sqltext = "Declare @ID bigint " & _
         " set @ID=" & ID.ToString & " insert into DetailFeeTempCar(CardNo,InTime,OutTime,Amount,FeeID,Memo,Operator,Flag,FeeState) " & _
-        "   select top 1 CardNo,InTime,OutTime,Amount,FeeID,Memo,Operator,2,1 from DetailFeeTempCar where ID=@ID " & _
+        "   select top 1 CardNo,InTime,OutTime,-Amount,FeeID,Memo,Operator,2,1 from DetailFeeTempCar where ID=@ID " & _
         " update DetailFeeTempCar set Flag=1 where ID=@ID "
         DBCommon.ExecuteScalar(sqltext)
         WriteLog("撤销临时车辆缴费", "卡号:" & CardNo)
@@ -433,13 +445,13 @@ Partial Class MSSQLDB
         cmd.Parameters.Add(param)
 
         param = cmd.CreateParameter()
-        param.DbType = DbType.Date
+        param.DbType = DbType.DateTime
         param.ParameterName = "@InTime"
         param.Value = En.InTime
         cmd.Parameters.Add(param)
 
         param = cmd.CreateParameter()
-        param.DbType = DbType.Date
+        param.DbType = DbType.DateTime
         param.ParameterName = "@OutTime"
         param.Value = En.OutTime
         cmd.Parameters.Add(param)
@@ -494,14 +506,17 @@ Partial Class MSSQLDB
             cmd.CommandText &= " Where 1=1 " & FindStr
         End If
         conn.Open()
-        TotalCount = CType(cmd.ExecuteScalar(), Integer)
         Dim ds As New DataSet
-        Dim da As DbDataAdapter = DBFactory.CreateDataAdapter(sqlText, conn)
-        da.Fill(ds)
-        sqlText = Nothing
-        If conn.State <> ConnectionState.Closed Then conn.Close()
-        conn.Dispose()
-        conn = Nothing
+        Try
+            TotalCount = CType(cmd.ExecuteScalar(), Integer)
+            Dim da As DbDataAdapter = DBFactory.CreateDataAdapter(sqlText, conn)
+            da.Fill(ds)
+            sqlText = Nothing
+        Finally
+            If conn.State <> ConnectionState.Closed Then conn.Close()
+            conn.Dispose()
+            conn = Nothing
+        End Try
         Return ds.Tables(0)
     End Function
     Function LoadAllOwnerFeePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable Implements iDBStore.LoadAllOwnerFeePage
@@ -529,13 +544,16 @@ Partial Class MSSQLDB
             cmd.CommandText &= " Where 1=1 " & FindStr
         End If
         conn.Open()
-        TotalCount = CType(cmd.ExecuteScalar(), Integer)
-        Dim da As DbDataAdapter = DBFactory.CreateDataAdapter(sqlText, conn)
-        da.Fill(ds)
-        sqlText = Nothing
-        If conn.State <> ConnectionState.Closed Then conn.Close()
-        conn.Dispose()
-        conn = Nothing
+        Try
+            TotalCount = CType(cmd.ExecuteScalar(), Integer)
+            Dim da As DbDataAdapter = DBFactory.CreateDataAdapter(sqlText, conn)
+            da.Fill(ds)
+            sqlText = Nothing
+        Finally
+            If conn.State <> ConnectionState.Closed Then conn.Close()
+            conn.Dispose()
+            conn = Nothing
+        End Try
         Return ds.Tables(0)
     End Function
     Function LoadTempCarFeePage(ByVal CurrentPage As Integer, ByVal PageSize As Integer, ByVal FindStr As String, ByRef TotalCount As Integer, ByVal Obj As Object) As DataTable Implements iDBStore.LoadTempCarFeePage
@@ -560,13 +578,16 @@ Partial Class MSSQLDB
             cmd.CommandText &= " Where 1=1 " & FindStr
         End If
         conn.Open()
-        TotalCount = CType(cmd.ExecuteScalar(), Integer)
-        Dim da As DbDataAdapter = DBFactory.CreateDataAdapter(sqlText, conn)
-        da.Fill(ds)
-        sqlText = Nothing
-        If conn.State <> ConnectionState.Closed Then conn.Close()
-        conn.Dispose()
-        conn = Nothing
+        Try
+            TotalCount = CType(cmd.ExecuteScalar(), Integer)
+            Dim da As DbDataAdapter = DBFactory.CreateDataAdapter(sqlText, conn)
+            da.Fill(ds)
+            sqlText = Nothing
+        Finally
+            If conn.State <> ConnectionState.Closed Then conn.Close()
+            conn.Dispose()
+            conn = Nothing
+        End Try
         Return ds.Tables(0)
     End Function
 
