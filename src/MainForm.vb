@@ -273,6 +273,7 @@ Public Class MainForm
     Private Sub parkquanxian_Click(sender As System.Object, e As System.EventArgs) Handles parkquanxian.Click
         frm_parkquanxian.Tag = 801
         Me.AddForm(frm_parkquanxian)
+        If Not SplitContainer1.Panel2.Controls.Contains(frm_parkquanxian) Then Exit Sub
         Try
             Dim sPort As Integer = 10001 '设定服务器使用端口
             Dim tc As New Net.Sockets.TcpClient("127.0.0.1", sPort)
@@ -293,6 +294,7 @@ Public Class MainForm
 
     Private Sub parkyingjian_Click(sender As System.Object, e As System.EventArgs) Handles parkyingjian.Click
         Me.AddForm(frm_parkquanxian)
+        If Not SplitContainer1.Panel2.Controls.Contains(frm_parkquanxian) Then Exit Sub
         Try
             Dim sPort As Integer = 10001 '设定服务器使用端口
             Dim tc As New Net.Sockets.TcpClient("127.0.0.1", sPort)
@@ -312,6 +314,7 @@ Public Class MainForm
 
     Private Sub parkshuju_Click(sender As System.Object, e As System.EventArgs) Handles parkshuju.Click
         Me.AddForm(frm_parkquanxian)
+        If Not SplitContainer1.Panel2.Controls.Contains(frm_parkquanxian) Then Exit Sub
         Try
             Dim sPort As Integer = 10001 '设定服务器使用端口
             Dim tc As New Net.Sockets.TcpClient("127.0.0.1", sPort)
@@ -411,7 +414,7 @@ Public Class MainForm
             Dim frm = New frm_Visitor_Add() With {.IsAdd = False}
             frm.SetValue(frm_Visitor_Find.SelectedRow)
             frm.Tag = 502
-            frm.ShowDialog()
+            Me.PopDialog(frm)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -664,11 +667,17 @@ Public Class MainForm
         ' with a command on an open connection.
         If sfd.ShowDialog() = DialogResult.OK Then
             Dim filename As String = sfd.FileName
-            Dim dbconn = DBFactory.CreateConnection
-            dbconn.Open()
-            Dim dbCmd = dbconn.CreateCommand
-            DBFactory.BackupDatabase(filename, dbCmd)
-            MessageBox.Show("备份已完成")
+            Try
+                Using dbconn = DBFactory.CreateConnection
+                    dbconn.Open()
+                    Using dbCmd = dbconn.CreateCommand
+                        DBFactory.BackupDatabase(filename, dbCmd)
+                    End Using
+                End Using
+                MessageBox.Show("备份已完成")
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
         End If
     End Sub
 
