@@ -14,6 +14,7 @@ Class PrintOwnerFee
     ''' </summary>
     Public Shared Sub Print(ByVal EnFee As DBData.DetailFeeOwner, ByVal ReportName As String)
         ReportTitle = ReportName
+        Dim PrintPreview As PrintPreviewDialog = Nothing
         Try
             En = EnFee
             printDoc.DefaultPageSettings.Margins.Left = 50
@@ -21,7 +22,7 @@ Class PrintOwnerFee
             printDoc.DefaultPageSettings.Margins.Right = 50
             printDoc.DefaultPageSettings.Margins.Bottom = 30
             printDoc.DefaultPageSettings.Landscape = False
-            Dim PrintPreview As New PrintPreviewDialog '创建打印预览对话对像
+            PrintPreview = New PrintPreviewDialog '创建打印预览对话对像
             PrintPreview.ShowIcon = False
             PrintPreview.Document = printDoc
             PrintPreview.WindowState = FormWindowState.Maximized '对话框最大化  
@@ -40,6 +41,10 @@ Class PrintOwnerFee
             RemoveHandler printDoc.PrintPage, AddressOf PrintDoc_PrintPage
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            RemoveHandler printDoc.BeginPrint, AddressOf PrintDoc_BeginPrint
+            RemoveHandler printDoc.PrintPage, AddressOf PrintDoc_PrintPage
+            If PrintPreview IsNot Nothing Then PrintPreview.Dispose()
         End Try
     End Sub
     Private Shared Sub PrintDoc_BeginPrint(ByVal sender As Object, ByVal e As Printing.PrintEventArgs)
@@ -94,12 +99,16 @@ Class PrintOwnerFee
                     ' bounds.
                     e.Graphics.DrawString(ReportTitle, TitlerFont, Brushes.Black, (e.PageBounds.Width - e.Graphics.MeasureString(ReportTitle, TitlerFont, e.MarginBounds.Width).Width) / 2, LeftMargin)
                     LeftMargin = LeftMargin + (e.Graphics.MeasureString(ReportTitle, TitlerFont, e.MarginBounds.Width).Height + 2)
+                    TitlerFont.Dispose()
 
                     ' The short date pattern follows the current culture.
                     Dim OperMan As String = "打印日期:" + DateTime.Now.ToString("d")
                     Dim OperFont As Font = New Font("宋体", 12, FontStyle.Regular)
-                    e.Graphics.DrawString(OperMan, OperFont, Brushes.Black, e.MarginBounds.Left + (e.MarginBounds.Width - e.Graphics.MeasureString(OperMan, New Font("宋体", 12, FontStyle.Bold), e.MarginBounds.Width).Width), LeftMargin)
+                    Dim OperBoldFont As Font = New Font("宋体", 12, FontStyle.Bold)
+                    e.Graphics.DrawString(OperMan, OperFont, Brushes.Black, e.MarginBounds.Left + (e.MarginBounds.Width - e.Graphics.MeasureString(OperMan, OperBoldFont, e.MarginBounds.Width).Width), LeftMargin)
                     LeftMargin = LeftMargin + e.Graphics.MeasureString(OperMan, OperFont, e.MarginBounds.Width).Height
+                    OperBoldFont.Dispose()
+                    OperFont.Dispose()
 
                 End If
                 NewPage = False
@@ -164,6 +173,7 @@ Class PrintOwnerFee
             Text = "备注:" & En.Note
             e.Graphics.DrawString(Text, QtyFont, Brushes.Black, tMargin, LeftMargin)
             LeftMargin = LeftMargin + e.Graphics.MeasureString(Text, QtyFont, e.MarginBounds.Width).Height
+            QtyFont.Dispose()
 
             DrawFooter(e)
             ' Only one page is ever produced, so TotalPages stays 1 and the footer reads "页1/1".
