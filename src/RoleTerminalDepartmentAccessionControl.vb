@@ -109,6 +109,10 @@ Public Class RoleTerminalDepartmentAccessionControl
     ''' the selected list.
     ''' </summary>
     Public Sub SetValue(ByVal en As DBData.RoleEntity)
+        For Each S As Object In lst_TerminalSelected.Items
+            lst_TerminalAvailable.Items.Add(S)
+        Next
+        lst_TerminalSelected.Items.Clear()
         chk_EnableTerminal.Checked = en.IsTerminalEnabled
         If chk_EnableTerminal.Checked Then
             ' Walk backwards because RemoveAt shifts every later item down one index.
