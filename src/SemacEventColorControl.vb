@@ -23,6 +23,9 @@ Public Class SemacEventColorControl
             If value Is Nothing Then
                 Throw New ArgumentNullException()
             End If
+            For i As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+                Panel1.Controls(i).Dispose()
+            Next
             For Each entry As KeyValuePair(Of Integer, String) In Pool.SemacDefine.EventAlarmCodeDictionary
                 Dim lbl As New Label
                 lbl.Name = "lbl" & entry.Key.ToString
@@ -60,17 +63,18 @@ Public Class SemacEventColorControl
     End Sub
     Private Sub Label_MouseClick(sender As Object, e As MouseEventArgs)
         Dim lbl As Label = DirectCast(sender, Label)
-        Dim cd As New ColorDialog()
-        ' Start from the stored colour, since the label itself is Coral while the mouse is over
-        ' it.
-        cd.Color = tmpOriginalEventColor
-        cd.FullOpen = True
-        If (cd.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
-            lbl.BackColor = cd.Color
-            ' Update the stored colour too, otherwise MouseLeave would restore the colour from
-            ' before the dialog.
-            tmpOriginalEventColor = cd.Color
-        End If
+        Using cd As New ColorDialog()
+            ' Start from the stored colour, since the label itself is Coral while the mouse is over
+            ' it.
+            cd.Color = tmpOriginalEventColor
+            cd.FullOpen = True
+            If (cd.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
+                lbl.BackColor = cd.Color
+                ' Update the stored colour too, otherwise MouseLeave would restore the colour from
+                ' before the dialog.
+                tmpOriginalEventColor = cd.Color
+            End If
+        End Using
     End Sub
 
 End Class
