@@ -32,9 +32,10 @@ Public Class Terminal
         ' type lock.
         If _TerminalTable IsNot Nothing Then Return
         SyncLock GetType(Terminal)
-            _TerminalTable = New DataTable
+            If _TerminalTable IsNot Nothing Then Return
+            Dim dt As New DataTable
             Try
-                With _TerminalTable.Columns
+                With dt.Columns
                     .Add(New DataColumn("ChannelID", GetType(String)))
                     .Add(New DataColumn("Status", GetType(String)))
                     .Add(New DataColumn("TerminalID", GetType(String)))
@@ -50,6 +51,7 @@ Public Class Terminal
                 End With
                 ' _TerminalTable is already assigned here, so LoadTerminalFromDB fills it instead
                 ' of calling back into this method.
+                _TerminalTable = dt
                 LoadTerminalFromDB()
             Catch ex As Exception
                 WriteLog("Terminal.IniTerminalTable", ex.Message)
@@ -260,14 +262,16 @@ Public Class Terminal
                 .SerialNo = Ter.SerialNo
                 ' Name and Note are read from the table because they may come from the database
                 ' rather than from the terminal.
-                For i As Integer = 0 To _TerminalTable.Rows.Count - 1
-                    Dim r As DataRow = _TerminalTable.Rows(i)
-                    If r("TerminalID").ToString = Ter.TerminalID.ToString Then
-                        .TerminalName = r("Name")
-                        .Note = r("Note")
-                        Exit For
-                    End If
-                Next
+                SyncLock _TerminalTable
+                    For i As Integer = 0 To _TerminalTable.Rows.Count - 1
+                        Dim r As DataRow = _TerminalTable.Rows(i)
+                        If r("TerminalID").ToString = Ter.TerminalID.ToString Then
+                            .TerminalName = r("Name")
+                            .Note = r("Note")
+                            Exit For
+                        End If
+                    Next
+                End SyncLock
             End With
             ' A failed notice is only logged. The group push below still runs.
             CloudServer.Tools.SendToAll_TerminalConnected(e)
@@ -289,7 +293,7 @@ Public Class Terminal
         Try
             Dim ter As SemacV14.Entity.TerminalEntity = obj
             ' Sends groups 251 to 254 one request at a time. Group 251+n grants door n+1 on time
-            ' zone 1, for example 253 grants door 3. Any failure silently stops the remaining
+            ' zone 1, for example 253 grants door 3. Any failure is logged and stops the remaining
             ' sends.
             For i As Integer = 251 To 254
                 Dim GroupList As New List(Of SemacV14.Entity.GroupEntity)
@@ -317,6 +321,7 @@ Public Class Terminal
                 Threading.Thread.Sleep(100)
             Next
         Catch ex As Exception
+            WriteLog("Terminal.SyncGroup", ex.Message)
         End Try
     End Sub
 
