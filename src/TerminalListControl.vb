@@ -89,6 +89,7 @@ Public Class TerminalListControl
             If Me.InvokeRequired Then Me.BeginInvoke(New TerminalConnectHandler(AddressOf OnNewConnected), Ter) : Exit Sub
             Dim _dtSource As DataTable = CType(dgv1.DataSource, DataTable)
             If IsNothing(_dtSource) Then Return
+            If _Filter = Para.TerminalDisplayType.Elevator AndAlso Not ("" & Ter.ModelName).Contains("S3") Then Return
             Dim NewRow As DataRow = _dtSource.NewRow
             NewRow("ChannelID") = Ter.ChannelID
             NewRow("Status") = Ter.Status
@@ -117,11 +118,13 @@ Public Class TerminalListControl
             If Me.InvokeRequired Then Me.BeginInvoke(New TerminalConnectHandler(AddressOf OnOldConnected), Ter) : Exit Sub
             Dim _dtSource As DataTable = CType(dgv1.DataSource, DataTable)
             If IsNothing(_dtSource) Then Return
+            Dim _wasOff As Boolean = False
             For i As Integer = 0 To _dtSource.Rows.Count - 1
                 With _dtSource.Rows(i)
                     ' Both sides are compared as strings, so the match works whatever type the
                     ' TerminalID column holds. Only the first matching row is updated.
                     If .Item("TerminalID").ToString = Ter.TerminalID.ToString Then
+                        _wasOff = String.IsNullOrEmpty(.Item("ChannelID").ToString)
                         .Item("ChannelID") = Ter.ChannelID.ToString
                         .Item("Status") = Ter.Status
                         .Item("Protocol") = Ter.ProtocolType.ToString
@@ -136,9 +139,9 @@ Public Class TerminalListControl
                     End If
                 End With
             Next
-            ReCount(True, Ter.TerminalID)
+            If _wasOff Then ReCount(True, Ter.TerminalID)
         Catch ex As Exception
-
+            Pool.Func.WriteLog("TerminalListControl.OnOldConnected", ex.ToString)
         End Try
     End Sub
 
@@ -149,15 +152,17 @@ Public Class TerminalListControl
             Dim _dtSource As DataTable = CType(dgv1.DataSource, DataTable)
             If IsNothing(_dtSource) Then Return
             Dim _int As Integer = 0
+            Dim _found As Boolean = False
             For i As Integer = _dtSource.Rows.Count - 1 To 0 Step -1
                 If _dtSource.Rows(i).Item("TerminalID") = TerminalID Then
                     _dtSource.Rows(i).Item("ChannelID") = String.Empty
                     _dtSource.Rows(i).Item("Status") = strOffLine
                     _int = CInt(_dtSource.Rows(i).Item("TerminalID"))
+                    _found = True
                     Exit For
                 End If
             Next
-            ReCount(False, _int)
+            If _found Then ReCount(False, _int)
         Catch ex As Exception
 
         End Try
