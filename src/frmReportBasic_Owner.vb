@@ -114,6 +114,9 @@ Public Class frmReportBasic_Owner
                     .Columns("CarStyle").Visible = False
                     .Columns("CarColor").Visible = False
                     .Columns("CarPlaceNo").Visible = False
+                    .Columns("endDate").Visible = False
+                    .Columns("feeMoneyCC").Visible = False
+                    .Columns("feeMoney").Visible = False
             End Select
             Select Case DepType
                 Case 3  '车辆通行权限
