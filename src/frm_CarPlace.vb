@@ -92,8 +92,8 @@ Public Class frm_CarPlace
                 ' Single quotes are doubled to keep the Did inside the N'...' literal.
                 Dim sqlWhere = " AND CarPlace.Department=N'" & CurrentDid.Replace("'", "''") & "'"
 
-                ' Only the first row is read. When no row comes back, only the space number is
-                ' refreshed from the node text, and the other fields keep their previous values.
+                ' Only the first row is read. When no row comes back, the fields are cleared and
+                ' only the space number is filled from the node text.
                 Dim dt As DataTable = DBStore.LoadCarPlacePage(1, 50, sqlWhere, rel, Nothing)
 
                 If dt.Rows.Count > 0 Then
@@ -122,12 +122,19 @@ Public Class frm_CarPlace
                         RefreshCarInfo()
 
                     End With
+                Else
+                    ClearHouse()
+                    txtHouseNo.Text = DepCtr.SelectedNode.Text
+                    txtHouseJFDate.Text = String.Empty
+                    cmbHouseIsRent.SelectedIndex = 0
+                    CurrentOwnerID = 0
                 End If
                 Application.DoEvents()
                 btnSaveHouse.Enabled = CanDB
                 btnAdd.Enabled = False
 
             Case Para.DepartmentLevel.Top
+                btnSaveHouse.Enabled = False
                 btnAdd.Enabled = False
         End Select
     End Sub
@@ -317,6 +324,7 @@ Public Class frm_CarPlace
             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 txtCarNo.Text = frm.SelectedCarNo
             End If
+            frm.Dispose()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -326,6 +334,7 @@ Public Class frm_CarPlace
     Private Sub btnFeilv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFeilv.Click
         Dim frm As New frm_Ratio
         frm.ShowDialog()
+        frm.Dispose()
 
         ' Reloaded because the dialog may have changed the fee standards.
         Dim dt As DataTable = DBStore.LoadFeeRatioCar()
@@ -338,6 +347,7 @@ Public Class frm_CarPlace
         Dim frm As New frm_InputExcel
         frm.Tag = 2
         frm.ShowDialog()
+        frm.Dispose()
         ' Reloaded so that imported spaces appear in the tree.
         DepCtr.LoadData()
     End Sub
