@@ -10,7 +10,7 @@ Public Class frm_CompanyAndEmployee
     ''' a field rather than a one-off button state.
     ''' </summary>
     Private CanDB As Boolean = True
-    Private CanTerminal As Boolean = False
+    Private CanTerminal As Boolean = True
 
     Dim DepCtr As DepartmentTreeControl = Nothing
     Dim CurrentDep As String = String.Empty
@@ -413,7 +413,7 @@ Public Class frm_CompanyAndEmployee
                 For Each Row As DataGridViewRow In dgvOwner.SelectedRows
                     DBStore.DeleteOwner(CULng(Row.Cells("UserID").Value), _
                                         CStr(Row.Cells("UserName").Value), _
-                                        Para.TypeOfPerson.House)
+                                        Para.TypeOfPerson.Company)
                 Next
                 LoadOwner()
             Catch ex As Exception
@@ -500,7 +500,7 @@ Public Class frm_CompanyAndEmployee
                 For Each Row As DataGridViewRow In dgvCar.SelectedRows
                     DBStore.DeleteOwner(CULng(Row.Cells("CarUserID").Value), _
                                         CStr(Row.Cells("CarUserName").Value), _
-                                        Para.TypeOfPerson.HouseCar)
+                                        Para.TypeOfPerson.CompanyCar)
                 Next
                 LoadCar()
             Catch ex As Exception
