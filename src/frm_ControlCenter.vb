@@ -128,9 +128,9 @@ Public Class frm_ControlCenter
                 Me.BeginInvoke(New AddRunInfoHandler(AddressOf InvokeRunInfo), New Object() {ListViewItemObject})
             Else
                 If Ea.CommandType = CommandType.RECEIVE_REALTIME_DOOR_LOG Then
-                    Dim ListViewItemObject As New ListViewItem(Now.ToString("T"))
-                    ListViewItemObject.SubItems.Add(Ea.CommandType.ToString)
                     For Each En As DoorLogEntity In Ea.EntityList
+                        Dim ListViewItemObject As New ListViewItem(Now.ToString("T"))
+                        ListViewItemObject.SubItems.Add(Ea.CommandType.ToString)
                         ListViewItemObject.SubItems.Add(En.ToMyString)
                         Me.BeginInvoke(New AddRunInfoHandler(AddressOf InvokeRunInfo), New Object() {ListViewItemObject})
                     Next
