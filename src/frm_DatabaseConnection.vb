@@ -293,7 +293,7 @@ Public Class frm_DatabaseConnection
             End Try
 
             Dim ServerDA As New SqlClient.SqlDataAdapter("select 1 as f1 from master..sysdatabases where name=@name", Connection)
-            ServerDA.SelectCommand.Parameters.AddWithValue("@name", txt_DatabaseName.Text)
+            ServerDA.SelectCommand.Parameters.AddWithValue("@name", txt_DatabaseName.Text.Trim)
             Dim ServerDS As New DataSet()
 
             ServerDA.Fill(ServerDS)
@@ -302,6 +302,7 @@ Public Class frm_DatabaseConnection
             ' straight away.
             If ServerDS.Tables(0).Rows.Count >= 1 Then
                 ConnectionString = Replace(ConnectionString, "Initial Catalog=master", "Initial Catalog=" & txt_DatabaseName.Text)
+                Connection.Dispose()
                 Call btn_OK_Click(sender, e)
                 Exit Sub
             End If
