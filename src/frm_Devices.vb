@@ -84,8 +84,13 @@ Public Class frm_Devices
         cbxDeviceFactory.DisplayMember = "DeviceFactory"
         cbxDeviceFactory.ValueMember = "DeviceFactory"
         cbxDeviceFactory.DataSource = dt_DeviceFactory
+        dgvOwner_SelectionChanged(dgvOwner, EventArgs.Empty)
     End Sub
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
+        If String.IsNullOrEmpty(CurrentDid) OrElse Not IsNumeric(CurrentDid) Then
+            MsgBox("请选择部门")
+            Exit Sub
+        End If
         If String.IsNullOrEmpty(edtDeviceNO.Text) OrElse String.IsNullOrEmpty(edtDeviceName.Text) Then
             MsgBox("请输入物品编号和名称")
             edtDeviceName.Focus()
