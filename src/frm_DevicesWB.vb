@@ -61,6 +61,7 @@ Public Class frm_DevicesWB
         Me.cbxDeviceStyle.DisplayMember = "DeviceStyle"
         Me.cbxDeviceStyle.ValueMember = "DeviceStyle"
         Me.cbxDeviceStyle.DataSource = tbestyle
+        dgvOwner_SelectionChanged(dgvOwner, EventArgs.Empty)
     End Sub
     Private Sub frm_DevicesWB_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Application.DoEvents()
@@ -89,6 +90,10 @@ Public Class frm_DevicesWB
         If String.IsNullOrEmpty(edtDeviceNO.Text) OrElse (String.IsNullOrEmpty(edtDeviceName.Text)) Then
             MsgBox("请输入广告位编号和名称")
             edtDeviceName.Focus()
+            Exit Sub
+        End If
+        If String.IsNullOrEmpty(CurrentDid) OrElse Not IsNumeric(CurrentDid) Then
+            MsgBox("请先选择区域")
             Exit Sub
         End If
         Dim s As String = Nothing
