@@ -73,8 +73,8 @@ Partial Public Class frm_Fee_Company
             Case Para.DepartmentLevel.Department
                 ClearHouse()
             Case Para.DepartmentLevel.Level1
-                ' Both IDs are parsed from the node name. GetHouseInfo later replaces HouseID with
-                ' the row's ID, or with 0 when no row is found.
+                ' Both IDs are parsed from the node name. GetHouseInfo later replaces them with the
+                ' row's ID and department, or HouseID with 0 when no row is found.
                 DepartmentID = CULng(Node.Name)
                 HouseID = CULng(Node.Name)
 
@@ -135,6 +135,9 @@ Partial Public Class frm_Fee_Company
         If tblWater.Rows.Count > 0 Then
             edtscchaobiaoDate.Text = tblWater.Rows(0).Item("chaobiaoDate").ToString
             edtscFeeValue.Text = tblWater.Rows(0).Item("FeeValue").ToString
+        Else
+            edtscchaobiaoDate.Text = String.Empty
+            edtscFeeValue.Text = String.Empty
         End If
         '商铺物业/设备租赁电费记录
         sql = "select top 1 * from DetailFeeOwnerPower where HouseID=" & HouseID & " and flag=0 order by AddDate DESC"
@@ -143,6 +146,10 @@ Partial Public Class frm_Fee_Company
             edtscchaobiaoDatePower.Text = tblPower.Rows(0).Item("chaobiaoDate").ToString
             edtscFeeValuePower.Text = tblPower.Rows(0).Item("FeeValue").ToString
             edtscFeeValueGuPower.Text = tblPower.Rows(0).Item("FeeValueGu").ToString
+        Else
+            edtscchaobiaoDatePower.Text = String.Empty
+            edtscFeeValuePower.Text = String.Empty
+            edtscFeeValueGuPower.Text = String.Empty
         End If
         '商铺物业/设备租赁其他收费记录
         Call RefreshLatestFeeWater()
@@ -254,8 +261,9 @@ Partial Public Class frm_Fee_Company
                     txtWorkTime.Text &= PubDefine.NullDate.ToString("HH:mm")
                 End If
 
-                ' HouseID is taken from the row, so search and card lookups set it as well.
+                ' HouseID and DepartmentID are taken from the row, so search and card lookups set them as well.
                 HouseID = .Item("ID")
+                DepartmentID = CULng(.Item("Did"))
                 ' Clearing the month count raises its TextChanged, which also clears the derived
                 ' fee fields.
                 txtMonthCount.Text = String.Empty
