@@ -183,7 +183,7 @@ Public Class frm_Fee_TempCar
             ' The fee is an Integer, so a fractional FValue rate is rounded to whole yuan.
             Dim FeeValue As Integer = Integer.MinValue
 
-            Dim MinTime As Integer = 0
+            Dim MinTime As Integer = Integer.MaxValue
             Dim MaxTime As Integer = 0
             Dim MinValue As Decimal = 0
             Dim MaxValue As Decimal = 0
