@@ -18,7 +18,9 @@ Public Class frm_Finger1
         Try
 
             Scanner.GetCaptureImageBuffer(BitImage, imgResolution)
+            Dim oldImage As Image = PictureBox1.Image
             PictureBox1.Image = BitImage
+            If oldImage IsNot Nothing AndAlso oldImage IsNot BitImage Then oldImage.Dispose()
 
         Finally
             Gr.Dispose()
