@@ -18,7 +18,9 @@ Public Class frm_Finger2
         Try
 
             Scanner.GetCaptureImageBuffer(BitImage, imgResolution)
+            Dim OldImage As Image = PictureBox1.Image
             PictureBox1.Image = BitImage
+            If OldImage IsNot Nothing Then OldImage.Dispose()
 
         Finally
             Gr.Dispose()
