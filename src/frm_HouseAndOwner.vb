@@ -377,17 +377,18 @@ Public Class frm_HouseAndOwner
                 Dim oldRule = DBStore.GetHouse(Ow.Department).FeeRatio
                 Dim newRule = .FeeRatio
 
-                MsgBox(oldRule & newRule)
                 If CStr(oldRule) <> CStr(newRule) Then
                     .Memo = "修改于" & Now() & ",将费率从" & oldRule & "改为" & newRule
                 End If
             End With
 
             DBStore.UpdateHouse(Ow)
-            ' The house ID is looked up by house number after the update. Fee, water and
+            ' The house ID is looked up by the house's Did after the update. Fee, water and
             ' electricity records are initialised only when houseinitcheck reports none, so
             ' repeated saves do not create them again.
-            Dim HouseID = DBStore.houseidinit(Ow.HouseNo)
+            Dim houseRecordCount As Integer
+            Dim dtHouse = DBStore.LoadHousePage(1, 50, " AND House.Department=N'" & Ow.Department.Replace("'", "''") & "'", houseRecordCount)
+            Dim HouseID = dtHouse.Rows(0).Item("ID")
 
             If Not DBStore.houseinitcheck(HouseID) Then
                 DBStore.housefeeinit(HouseID)
@@ -472,7 +473,7 @@ Public Class frm_HouseAndOwner
                 .LiftGroup = row.Cells("LiftGroup").Value
                 .cmbSex.Text = row.Cells("SexString").Value
 
-                If row.Cells("BirthDate") IsNot DBNull.Value Then
+                If row.Cells("BirthDate").Value IsNot DBNull.Value Then
                     .txtBirthDate.Text = row.Cells("BirthDate").FormattedValue.ToString()
                 Else
                     .txtBirthDate.Text = String.Empty

@@ -100,7 +100,7 @@ Public Class PropertyScreenTests
             Assert.Equal({"请输入 1 至 65535 之间的数字!"}, Click(S, "btnSaveHouse_Click"))
             Assert.Equal(0, Count("DetailFeeOwner"))
             Find(Of TextBox)(S, "txtHouseSIze").Text = "90"
-            Assert.Equal({"21", "保存成功"}, Click(S, "btnSaveHouse_Click"))
+            Assert.Equal({"保存成功"}, Click(S, "btnSaveHouse_Click"))
             Assert.Equal(1, Count("House where HNo=N'A2' and HSize=90 and OwnerName=N'王五' and HFeeRatio=1"))
             Assert.Equal(1, Count("DetailFeeOwner where Operator=N'开户'"))
             Assert.Equal(2, Count("DetaiFeeCommon where Operator=N'开户'"))
