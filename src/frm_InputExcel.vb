@@ -48,7 +48,7 @@ Public Class frm_InputExcel
                     While rows.MoveNext()
                         Dim row As XSSFRow = rows.Current
                         Dim dr As DataRow = dt.NewRow()
-                        For i As Integer = 0 To row.LastCellNum - 1
+                        For i As Integer = 0 To Math.Min(row.LastCellNum, dt.Columns.Count) - 1
                             Dim cell As XSSFCell = row.GetCell(i)
                             ' A missing cell leaves the value as DBNull, which the import writes
                             ' as a literal NULL rather than a parameter.
@@ -76,7 +76,7 @@ Public Class frm_InputExcel
                     While rows.MoveNext()
                         Dim row As HSSFRow = rows.Current
                         Dim dr As DataRow = dt.NewRow()
-                        For i As Integer = 0 To row.LastCellNum - 1
+                        For i As Integer = 0 To Math.Min(row.LastCellNum, dt.Columns.Count) - 1
                             Dim cell As HSSFCell = row.GetCell(i)
                             If cell Is Nothing Then
                                 dr(i) = Nothing
@@ -117,10 +117,12 @@ Public Class frm_InputExcel
         End If
 
         If (MessageBox.Show(info, "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes) Then
+            Dim conn As DbConnection = Nothing
+            Dim cmd As DbCommand = Nothing
             Try
-                Dim conn As DbConnection = Pool.DBFactory.CreateConnection
+                conn = Pool.DBFactory.CreateConnection
                 conn.Open()
-                Dim cmd As DbCommand = conn.CreateCommand
+                cmd = conn.CreateCommand
                 ' The staging table is emptied first, so it holds only this import's rows when the
                 ' procedure runs.
                 cmd.CommandText = "truncate table tbInput"
@@ -177,6 +179,9 @@ Public Class frm_InputExcel
                 Me.Close()
             Catch ex As Exception
                 MsgBox("错误：" & ex.Message)
+            Finally
+                If cmd IsNot Nothing Then cmd.Dispose()
+                If conn IsNot Nothing Then conn.Dispose()
             End Try
         End If
 
