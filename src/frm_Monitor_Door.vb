@@ -14,6 +14,7 @@ Public Class frm_Monitor_Door
     Private OutDoorID As Integer = 0 '用户出门摄像头
     Private InCarID As Integer = 0 '车辆进场的摄像头
     Private OutCarID As Integer = 0 '车离场的摄像头
+    Private CanOperate As Boolean = True '是否允许开门开闸
 
 
     Private Sub frm_Monitor_Door_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -43,7 +44,7 @@ Public Class frm_Monitor_Door
             Dim Value As String = Pool.Func.GetNodeValue("Monitor/Door/InDoorID")
             If IsNumeric(Value) Then
                 InDoorID = CType(Value, Integer)
-                btnInDoor.Enabled = True
+                btnInDoor.Enabled = CanOperate
             Else
                 InDoorID = 0
                 btnInDoor.Enabled = False
@@ -52,7 +53,7 @@ Public Class frm_Monitor_Door
             Value = Pool.Func.GetNodeValue("Monitor/Door/OutDoorID")
             If IsNumeric(Value) Then
                 OutDoorID = CType(Value, Integer)
-                btnOutDoor.Enabled = True
+                btnOutDoor.Enabled = CanOperate
             Else
                 OutDoorID = 0
                 btnOutDoor.Enabled = False
@@ -61,7 +62,7 @@ Public Class frm_Monitor_Door
             Value = Pool.Func.GetNodeValue("Monitor/Door/InCarID")
             If IsNumeric(Value) Then
                 InCarID = CType(Value, Integer)
-                btnInCar.Enabled = True
+                btnInCar.Enabled = CanOperate
             Else
                 InCarID = 0
                 btnInCar.Enabled = False
@@ -70,7 +71,7 @@ Public Class frm_Monitor_Door
             Value = Pool.Func.GetNodeValue("Monitor/Door/OutCarID")
             If IsNumeric(Value) Then
                 OutCarID = CType(Value, Integer)
-                btnOutCar.Enabled = True
+                btnOutCar.Enabled = CanOperate
             Else
                 OutCarID = 0
                 btnOutCar.Enabled = False
@@ -224,9 +225,14 @@ Public Class frm_Monitor_Door
             txtUserNameU.Text = En.UserName
             txtUserIDU.Text = En.UserID
             txtCardNoU.Text = En.CardNo
-            ' Department must parse as an integer here; otherwise the exception is caught and
-            ' shown as a message box. The car panel shows it unparsed.
-            txtAddressU.Text = Pool.Func.GetDepartmentHouseName(Integer.Parse(En.Department))
+            ' Department is looked up when it parses as an integer; otherwise it is shown
+            ' unparsed, as the car panel shows it.
+            Dim DeptID As Integer
+            If Integer.TryParse(En.Department, DeptID) Then
+                txtAddressU.Text = Pool.Func.GetDepartmentHouseName(DeptID)
+            Else
+                txtAddressU.Text = En.Department
+            End If
             txtInOutU.Text = En.InOutIndication
             txtEventU.Text = En.EventAlarmCode
             txtDoorU.Text = En.DoorName
@@ -273,6 +279,15 @@ Public Class frm_Monitor_Door
             txtEventC.Text = En.EventAlarmCode
             txtDoorC.Text = En.DoorName
 
+            If IsNothing(En.CapturedImageBytes) Then
+                If En.DoorID = InCarID Then
+                    picInCar.Image = Nothing
+                ElseIf En.DoorID = OutCarID Then
+                    picOutCar.Image = Nothing
+                End If
+                Exit Sub
+            End If
+
             Dim newBytes(En.CapturedImageBytes.Length - 1) As Byte
             Array.Copy(En.CapturedImageBytes, 0, newBytes, 0, En.CapturedImageBytes.Length)
 
@@ -298,6 +313,7 @@ Public Class frm_Monitor_Door
     ''' controls the setting button and OperateTerminal controls the gate and temp-card buttons.
     ''' </summary>
     Public Sub SetRight(ByVal Acc As AppAccession) Implements IForm.SetRight
+        CanOperate = Acc.Read AndAlso Acc.OperateTerminal
         If Acc.Read = False Then
             btnInDoor.Enabled = False
             btnOutDoor.Enabled = False
