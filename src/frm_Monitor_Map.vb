@@ -26,7 +26,7 @@ Public Class frm_Monitor_Map
     ''' <summary>
     ''' Each BeginInvoke delegate binds to the Play overload with matching parameters.
     ''' </summary>
-    Public Delegate Sub OpenTreenodeHandler(ByVal node As TreeNode, ByVal Ea As SemacV14.Service.ExecuteArgz)
+    Public Delegate Sub OpenTreenodeHandler(ByVal node As TreeNode, ByVal Ea As SemacV14.Service.ExecuteArgz, ByVal StartIndex As Integer)
     Public Delegate Sub PlayAutoClosePopStringHandler(ByVal control As LightControl, ByVal Des As String)
     Public Delegate Sub PlayBlinkHandler(ByVal control As LightControl)
     Public Delegate Sub PlayManualClosePopStringHandler(ByVal MapID As String, ByVal control As LightControl, ByVal Des As String)
@@ -186,9 +186,13 @@ Public Class frm_Monitor_Map
         End Try
 
         Tree_MapName.ExpandAll()
-        ' Selecting raises AfterSelect and then iniMap, so every reload shows the first map,
-        ' including after an edit or delete.
-        If Tree_MapName.Nodes.Count > 0 Then Tree_MapName.SelectedNode = Tree_MapName.Nodes(0)
+        ' Selecting raises AfterSelect and then iniMap, so every reload of a full window shows the
+        ' first map, including after an edit or delete. A single-map window reloads its own map.
+        If SplitContainer1.Panel1Collapsed Then
+            iniMap(CurrentMapID)
+        ElseIf Tree_MapName.Nodes.Count > 0 Then
+            Tree_MapName.SelectedNode = Tree_MapName.Nodes(0)
+        End If
     End Sub
 
     Sub ApplyConfig()
@@ -311,6 +315,10 @@ Public Class frm_Monitor_Map
     End Sub
 
     Private Sub HandleInOutEvent(ByVal Ea As SemacV14.Service.ExecuteArgz)
+        ProcessInOutEvent(Ea, 0)
+    End Sub
+
+    Private Sub ProcessInOutEvent(ByVal Ea As SemacV14.Service.ExecuteArgz, ByVal StartIndex As Integer)
         ' BeginInvoke needs a window handle, so events that arrive before the handle exists are
         ' dropped.
         If Not IsNothing(Ea.EntityList) AndAlso Me.IsHandleCreated Then
@@ -318,7 +326,8 @@ Public Class frm_Monitor_Map
                 Dim objs As Generic.List(Of SemacV14.IEntity) = Ea.EntityList
                 ' Each entity is cast to DoorLogEntity. Any other type throws, is logged below,
                 ' and the rest of the batch is skipped.
-                For Each log As SemacV14.Entity.DoorLogEntity In objs
+                For Index As Integer = StartIndex To objs.Count - 1
+                    Dim log As SemacV14.Entity.DoorLogEntity = CType(objs(Index), SemacV14.Entity.DoorLogEntity)
                     '需要控制的事件
                     If lstActivatedEvent.Contains(log.EventAlarmCodeInt32) Then
                         ' Key values are given in primary key order: TerminalID, then DoorIndex.
@@ -337,9 +346,9 @@ Public Class frm_Monitor_Map
                                     If oNode.Name = MapID Then
                                         ' The switch runs later on the UI thread. InvokeTreenode
                                         ' selects the node, AfterSelect rebuilds the map, and then
-                                        ' the whole batch is replayed. Return ends this pass, so
-                                        ' entries before this one are handled again in the replay.
-                                        Me.BeginInvoke(New OpenTreenodeHandler(AddressOf InvokeTreenode), New Object() {oNode, Ea})
+                                        ' the batch is replayed from this entry. Return ends this
+                                        ' pass; entries before this one are not handled again.
+                                        Me.BeginInvoke(New OpenTreenodeHandler(AddressOf InvokeTreenode), New Object() {oNode, Ea, Index})
                                         Return
                                     End If
                                 Next
@@ -416,11 +425,13 @@ Public Class frm_Monitor_Map
 
     '点亮图标
     Sub Play(ByVal ctr As LightControl)
+        If ctr.IsDisposed Then Return
         ctr.Blink()
     End Sub
 
     '弹出容器，注意，文字闪烁和弹出容器的处理并不一样。
     Sub Play(ByVal ctr As LightControl, ByVal Des As String)
+        If ctr.IsDisposed Then Return
         Dim tip As New TipBox
         Pic_MainMap.Controls.Add(tip)
         tip.BringToFront()
@@ -438,12 +449,22 @@ Public Class frm_Monitor_Map
         tip.Pop(Des, Text, ctr, False)
     End Sub
 
-    Sub InvokeTreenode(ByVal node As TreeNode, ByVal Ea As SemacV14.Service.ExecuteArgz)
+    Sub InvokeTreenode(ByVal node As TreeNode, ByVal Ea As SemacV14.Service.ExecuteArgz, ByVal StartIndex As Integer)
         ' Setting SelectedNode raises AfterSelect, so CurrentMapID already holds the new map when
         ' the replay runs.
         Tree_MapName.SelectedNode = node
-        HandleInOutEvent(Ea)  '重新执行
+        ProcessInOutEvent(Ea, StartIndex)  '重新执行
     End Sub
+
+    Private Function IsTrackedTip(ByVal ctr As Control) As Boolean
+        If Not TypeOf ctr Is TipBox Then Return False
+        SyncLock MaxTipDictionary
+            For Each lst As List(Of TipBox) In MaxTipDictionary.Values
+                If lst.Contains(DirectCast(ctr, TipBox)) Then Return True
+            Next
+        End SyncLock
+        Return False
+    End Function
 
     Private Sub Tree_MapName_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles Tree_MapName.AfterSelect
         Dim nd As TreeNode = Tree_MapName.SelectedNode
@@ -458,7 +479,14 @@ Public Class frm_Monitor_Map
     Sub iniMap(ByVal MapID As String)
         CurrentMapID = MapID
 
+        Dim oldControls As New List(Of Control)
+        For Each oControl As Control In Pic_MainMap.Controls
+            oldControls.Add(oControl)
+        Next
         Pic_MainMap.Controls.Clear()
+        For Each oControl As Control In oldControls
+            If Not IsTrackedTip(oControl) Then oControl.Dispose()
+        Next
 
         Try
             For Each dr As DataRow In mapTable.Rows
@@ -554,8 +582,9 @@ Public Class frm_Monitor_Map
 
     Private Sub btn_Add_Tool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Add.Click, btn_Add_Tool.Click
         ' The tree is refreshed through OnRefreshEvent, which calls LoadData.
-        Dim frmAdd As New frm_Monitor_Map_Add(Nothing)
-        frmAdd.ShowDialog()
+        Using frmAdd As New frm_Monitor_Map_Add(Nothing)
+            frmAdd.ShowDialog()
+        End Using
     End Sub
 
     Private Sub btn_Modify_Tool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Modify_Tool.Click, btn_Modify.Click
@@ -581,13 +610,14 @@ Public Class frm_Monitor_Map
                 oCollection.Add(objLight)
             End If
         Next
-        Dim frmModify As New frm_Monitor_Map_Add(oCollection)
-        frmModify.IsAdd = False
-        frmModify.txt_Name.Text = nd.Text
-        frmModify.txt_Note.Text = nd.ToolTipText
-        frmModify.MapID = nd.Name
-        frmModify.pic_Image.Image = Pic_MainMap.Image
-        frmModify.ShowDialog()
+        Using frmModify As New frm_Monitor_Map_Add(oCollection)
+            frmModify.IsAdd = False
+            frmModify.txt_Name.Text = nd.Text
+            frmModify.txt_Note.Text = nd.ToolTipText
+            frmModify.MapID = nd.Name
+            frmModify.pic_Image.Image = Pic_MainMap.Image
+            frmModify.ShowDialog()
+        End Using
     End Sub
 
     Private Sub btn_Delete_Tool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Delete_Tool.Click, btn_Delete.Click
@@ -610,11 +640,12 @@ Public Class frm_Monitor_Map
     End Sub
 
     Private Sub btn_Setting_Tool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Setting_Tool.Click, btn_Setting.Click
-        Dim frmsetting As New frm_Monitor_Map_Setting
+        Using frmsetting As New frm_Monitor_Map_Setting
 
-        If frmsetting.ShowDialog() = DialogResult.OK Then
-            ApplyConfig()
-        End If
+            If frmsetting.ShowDialog() = DialogResult.OK Then
+                ApplyConfig()
+            End If
+        End Using
     End Sub
 
     ''' <summary>
