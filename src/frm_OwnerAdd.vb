@@ -97,10 +97,10 @@ Public Class frm_OwnerAdd
             .Add("江苏宿迁")
         End With
 
-        ' The defaults run from 00:00 to 23:29 today. Both pickers stay disabled until
+        ' The defaults run from 00:00 to 23:59 today. Both pickers stay disabled until
         ' chkCheckExpire is ticked.
         dtpCardExpireFrom.Value = New Date(Now.Year, Now.Month, Now.Day, 0, 0, 0)
-        dtpCardExpireTo.Value = New Date(Now.Year, Now.Month, Now.Day, 23, 29, 0)
+        dtpCardExpireTo.Value = New Date(Now.Year, Now.Month, Now.Day, 23, 59, 0)
 
         Application.DoEvents()
 
@@ -127,9 +127,8 @@ Public Class frm_OwnerAdd
     Private Sub frm_OwnerAdd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim mRet As UFS_STATUS
 
-        ' If Init fails or no scanner is found, Load exits early. That also skips the add/edit
-        ' setup below, so buttons, door list, photo, fingerprints and OriginalCardNo stay at their
-        ' defaults.
+        ' If Init fails or no scanner is found, the message is shown and Load goes on with the
+        ' add/edit setup below without a scanner.
         m_ScannerManager = New UFScannerManager(Me)
         m_Scanner = Nothing
 
@@ -139,12 +138,8 @@ Public Class frm_OwnerAdd
         If (mRet <> UFS_STATUS.UFS_OK) Then
             UFScanner.GetErrorString(mRet, m_strError)
             MessageBox.Show(m_strError, "指纹程序初始化失败")
-            Exit Sub
-        End If
-
-        If (m_ScannerManager.Scanners.Count = 0) Then
+        ElseIf (m_ScannerManager.Scanners.Count = 0) Then
             MessageBox.Show("无可用指纹录入仪", "指纹设备连接失败")
-            Exit Sub
         Else
             m_Scanner = m_ScannerManager.Scanners.Item(0)
         End If
@@ -411,8 +406,10 @@ Public Class frm_OwnerAdd
                 ' An oversized file leaves the current photo and flag untouched.
                 If Tools.IsImageTooLarge(FileBrowser.FileName, True) Then Exit Sub
 
-                ' Image.FromFile keeps the file open for as long as the image lives.
-                pic_Image.Image = System.Drawing.Image.FromFile(FileBrowser.FileName)
+                ' The file is read into memory, so it is not held open by the image.
+                Dim OldImage As System.Drawing.Image = pic_Image.Image
+                pic_Image.Image = System.Drawing.Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(FileBrowser.FileName)))
+                If OldImage IsNot Nothing Then OldImage.Dispose()
                 lbl_NoPhoto.Visible = False
 
                 IsPhotoChanged = True
@@ -469,6 +466,7 @@ Public Class frm_OwnerAdd
                     cmbSex.Text = .Sex
                     pic_Image.Image = .Photo
                     lbl_NoPhoto.Visible = False
+                    If .Photo IsNot Nothing Then IsPhotoChanged = True
                 End With
             End If
 
