@@ -437,12 +437,13 @@ Public Class frm_OwnerBatchUpload
     Private IsLiftUploaded As Boolean = False
     ''' <summary>
     ''' Maps TerminalID to the user's door indexes on that terminal. Because of the left join, a
-    ''' door with no Door row gives a null TerminalID, and the conversion throws.
+    ''' door with no Door row gives a null TerminalID, and that row is skipped.
     ''' </summary>
     Function GetAcc(UserID As UInteger) As Dictionary(Of Integer, List(Of Integer))
         Dim dic As New Dictionary(Of Integer, List(Of Integer))
         Using Dt = DBCommon.GetDatatable("select PersonDoorAccession.UserID,PersonDoorAccession.DoorID,TerminalID,DoorIndex from PersonDoorAccession left join Door On Door.DoorID=PersonDoorAccession.DoorID  where UserID =" & UserID.ToString)
             For Each R As DataRow In Dt.Rows
+                If R("TerminalID") Is DBNull.Value Then Continue For
                 Dim TerminalID As Integer = R("TerminalID")
                 Dim DoorIndex As Integer = R("DoorIndex")
                 If Not dic.ContainsKey(TerminalID) Then
