@@ -62,12 +62,14 @@ Public Class frm_PasswordConfig
         RemoveHandler SemacV14.Service.Events.OnEntityDataArrivalEvent, AddressOf HandleEntity
         AddHandler SemacV14.Service.Events.OnEntityDataArrivalEvent, AddressOf HandleEntity
 
-        _ChannelID = Terminal.GetChannelID(TidList.Item(0))
+        ' The trim above leaves a connected terminal at the end of the list, so reads go there.
+        Dim ReadTid As Integer = TidList.Item(TidList.Count - 1)
+        _ChannelID = Terminal.GetChannelID(ReadTid)
 
         ' Requests are queued in ReadStep order. Levels 0 to 2 sit at indexes 0 to 2, and password
         ' types 0 and 1 sit at 3 and 4.
         For i As Integer = 0 To 2
-            Dim GetWebLogonPasswordRequest As New SemacV14.Request.GetWebLogonPasswordRequest(TidList.Item(0), CType(i, SemacV14.Request.GetWebLogonPasswordRequest.UserLevel))
+            Dim GetWebLogonPasswordRequest As New SemacV14.Request.GetWebLogonPasswordRequest(ReadTid, CType(i, SemacV14.Request.GetWebLogonPasswordRequest.UserLevel))
             Dim ExeRead4 As New SemacV14.Service.ExecuteArgz(_ChannelID, GetWebLogonPasswordRequest)
             ReadCMDList.Add(ExeRead4)
         Next
@@ -77,7 +79,7 @@ Public Class frm_PasswordConfig
             Lv = 1
         End If
         For i As Integer = Lv To 1
-            Dim ReadCommonPasswordCMD As New SemacV14.Request.GetAdminCommonPasswordRequest(TidList.Item(0), CType(i, SemacV14.Define.PasswordType))
+            Dim ReadCommonPasswordCMD As New SemacV14.Request.GetAdminCommonPasswordRequest(ReadTid, CType(i, SemacV14.Define.PasswordType))
             Dim ExeRead As New SemacV14.Service.ExecuteArgz(_ChannelID, ReadCommonPasswordCMD)
             ReadCMDList.Add(ExeRead)
         Next
