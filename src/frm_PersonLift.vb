@@ -259,14 +259,15 @@ Public Class frm_PersonLift
                 purview.CardState = .Cells("CardState").Value
                 purview.PersonalPassword = .Cells("PersonalPassword").Value
             End With
-            Dim frmdo As New frm_PersonLift_BatchModify(source, purview)
+            Using frmdo As New frm_PersonLift_BatchModify(source, purview)
 
-            Data = DBStore.GetPersonFloorData(DataGridView1.SelectedRows(0).Cells("UserID").Value)
-            frmdo.SetValue(Data)
-            If frmdo.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' Reruns the selection handler so the floor panel shows the saved values.
-                MultiPageDatagridviewControl1_SelectionChanged(Nothing, Nothing)
-            End If
+                Data = DBStore.GetPersonFloorData(DataGridView1.SelectedRows(0).Cells("UserID").Value)
+                frmdo.SetValue(Data)
+                If frmdo.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    ' Reruns the selection handler so the floor panel shows the saved values.
+                    MultiPageDatagridviewControl1_SelectionChanged(Nothing, Nothing)
+                End If
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
