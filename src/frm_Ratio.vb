@@ -438,8 +438,8 @@ Public Class frm_Ratio
 
     ''' <summary>
     ''' With Read off, the whole tab control is disabled, which includes the discount tab. With
-    ''' WriteDatabase off, only the add, modify and delete buttons of the four list tabs are
-    ''' disabled.
+    ''' WriteDatabase off, the add, modify and delete buttons of the four list tabs and the
+    ''' discount save button are disabled.
     ''' </summary>
     Public Sub SetRight(ByVal Acc As Pool.AppAccession) Implements Pool.IForm.SetRight
         If Acc.Read = False Then
@@ -458,6 +458,7 @@ Public Class frm_Ratio
             Me.btnDeleteCompany.Enabled = False
             Me.btnDeleteHouse.Enabled = False
             Me.btnDeleteTempCar.Enabled = False
+            Me.Button1.Enabled = False
         End If
     End Sub
 
@@ -482,20 +483,21 @@ Public Class frm_Ratio
         ' The accepted rate range is above 0 up to and including 1, where 1 means no discount. For
         ' example, a rate of 0.9 on 200 owed gives 0.9 × 200 = 180 paid. Shared water and power
         ' charges are not discounted.
-        If Convert.ToDouble(Me.TextBox1.Text) > 0 And Convert.ToDouble(Me.TextBox1.Text) <= 1 Then
-            DBStore.Updatafee(1, Convert.ToDouble(Me.TextBox1.Text.Trim))
+        Dim rate, water, elec As Double
+        If Double.TryParse(Me.TextBox1.Text.Trim, rate) AndAlso rate > 0 AndAlso rate <= 1 Then
+            DBStore.Updatafee(1, rate)
         Else
             MessageBox.Show("费率的数值范围错误")
         End If
         ' In VB, comparing a string with Nothing treats Nothing as an empty string, so this is an
-        ' emptiness check. Zero is accepted here; only a blank box is refused.
-        If Me.TextBox3.Text.Trim <> Nothing Then
-            DBStore.Updatawater(1, Convert.ToDouble(Me.TextBox3.Text.Trim))
+        ' emptiness check. Zero is accepted here; only a blank or non-numeric box is refused.
+        If Me.TextBox3.Text.Trim <> Nothing AndAlso Double.TryParse(Me.TextBox3.Text.Trim, water) Then
+            DBStore.Updatawater(1, water)
         Else
             MessageBox.Show("可以为零，不能为空")
         End If
-        If Me.TextBox4.Text.Trim <> Nothing Then
-            DBStore.Updataelec(1, Convert.ToDouble(Me.TextBox4.Text.Trim))
+        If Me.TextBox4.Text.Trim <> Nothing AndAlso Double.TryParse(Me.TextBox4.Text.Trim, elec) Then
+            DBStore.Updataelec(1, elec)
         Else
             MessageBox.Show("可以为零，不能为空")
         End If
