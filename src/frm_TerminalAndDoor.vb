@@ -151,6 +151,9 @@ Public Class frm_TerminalAndDoor
         Application.DoEvents()
         DepCtr.LoadData()
     End Sub
+    Private Sub frm_TerminalAndDoor_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        RemoveHandler SemacV14.Service.Events.OnEntityDataArrivalEvent, AddressOf HandleGetInfoObject
+    End Sub
     ''' <summary>
     ''' Resets the panels and then fills them according to the tree level of the selected node. For
     ''' a controller or door with an open channel, it also starts an asynchronous read from the
@@ -201,13 +204,13 @@ Public Class frm_TerminalAndDoor
                     ' The read chain restarts from the first cmdList entry.
                     CurrentIndex = 0
                     CurrentChID = Terminal.GetChannelID(obj.TerminalID)
+                    CurrentTid = obj.TerminalID
                     If Not String.IsNullOrEmpty(CurrentChID) Then
                         ' The handler is removed before it is added, so reselecting nodes never
                         ' leaves it subscribed twice. Removing a handler that is not attached has
                         ' no effect.
                         RemoveHandler SemacV14.Service.Events.OnEntityDataArrivalEvent, AddressOf HandleGetInfoObject
                         AddHandler SemacV14.Service.Events.OnEntityDataArrivalEvent, AddressOf HandleGetInfoObject
-                        CurrentTid = obj.TerminalID
                         ' Sends only the first request. Each reply sends the next one from
                         ' HandleGetInfoObject.
                         ReadTerminal()
@@ -374,6 +377,11 @@ Public Class frm_TerminalAndDoor
             obj.CameraOut = txtIPOut.Text.Trim
             obj.CameraIN = txtIPIN.Text.Trim
             obj.Note = String.Empty
+            If radOut.Checked Then
+                obj.DefaultCamera = DBData.Door.DefaultCameraType.OutCamera
+            Else
+                obj.DefaultCamera = DBData.Door.DefaultCameraType.InCamera
+            End If
 
             If DBStore.IsExistDoorExceptMe(obj) Then
                 MessageBox.Show("记录已存在，请选择不同的索引号。")
@@ -574,8 +582,8 @@ Public Class frm_TerminalAndDoor
                 cbo_AccessLogRecord.SelectedIndex = Obj.AccessLogRecord
                 cbo_DoorSensorMode.SelectedIndex = Obj.DoorSensorMode
                 ' The device update button is enabled only after a successful read, and only with
-                ' terminal rights.
-                btnUpdateDoor.Enabled = CanTerminal
+                ' terminal and database rights.
+                btnUpdateDoor.Enabled = CanTerminal AndAlso CanDB
             Else
                 MessageBox.Show(Ea.ErrorMessage, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
