@@ -33,6 +33,7 @@ Public Class frm_Users
         fuser.IsAdd = True
         AddHandler fuser.OnRefresh, AddressOf LoadData
         fuser.ShowDialog()
+        fuser.Dispose()
     End Sub
 
     Private Sub btn_edit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_edit.Click
@@ -42,10 +43,10 @@ Public Class frm_Users
             Dim fuser As New frm_Users_Add
             fuser.IsAdd = False
             fuser.txt_UserName.Text = DR.Cells("UserName").Value
-            fuser.txt_Note.Text = DR.Cells("Note").Value
-            fuser.txt_Password.Text = Pool.Encrypt.DeEncryptString(DR.Cells("Password").Value)
+            fuser.txt_Note.Text = Convert.ToString(DR.Cells("Note").Value)
+            fuser.txt_Password.Text = Pool.Encrypt.DeEncryptString(Convert.ToString(DR.Cells("Password").Value))
             fuser.txt_PasswordConfirm.Text = fuser.txt_Password.Text
-            fuser.txt_NickName.Text = DR.Cells("NickName").Value
+            fuser.txt_NickName.Text = Convert.ToString(DR.Cells("NickName").Value)
             If DR.Cells("RoleID").Value = 0 Then
                 fuser.cbo_Roles.SelectedIndex = -1
             Else
@@ -58,6 +59,7 @@ Public Class frm_Users
 
                 LoadData()
             End If
+            fuser.Dispose()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
