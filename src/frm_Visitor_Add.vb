@@ -418,7 +418,9 @@ Public Class frm_Visitor_Add
             Dim frm As New BrowseImageBox()
             If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' Image.FromFile keeps the file open while the image is in use.
+                Dim oldImage As Image = Me.picV.Image
                 Me.picV.Image = Image.FromFile(frm.FileName)
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -429,7 +431,9 @@ Public Class frm_Visitor_Add
 
     Private Sub btn_RemovePictureV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_RemovePictureV.Click
         If Not IsNothing(Me.picV.Image) Then
+            Dim oldImage As Image = Me.picV.Image
             Me.picV.Image = Nothing
+            oldImage.Dispose()
         End If
     End Sub
 
@@ -452,7 +456,9 @@ Public Class frm_Visitor_Add
         Try
             Dim frm As New BrowseImageBox()
             If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim oldImage As Image = Me.picB.Image
                 Me.picB.Image = Image.FromFile(frm.FileName)
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -462,7 +468,9 @@ Public Class frm_Visitor_Add
 
     Private Sub btnRemoveB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveB.Click
         If Not IsNothing(Me.picB.Image) Then
+            Dim oldImage As Image = Me.picB.Image
             Me.picB.Image = Nothing
+            oldImage.Dispose()
         End If
     End Sub
 
