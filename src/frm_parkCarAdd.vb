@@ -41,11 +41,16 @@ Public Class frm_parkCarAdd
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim carOwner As New DBData.Owner
-        carOwner.UserID = CInt(Me.txtUserID.Text)
+        Dim userID As UInteger
+        If Not UInteger.TryParse(Me.txtUserID.Text.Trim, userID) Then
+            MessageBox.Show("请先获取或输入用户编号")
+            Exit Sub
+        End If
+        carOwner.UserID = userID
         carOwner.UserName = Me.txtUserName.Text.Trim
         carOwner.CarNo = Me.txtCarNo.Text.Trim
-        carOwner.CardState = CInt(Me.cmbCardState.Text)
-        carOwner.CarStyle = CInt(Me.cmbCarStyle.Text)
+        carOwner.CardState = Me.cmbCardState.SelectedIndex
+        carOwner.CarStyle = Me.cmbCarStyle.SelectedIndex
         carOwner.CarFeeRatiobz = CInt(Me.cmbHouseFeeRatio.Text)
         ' Reads the display text, so the custom format drops the seconds: the default end of
         ' 23:59:59 is stored as 23:59.
