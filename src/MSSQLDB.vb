@@ -204,7 +204,7 @@ Partial Friend Class MSSQLDB
     ''' <summary>
     ''' The four trees share DepartmentHouse and are told apart by Flag: properties 0, shops 1,
     ''' equipment 2, advertising 3. Department holds a node's full path, and branch queries select a
-    ''' node with its descendants by matching that path as a prefix.
+    ''' node with its descendants by matching that path itself or the path and a backslash as a prefix.
     ''' </summary>
     Public Function AddOwnerDepartment(En As CommonDepartment) As String Implements iDBStore.AddOwnerDepartment
         ' Did is first set to a placeholder of the name plus the current time. The same batch then
@@ -234,15 +234,15 @@ Partial Friend Class MSSQLDB
             ' Dependent rows go first because their subqueries find the branch through
             ' DepartmentHouse. Once those rows are deleted the subqueries would match nothing and
             ' the dependents would stay. Persons of DepType 0 and 1 belong to the property tree.
-            cmd.CommandText = "delete from Persons where DepType IN(0,1) AND Department IN(select Did from Departmenthouse where Flag=0 and Department like @Dep + '%') "
+            cmd.CommandText = "delete from Persons where DepType IN(0,1) AND Department IN(select Did from Departmenthouse where Flag=0 and (Department=@Dep or Department like @Dep + '\%')) "
             cmd.ExecuteNonQuery()
 
             ' House rows of DepType 0 belong to the property tree. Shop branches remove DepType 1
             ' instead.
-            cmd.CommandText = "delete from House where DepType=0 and Department IN(select Did from Departmenthouse where Flag=0 and Department like @Dep + '%') "
+            cmd.CommandText = "delete from House where DepType=0 and Department IN(select Did from Departmenthouse where Flag=0 and (Department=@Dep or Department like @Dep + '\%')) "
             cmd.ExecuteNonQuery()
 
-            cmd.CommandText = "delete from DepartmentHouse where Flag=0 and Department like @Dep + '%'"
+            cmd.CommandText = "delete from DepartmentHouse where Flag=0 and (Department=@Dep or Department like @Dep + '\%')"
             cmd.ExecuteNonQuery()
 
             ' The audit entry is written only after the commit succeeds.
@@ -302,7 +302,7 @@ Partial Friend Class MSSQLDB
         Try
             ' One statement covers the whole branch, so the transaction here wraps a single
             ' update.
-            cmd.CommandText = "update DepartmentHouse set Department=Replace([Department],@OldDep,@NewDep)   where Flag=0 and Department like @OldDep + '%'"
+            cmd.CommandText = "update DepartmentHouse set Department=STUFF([Department],1,LEN(@OldDep),@NewDep)   where Flag=0 and (Department=@OldDep or Department like @OldDep + '\%')"
             cmd.ExecuteNonQuery()
             tran.Commit()
 
@@ -342,15 +342,15 @@ Partial Friend Class MSSQLDB
 
             ' DevicesWb rows are found through Devices ids, so they must be deleted before the
             ' Devices rows that this subquery reads.
-            cmd.CommandText = "delete from DevicesWb where DeviceID in(select id from Devices where Department IN(select Did from Departmenthouse where Flag=2 and Department like @Dep + '%')) "
+            cmd.CommandText = "delete from DevicesWb where DeviceID in(select id from Devices where Department IN(select Did from Departmenthouse where Flag=2 and (Department=@Dep or Department like @Dep + '\%'))) "
             cmd.ExecuteNonQuery()
 
             ' Devices rows go before the tree rows because their subquery also reads
             ' DepartmentHouse.
-            cmd.CommandText = "delete from Devices where Department IN(select Did from Departmenthouse where Flag=2 and Department like @Dep + '%') "
+            cmd.CommandText = "delete from Devices where Department IN(select Did from Departmenthouse where Flag=2 and (Department=@Dep or Department like @Dep + '\%')) "
             cmd.ExecuteNonQuery()
 
-            cmd.CommandText = "delete from DepartmentHouse where Flag=2 and Department like @Dep + '%'"
+            cmd.CommandText = "delete from DepartmentHouse where Flag=2 and (Department=@Dep or Department like @Dep + '\%')"
             cmd.ExecuteNonQuery()
 
             tran.Commit()
@@ -396,7 +396,7 @@ Partial Friend Class MSSQLDB
 
         Try
             ' Rewrites the path of the node and every equipment descendant in one statement.
-            cmd.CommandText = "update DepartmentHouse set Department=Replace([Department],@OldDep,@NewDep)   where Flag=2 and Department like @OldDep + '%'"
+            cmd.CommandText = "update DepartmentHouse set Department=STUFF([Department],1,LEN(@OldDep),@NewDep)   where Flag=2 and (Department=@OldDep or Department like @OldDep + '\%')"
             cmd.ExecuteNonQuery()
             tran.Commit()
             WriteLog("修改设备设施部门名称", "原:" & OldDep & ",新:" & En.Department)
@@ -435,14 +435,14 @@ Partial Friend Class MSSQLDB
 
             ' GuanggaoWb rows are found through Guanggao ids, so they must be deleted before the
             ' Guanggao rows that this subquery reads.
-            cmd.CommandText = "delete from GuanggaoWb where DeviceID in(select id from Guanggao where Department IN(select Did from Departmenthouse where Flag=3 and Department like @Dep + '%')) "
+            cmd.CommandText = "delete from GuanggaoWb where DeviceID in(select id from Guanggao where Department IN(select Did from Departmenthouse where Flag=3 and (Department=@Dep or Department like @Dep + '\%'))) "
             cmd.ExecuteNonQuery()
 
             ' Guanggao rows go before the tree rows because their subquery reads DepartmentHouse.
-            cmd.CommandText = "delete from Guanggao where Department IN(select Did from Departmenthouse where Flag=3 and Department like @Dep + '%') "
+            cmd.CommandText = "delete from Guanggao where Department IN(select Did from Departmenthouse where Flag=3 and (Department=@Dep or Department like @Dep + '\%')) "
             cmd.ExecuteNonQuery()
 
-            cmd.CommandText = "delete from DepartmentHouse where Flag=3 and Department like @Dep + '%'"
+            cmd.CommandText = "delete from DepartmentHouse where Flag=3 and (Department=@Dep or Department like @Dep + '\%')"
             cmd.ExecuteNonQuery()
 
             tran.Commit()
@@ -489,7 +489,7 @@ Partial Friend Class MSSQLDB
 
         Try
             ' Rewrites the path of the node and every advertising descendant in one statement.
-            cmd.CommandText = "update DepartmentHouse set Department=Replace([Department],@OldDep,@NewDep)   where Flag=3 and Department like @OldDep + '%'"
+            cmd.CommandText = "update DepartmentHouse set Department=STUFF([Department],1,LEN(@OldDep),@NewDep)   where Flag=3 and (Department=@OldDep or Department like @OldDep + '\%')"
             cmd.ExecuteNonQuery()
             tran.Commit()
             WriteLog("修改广告位部门名称", "原:" & OldDep & ",新:" & En.Department)
@@ -527,14 +527,14 @@ Partial Friend Class MSSQLDB
         Try
             ' Shop branches remove Persons of DepType 2 and 3 while the tree rows still exist for
             ' the subquery.
-            cmd.CommandText = "delete from Persons where DepType IN(2,3) AND Department IN(select Did from DepartmentHouse where Flag=1 and Department like @Dep + '%') "
+            cmd.CommandText = "delete from Persons where DepType IN(2,3) AND Department IN(select Did from DepartmentHouse where Flag=1 and (Department=@Dep or Department like @Dep + '\%')) "
             cmd.ExecuteNonQuery()
 
             ' House rows of DepType 1 belong to the shop tree.
-            cmd.CommandText = "delete from House where DepType=1 AND Department IN(select Did from DepartmentHouse where Flag=1 and Department like @Dep + '%') "
+            cmd.CommandText = "delete from House where DepType=1 AND Department IN(select Did from DepartmentHouse where Flag=1 and (Department=@Dep or Department like @Dep + '\%')) "
             cmd.ExecuteNonQuery()
 
-            cmd.CommandText = "delete from DepartmentHouse where Flag=1 and Department like @Dep + '%'"
+            cmd.CommandText = "delete from DepartmentHouse where Flag=1 and (Department=@Dep or Department like @Dep + '\%')"
             cmd.ExecuteNonQuery()
 
             tran.Commit()
@@ -584,7 +584,7 @@ Partial Friend Class MSSQLDB
 
         Try
             ' Rewrites the path of the node and every shop descendant in one statement.
-            cmd.CommandText = "update DepartmentHouse set Department=Replace([Department],@OldDep,@NewDep)   where Flag=1 and Department like @OldDep + '%'"
+            cmd.CommandText = "update DepartmentHouse set Department=STUFF([Department],1,LEN(@OldDep),@NewDep)   where Flag=1 and (Department=@OldDep or Department like @OldDep + '\%')"
             cmd.ExecuteNonQuery()
             tran.Commit()
             WriteLog("修改商铺名称", "原:" & OldDep & ",新:" & En.Department)
