@@ -83,8 +83,8 @@ Public Class frm_Fee_Owner
             Case Para.DepartmentLevel.Department
                 ClearHouse()
             Case Para.DepartmentLevel.Level1
-                ' Node.Name must be numeric or CULng throws. GetHouseInfo replaces this HouseID
-                ' with the ID from the loaded row.
+                ' Node.Name must be numeric or CULng throws. GetHouseInfo replaces both IDs with
+                ' the ones from the loaded row.
                 DepartmentID = CULng(Node.Name)
                 HouseID = CULng(Node.Name)
                 Dim FindStr As Object
@@ -218,6 +218,7 @@ Public Class frm_Fee_Owner
                 txtHouseFeeRatio.Text = cmbHouseFeeRatio.Text
                 txtHouseIsRent.Text = Para.GetHouseRentStatusString(.Item("HRentState"))
                 HouseID = .Item("ID")
+                DepartmentID = CULng(.Item("Did"))
                 txtMonthCount.Text = String.Empty
             End With
         Else
@@ -333,7 +334,7 @@ Public Class frm_Fee_Owner
                     dtpStartDate.Value = .ExpireDate
                     dtpStartDate.Enabled = False
                     ' The card expiry of the department's persons follows the new expire date.
-                    ' DepartmentID is the one last set from the tree.
+                    ' DepartmentID is the paid house's department.
                     Pool.DBCommon.ExecuteNonQuery("update persons set CardExpireDate='" + .ExpireDate.ToString("d") + "' where Department=" + DepartmentID.ToString)
                     Call RefreshLog()
                 End With
