@@ -328,6 +328,7 @@ Public Class AutoSyncPersonControl
             Fa.ShowIcon = True
             Fa.ShowInTaskbar = True
             Fa.ShowDialog()
+            Fa.Dispose()
 
             GC.Collect()
 

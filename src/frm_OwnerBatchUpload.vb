@@ -426,7 +426,9 @@ Public Class frm_OwnerBatchUpload
             Next
             ' All queued requests run in one modal dialog. The flag below is set only after it
             ' closes.
-            Executor.CreateForm(ExeArgz, Nothing, "").ShowDialog()
+            Using P As Form = Executor.CreateForm(ExeArgz, Nothing, "")
+                P.ShowDialog()
+            End Using
             IsLiftUploaded = True
         Catch ex As Exception
             MessageBox.Show(ex.Message)
