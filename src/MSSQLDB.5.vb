@@ -736,14 +736,17 @@ Partial Class MSSQLDB
         End Select
         Dim TotalCountCmd As DbCommand = NewConnection.CreateCommand
         TotalCountCmd.CommandText = "SELECT COUNT(*) From Persons left join DepartmentHouse On DepartmentHouse.Did=Persons.Department where DepType=" & DepID & FindStr
-        NewConnection.Open()
-        TotalCount = CInt(TotalCountCmd.ExecuteScalar())
-        DBFactory.CreateDataAdapter(FindLable, NewConnection).Fill(Reader)
-        FindLable = Nothing
-        If NewConnection.State <> ConnectionState.Closed Then
-            NewConnection.Close()
-        End If
-        NewConnection.Dispose()
+        Try
+            NewConnection.Open()
+            TotalCount = CInt(TotalCountCmd.ExecuteScalar())
+            DBFactory.CreateDataAdapter(FindLable, NewConnection).Fill(Reader)
+            FindLable = Nothing
+        Finally
+            If NewConnection.State <> ConnectionState.Closed Then
+                NewConnection.Close()
+            End If
+            NewConnection.Dispose()
+        End Try
         NewConnection = Nothing
         Return Reader.Tables(0)
     End Function

@@ -146,8 +146,11 @@ Partial Friend Class MSSQLDB
             DBCommand.CommandText &= " Where 1=1 " & FindStr
         End If
         DBConnection.Open()
-        TotalCount = DBCommand.ExecuteScalar
-        DBConnection.Close()
+        Try
+            TotalCount = DBCommand.ExecuteScalar
+        Finally
+            DBConnection.Close()
+        End Try
         DBFactory.CreateDataAdapter(pageSql, DBConnection).Fill(ds)
         pageSql = Nothing
         DBConnection.Dispose()
