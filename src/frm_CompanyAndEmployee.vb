@@ -376,7 +376,7 @@ Public Class frm_CompanyAndEmployee
                     .txtPersonalPassword.Text = CStr(SelectedRow.Cells("PersonalPassword").Value)
                     .LiftGroup = CInt(SelectedRow.Cells("LiftGroup").Value)
                     .cmbSex.Text = CStr(SelectedRow.Cells("SexString").Value)
-                    If SelectedRow.Cells("BirthDate") IsNot DBNull.Value Then
+                    If SelectedRow.Cells("BirthDate").Value IsNot DBNull.Value Then
                         .txtBirthDate.Text = SelectedRow.Cells("BirthDate").FormattedValue.ToString
                     Else
                         .txtBirthDate.Text = String.Empty
