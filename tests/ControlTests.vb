@@ -13,26 +13,32 @@ Public Class ControlTests
         NewDatabase()
     End Sub
 
-    Private Shared Function Departments() As String()
-        Return DBCommon.GetDatatable("select Department from DepartmentHouse order by Department").Rows.Cast(Of DataRow).Select(Function(R) CStr(R(0))).ToArray
+    Private Shared Function Departments(Optional ByVal Table As String = "DepartmentHouse") As String()
+        Return DBCommon.GetDatatable("select Department from " & Table & " order by Department").Rows.Cast(Of DataRow).Select(Function(R) CStr(R(0))).ToArray
     End Function
 
     <Fact>
-    Public Sub ADepartmentTreeAddsRenamesWithItsChildrenAndDeletesOnConfirmation()
-        Using Tree As New DepartmentTreeControl(Para.TypeOfDepartment.Owner, True)
-            Tree.LoadData()
-            Tree.SelectedNode = Tree.Nodes(0)
-            Assert.Empty(Click(Tree, "btnAddDep_Click", Input:="阳光小区"))
-            Tree.SelectedNode = Tree.Nodes(0).Nodes(0)
-            Click(Tree, "btnAddDep_Click", Input:="1栋")
-            Click(Tree, "btnModifyDep_Click", Input:="花园")
-            Assert.Equal({"花园", "花园\1栋"}, Departments)
-            Tree.LoadData()
-            Assert.Equal("1栋", Tree.Nodes(0).Nodes(0).Nodes(0).Text)
-            Assert.Equal({"确定删除花园及其子级吗?" & vbCrLf & vbCrLf & "注意:其下所有业主相关资料将一同删除!"}, Click(Tree, "btnDeleteDep_Click", DialogResult.Yes))
-            Assert.Empty(Departments)
-            Assert.Empty(Tree.Nodes(0).Nodes)
-        End Using
+    Public Sub ADepartmentTreeAddsRenamesWithItsChildrenAndDeletesOnConfirmationLeavingASiblingWhoseNameStartsAlike()
+        For Each Kind In {({"DepartmentHouse", "业主"}), ({"DepartmentCar", "停车位"})}
+            Using Tree As New DepartmentTreeControl(If(Kind(0) = "DepartmentCar", Para.TypeOfDepartment.Car, Para.TypeOfDepartment.Owner), True)
+                Dim Node = Function(Name As String) Tree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(N) N.Text = Name)
+                Tree.LoadData()
+                Tree.SelectedNode = Tree.Nodes(0)
+                Assert.Empty(Click(Tree, "btnAddDep_Click", Input:="阳光小区"))
+                Tree.SelectedNode = Tree.Nodes(0)
+                Click(Tree, "btnAddDep_Click", Input:="阳光小区2")
+                Tree.SelectedNode = Node("阳光小区")
+                Click(Tree, "btnAddDep_Click", Input:="1栋")
+                Click(Tree, "btnModifyDep_Click", Input:="花园")
+                Assert.Equal({"花园", "花园\1栋", "阳光小区2"}, Departments(Kind(0)))
+                Tree.LoadData()
+                Assert.Equal("1栋", Node("花园").Nodes(0).Text)
+                Tree.SelectedNode = Node("花园")
+                Assert.Equal({"确定删除花园及其子级吗?" & vbCrLf & vbCrLf & "注意:其下所有" & Kind(1) & "相关资料将一同删除!"}, Click(Tree, "btnDeleteDep_Click", DialogResult.Yes))
+                Assert.Equal({"阳光小区2"}, Departments(Kind(0)))
+                Assert.Equal("阳光小区2", Tree.Nodes(0).Nodes.Cast(Of TreeNode).Single.Text)
+            End Using
+        Next
     End Sub
 
     <Fact>

@@ -57,6 +57,10 @@ Public Class ControllerTests
                 Find(Of TextBox)(Frm, "txtTerminalNote").Text = "岗亭"
                 Assert.Equal({"保存成功"}, Click(Frm, "btnSaveTerminal_Click"))
                 Assert.Equal(1, Count("Terminal where TerminalID=61 and TerminalName=N'东区控制器' and Note=N'岗亭'"))
+                Tree.SelectedNode = Group.Nodes("62")
+                Assert.Equal({"保存成功"}, ClickWith(Of frm_AsyncExecuteCommand)(Frm, "btnUpdateTerminal_Click", Sub(D) D.Close(), Ready:=Function(D) D.Text = "执行完成"))
+                Tree.SelectedNode = Group.Nodes("61")
+                Assert.True(Pump(Function() Text(Frm, "txt_NextSemacIP") = "0.0.0.0"))
 
                 Find(Of ComboBox)(Frm, "cbo_AntiPassBack").SelectedIndex = 1
                 Find(Of TextBox)(Frm, "txt_AntiPassBack_Time").Text = "5"
@@ -80,8 +84,9 @@ Public Class ControllerTests
                 Find(Of TextBox)(Frm, "txtIPIN").Text = "10.0.0.9"
                 Find(Of NumericUpDown)(Frm, "nup_LockReleaseTime").Value = 7
                 Find(Of ComboBox)(Frm, "cbo_DualInterlockingChecking").SelectedIndex = 1
+                Find(Of RadioButton)(Frm, "radOut").Checked = True
                 Assert.Equal({"保存成功"}, Click(Frm, "btnSaveDoor_Click"))
-                Assert.Equal(1, Count("Door where TerminalID=61 and DoorName=N'东门' and CameraIN='10.0.0.9'"))
+                Assert.Equal(1, Count("Door where TerminalID=61 and DoorName=N'东门' and CameraIN='10.0.0.9' and DefaultCamera=1"))
                 Assert.Empty(Click(Frm, "btnUpdateDoor_Click"))
                 T.WaitFor("CMD DoorSetting OK LockReleaseTime:7")
 

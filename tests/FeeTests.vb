@@ -60,7 +60,7 @@ Public Class FeeTests
     End Sub
 
     <Fact>
-    Public Sub TheWeChatDiscountMustLieAboveZeroUpToOneWhileTheSharedChargesAreSavedAnyway()
+    Public Sub TheWeChatDiscountMustBeANumberAboveZeroUpToOneWhileTheSharedChargesAreSavedAnywayAndOnlyAWriterSavesThem()
         Dim Screen = Host(New frm_Ratio)
         Using Screen.Parent
             Find(Of TabControl)(Screen, "TabControl1").SelectedTab = Find(Of TabPage)(Screen, "TabPage1")
@@ -71,7 +71,12 @@ Public Class FeeTests
             Type(Screen, "TextBox1", "0.9", "TextBox3", "")
             Assert.Equal({"可以为零，不能为空"}, Click(Screen, "Button1_Click_1"))
             Assert.Equal(1, Count("wx_option where fee='0.9' and water='2.5'"))
+            Type(Screen, "TextBox1", "", "TextBox3", "2.5")
+            Assert.Equal({"费率的数值范围错误"}, Click(Screen, "Button1_Click_1"))
         End Using
+        Dim Reader = Host(New frm_Ratio, AppAccession.GetInstance(1))
+        Assert.False(Find(Of Button)(Reader, "Button1").Enabled)
+        Reader.Parent.Dispose()
     End Sub
 
     ''' <summary>
@@ -157,12 +162,15 @@ Public Class FeeTests
     End Sub
 
     <Fact>
-    Public Sub AHouseIsFoundBySearchAndByCardWhereNoHolderOfTheCardFindsNothing()
+    Public Sub AHouseIsFoundBySearchAndPaidIntoItsResidentsCardExpiryAndByCardWhereNoHolderOfTheCardFindsNothing()
         NewHouse()
         Dim Screen = Host(New frm_Fee_Owner)
         Using Screen.Parent
             Search(Of frmFindHouse)(Screen, "HNo", "10")
             Assert.Equal({"101", "张三", "标准 2.5元/㎡"}, Texts(Screen, "txtHouseNo", "txtHouseUsername", "txtHouseFeeRatio"))
+            Type(Screen, "txtMonthCount", "12")
+            Assert.Equal({"缴费成功！"}, Click(Screen, "btnFee_Click"))
+            Assert.Equal(CDate(DBCommon.ExecuteScalar("select ExpireDate from DetailFeeOwner")), CDate(DBCommon.ExecuteScalar("select CardExpireDate from Persons")))
             Assert.Equal({"读卡器上没有卡，请放卡"}, Click(Screen, "btnReadCard_Click"))
             IO.File.WriteAllText(IO.Path.Combine(Cards, "1001.card"), "serial 1001")
             Assert.Equal({"未找到相关信息"}, Click(Screen, "btnReadCard_Click"))
@@ -366,13 +374,18 @@ Public Class FeeTests
     End Sub
 
     <Fact>
-    Public Sub ATariffBandHoldsBothItsEdgesAndALongerStayPaysTheLastBand()
+    Public Sub ATariffBandHoldsBothItsEdgesALongerStayPaysTheLastBandAndAStayBeforeTheFirstBandPaysThat()
         NewTariff()
         Using Screen As New frm_Fee_TempCar
             For Each Stay In {({0, 5}), ({30, 5}), ({31, 10}), ({120, 10}), ({121, 20}), ({2000, 20})}
                 Screen.ReadCard("", Now.AddMinutes(-Stay(0)).AddSeconds(-1))
                 Assert.Equal(CStr(Stay(1)), Find(Of TextBox)(Screen, "txtFee").Text)
             Next
+        End Using
+        DBCommon.ExecuteNonQuery("delete from FeeTempCar where FID=1")
+        Using Screen As New frm_Fee_TempCar
+            Screen.ReadCard("", Now.AddMinutes(-10))
+            Assert.Equal("10", Find(Of TextBox)(Screen, "txtFee").Text)
         End Using
     End Sub
 
@@ -394,6 +407,7 @@ Public Class FeeTests
             Assert.Equal({"确定撤销最近一次缴费吗?", "撤销成功!"}, Click(Paying, "btnUnFee_Click", DialogResult.Yes))
             Assert.Equal(1, Count("DetailFeeTempCar where CardNo='1003' and Flag=1"))
             Assert.Equal(1, Count("DetailFeeTempCar where CardNo='1003' and Flag=2"))
+            Assert.Equal(0, CInt(DBCommon.ExecuteScalar("select sum(Amount) from DetailFeeTempCar where CardNo='1003'")))
         End Using
         Car = TempCard(1004)
         Using Paying As New frm_Fee_TempCar(Car, True)

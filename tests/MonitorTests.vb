@@ -110,6 +110,13 @@ Public Class MonitorTests
     End Sub
 
     <Fact>
+    Public Sub WithoutTheTerminalRightTheGateMonitorKeepsItsDoorButtonOff()
+        Func.WriteConfig("Monitor/Door/InDoorID", "9301")
+        Opened.Add(Host(New frm_Monitor_Door With {.Tag = 401}, AppAccession.GetInstance(1 Or 2)))
+        Assert.False(Find(Of Button)(Opened(0), "btnInDoor").Enabled)
+    End Sub
+
+    <Fact>
     Public Sub AGateTemporaryCardOutsideTheImportedListIsNeitherIssuedAtTheEntryNorChargedAtTheExit()
         Dim Cards As String = IO.Path.Combine(IO.Path.GetTempPath, "gate-" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(Cards)

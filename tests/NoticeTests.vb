@@ -275,6 +275,17 @@ Public Class NoticeTests
     End Sub
 
     <Fact>
+    Public Sub AnOverduePlaceIsRemindedWithNoHouseDueAndOnlyOnceThoughItsOnlyPaymentWasUndone()
+        AddPlace("P1", Number(1))
+        DBCommon.ExecuteNonQuery("insert into DetailFeeStaticCar(HouseID,ExpireDate,Flag) values(1,'" & Today.AddYears(-1).ToString("yyyyMMdd") & "',1)")
+        SaveReminders()
+        Reminders(Sub(Sms)
+                      Assert.Equal({Number(1) & " 成功"}, Check(Sms, "OweCheck"))
+                      Assert.Empty(Check(Sms, "OweCheck"))
+                  End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BulkSmsReachesTheTickedHousesShopsAndParkingPlacesAndLogsAMissingNumberAsFailed()
         SaveSms(Nothing)
         Dim House = AddHouse("101", Number(1), "")

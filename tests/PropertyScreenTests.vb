@@ -75,10 +75,12 @@ Public Class PropertyScreenTests
     End Function
 
     <Fact>
-    Public Sub HousesAreAddedOneByOneAndInABatchAndAHousesDetailsAreSavedWithTheWeChatFeeSeedRows()
+    Public Sub HousesAreAddedOneByOneAndInABatchAndAHousesDetailsAreSavedWithTheWeChatFeeSeedRowsForThatHouseAlone()
         Module1.DBStore.AddFeeRatioHouse(New FeeRatio With {.FeeID = 1, .FeeValue = 1.5, .FeeName = "普通", .Note = "1.5元"})
         Module1.DBStore.AddFeeRatioHouse(New FeeRatio With {.FeeID = 2, .FeeValue = 2, .FeeName = "高层", .Note = "2元"})
         Using S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
+            Tree(S, "阳光小区", "1栋", "2单元")
+            Assert.Empty(Click(S, "btnAddHouse_Click", Input:="A2"))
             Tree(S, "阳光小区", "1栋", "1单元")
             Assert.Empty(Click(S, "btnAddHouse_Click", Input:="101"))
             Assert.Empty(ClickWith(Of Form)(S, "btnAddHouseBatch_Click",
@@ -89,7 +91,7 @@ Public Class PropertyScreenTests
                     Find(Of TextBox)(F, "txtHouseStyle").Text = "三室"
                     F.DialogResult = DialogResult.OK
                 End Sub))
-            Assert.Equal({"101", "A1", "A2", "A3"}, DBCommon.GetDatatable("select HNo from House order by HNo").Rows.Cast(Of DataRow).Select(Function(R) CStr(R(0))))
+            Assert.Equal({"101", "A1", "A2", "A2", "A3"}, DBCommon.GetDatatable("select HNo from House order by HNo").Rows.Cast(Of DataRow).Select(Function(R) CStr(R(0))))
             Assert.Equal(3, Count("House where HSize=88.5 and HFeeRatio=2 and HStyle=N'三室'"))
             Tree(S, "阳光小区", "1栋", "1单元", "A2")
             Assert.Equal("88.5", Find(Of TextBox)(S, "txtHouseSIze").Text)
@@ -102,7 +104,7 @@ Public Class PropertyScreenTests
             Find(Of TextBox)(S, "txtHouseSIze").Text = "90"
             Assert.Equal({"保存成功"}, Click(S, "btnSaveHouse_Click"))
             Assert.Equal(1, Count("House where HNo=N'A2' and HSize=90 and OwnerName=N'王五' and HFeeRatio=1"))
-            Assert.Equal(1, Count("DetailFeeOwner where Operator=N'开户'"))
+            Assert.Equal(1, Count("DetailFeeOwner where Operator=N'开户' and HouseID=(select ID from House where HSize=90)"))
             Assert.Equal(2, Count("DetaiFeeCommon where Operator=N'开户'"))
             Click(S, "btnSaveHouse_Click")
             Assert.Equal(1, Count("DetailFeeOwner"))
@@ -110,9 +112,9 @@ Public Class PropertyScreenTests
     End Sub
 
     <Fact>
-    Public Sub AResidentIsAddedWithPhotoFingerprintAndDoorRightsUploadedThenEditedRemovedFromTerminalsAndDeleted()
+    Public Sub AResidentIsAddedWithPhotoFingerprintAndDoorRightsUploadedThenEditedWithTheIdCardsPhotoRemovedFromTerminalsAndDeleted()
         Dim Picture = IO.Path.Combine(Folder("SUPREMA_FINGER_DIR", "finger.png"), "finger.png")
-        IO.File.WriteAllLines(IO.Path.Combine(Folder("IDCARD_DIR"), "idcard.txt"), {"Name=张三", "Sex=女", "Nation=汉", "IDNo=110101199001011234"})
+        IO.File.WriteAllLines(IO.Path.Combine(Folder("IDCARD_DIR", "photo.png"), "idcard.txt"), {"Name=张三", "Sex=女", "Nation=汉", "IDNo=110101199001011234"})
         Using T52 = Door(52, Para.TypeOfDoor.UserWay), S = Host(New frm_HouseAndOwner With {.Tag = 201}), Main = S.Parent
             House101(S)
             Dim Messages = ClickWith(Of Form)(S, "btnAddUser_Click",
@@ -149,10 +151,12 @@ Public Class PropertyScreenTests
             Assert.Equal(0, Count("Person_Finger1 where UserID=2"))
             SelectRow(S, "dgvOwner")
             ClickWith(Of Form)(S, "btnModifyUser_Click", Sub(F)
+                                                   Run(F, "btnReadIDCard_Click")
                                                    Find(Of TextBox)(F, "txtUserName").Text = "张三丰"
                                                    Run(F, "btnOK_Click")
                                                End Sub)
             Assert.Equal("张三丰", Find(Of DataGridView)(S, "dgvOwner").Rows(0).Cells("UserName").Value)
+            Assert.Equal(New Drawing.Size(64, 96), Module1.DBStore.GetOwnerPhotoByUserID(1).Size)
             SelectRow(S, "dgvOwner")
             Click(S, "btnDeleteUserFromTerminal_Click")
             T52.WaitFor("CMD UserDeletion OK User 1 deleted")
@@ -243,7 +247,7 @@ Public Class PropertyScreenTests
     End Sub
 
     <Fact>
-    Public Sub AShopIsAddedAndItsDetailsSavedAndItsEmployeesAndTheirCarsAreAddedAndDeleted()
+    Public Sub AShopIsAddedAndItsDetailsSavedAndItsEmployeesAndTheirCarsAreAddedOfferedForUploadAndDeleted()
         Module1.DBStore.AddFeeRatioCompany(New FeeRatio With {.FeeID = 5, .FeeValue = 3, .FeeName = "商铺", .Note = "3元"})
         Using S = Host(New frm_CompanyAndEmployee With {.Tag = 202}), Main = S.Parent
             Tree(S, "商业街")
@@ -270,6 +274,7 @@ Public Class PropertyScreenTests
             Assert.Equal({"苏B88888"}, Find(Of DataGridView)(S, "dgvCar").Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells("CarNo").Value))
             Assert.Equal({1, 1}, {Count("Persons where UserID=11 and DepType=2"), Count("Persons where UserID=12 and DepType=3")})
             SelectRow(S, "dgvOwner")
+            ClickWith(Of frm_OwnerAdd)(S, "btnModifyUser_Click", Sub(F) Assert.True(Find(Of Button)(F, "btnUpload").Enabled))
             Click(S, "btnDeleteUser_Click", DialogResult.Yes)
             SelectRow(S, "dgvCar")
             Click(S, "btnDeleteCar_Click", DialogResult.Yes)

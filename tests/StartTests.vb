@@ -341,11 +341,12 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub AnOperatorWhoseRoleLacksTheReadRightIsRefusedTheScreen()
+    Public Sub AnOperatorWhoseRoleLacksTheReadRightIsRefusedTheScreenAndTheParkingModule()
         DBCommon.ExecuteNonQuery("insert into Roles(RoleID,RoleName) values(2,N'收费员') insert into RoleAccession(RoleID,ModuleID,Accession) values(2,302,1)")
         StartTests.LogOnAs(New UserEntity With {.UserName = "op", .RoleID = 2})
         Assert.Equal("住宅物业缴费:frm_Fee_Owner", Open(Item("mnuFee_Owner")))
         Assert.Equal("车位信息:您无权限开启此窗口", Open(Item("mnuInfo_Car")))
+        Assert.Equal("权限管理:您无权限开启此窗口", Open(Item("parkquanxian")))
     End Sub
 
     <Fact>

@@ -226,16 +226,19 @@ Public Class AssetTests
     End Sub
 
     <Fact>
-    Public Sub AnAssetIsRegisteredUnderItsCategoryEditedAndDeletedAndItsNumberIsOnlyUsedOnce()
+    Public Sub AnAssetIsRegisteredUnderItsCategoryShownWithItsStyleEditedAndDeletedAndItsNumberIsOnlyUsedOnce()
         Dim Assets = Open(New frm_Devices With {.Tag = 801}, "电梯")
         Type(Assets, "edtDeviceNO", "DT-01")
         Assert.Equal({"请输入物品编号和名称"}, Click(Assets, "btnAdd_Click"))
         Type(Assets, "edtDeviceName", "1号电梯")
         Type(Assets, "edtDeviceCleanDay", "30")
+        Type(Assets, "cbxDeviceStyle", "货梯")
         Assert.Equal({"新增成功"}, Click(Assets, "btnAdd_Click"))
         Assert.Equal({"物品编号已存在"}, Click(Assets, "btnAdd_Click"))
         Type(Assets, "edtDeviceNO", "DT-02")
+        Type(Assets, "cbxDeviceStyle", "客梯")
         Click(Assets, "btnAdd_Click")
+        Assert.Equal({"DT-01", "货梯"}, {Find(Of TextBox)(Assets, "edtDeviceNO").Text, Find(Of ComboBox)(Assets, "cbxDeviceStyle").Text})
         Assert.Equal({"电梯", "电梯"}, Column(Assets, "dgvOwner", "DepartmentEx"))
         Find(Of DataGridView)(Assets, "dgvOwner").Rows(1).Selected = True
         Assert.Equal("DT-02", Find(Of TextBox)(Assets, "edtDeviceNO").Text)

@@ -109,9 +109,9 @@ Public Class WeChatTests
         Dim Reject = Review(List, "李四")
         Click(Reject, "Button2_Click_1")
         Dim Reason = Application.OpenForms.OfType(Of frm_Ownerreg3).Last
-        Find(Of TextBox)(Reason, "TextBox1").Text = "资料不符"
+        Find(Of TextBox)(Reason, "TextBox1").Text = "资料不符#3"
         Assert.Equal({"信息已推送"}, Click(Reason, "Button1_Click"))
-        Assert.Contains("keyword2:被拒绝|remark:拒绝理由：资料不符", G.WaitFor("HTTP GET /wpm/notify/trade?toUser=o2"))
+        Assert.Contains("keyword2:被拒绝|remark:拒绝理由：资料不符#3", G.WaitFor("HTTP GET /wpm/notify/trade?toUser=o2"))
         Assert.Equal(0, Count("wx_yezhu where weixin='o2'"))
         Assert.Equal(0L, Wpm("select count(*) from wpm_user where openid=@openid", "o2"))
         Assert.Single(Find(Of DataGridView)(List, "DataGridView1").Rows)
