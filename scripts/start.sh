@@ -41,7 +41,7 @@ export SUPREMA_FINGER_DIR=${SUPREMA_FINGER_DIR:-$HOME/.solledex/finger}
 mkdir -p "$SUPREMA_FINGER_DIR"
 # ---
 export LD_PRELOAD=$PWD/stubs/SerialCardWriter/bin/modemlines.so
-# Mail and SMS (issue 18): Debian's aiosmtpd on 127.0.0.1:2525 keeps each mail in the Maildir $data/mail; the SMS
+# Mail and SMS: Debian's aiosmtpd on 127.0.0.1:2525 keeps each mail in the Maildir $data/mail; the SMS
 # gateway stand-in on 127.0.0.1:7070 appends each message to $data/sms.log. Each starts unless its port answers.
 [ -f stubs/SmsGateway/bin/Debug/net10.0/SmsGateway.dll ] || dotnet build Solledex.slnx -nologo -v q
 mkdir -p "$data"
@@ -51,7 +51,7 @@ fi
 if ! (exec 3<>/dev/tcp/127.0.0.1/7070) 2>/dev/null; then
   dotnet stubs/SmsGateway/bin/Debug/net10.0/SmsGateway.dll --port 7070 --log "$data/sms.log" > "$data/smsgateway.log" 2>&1 &
 fi
-# WeChat service (issue 19): hosts entries and MariaDB with wpm, then the gateway stand-in on the configured
+# WeChat service: hosts entries and MariaDB with wpm, then the gateway stand-in on the configured
 # WeChat/Port unless something listens there. Requests typed into $data/wechat.in go to the program; the
 # gateway's output is in $data/wechat.log. Its app id and key: WECHAT_APPID, WECHAT_KEY.
 . scripts/wechat.sh

@@ -22,7 +22,7 @@ socat pty,link="$SERIALCARD_PORT",raw,echo=0 EXEC:"dotnet stubs/SerialCardWriter
 writer=$!
 trap 'kill $server $writer 2>/dev/null || true' EXIT
 for _ in $(seq 1 50); do [ -e "$SERIALCARD_PORT" ] && break; sleep 0.1; done
-# Mail and SMS (issue 18): Debian's aiosmtpd as the SMTP server, each mail kept in the Maildir $SMTP_MAILDIR, and the
+# Mail and SMS: Debian's aiosmtpd as the SMTP server, each mail kept in the Maildir $SMTP_MAILDIR, and the
 # SMS gateway stand-in, which appends each message to $SMSGATEWAY_LOG; both started unless the caller gives their ports.
 if [ -z "${SMTP_PORT:-}" ]; then
   SMTP_PORT=$(python3 -c 'import socket; s = socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
@@ -40,7 +40,7 @@ for p in "$SMTP_PORT" "$SMSGATEWAY_PORT"; do
   for _ in $(seq 1 100); do (exec 3<>"/dev/tcp/127.0.0.1/$p") 2>/dev/null && break; sleep 0.2; done
 done
 export SMTP_PORT SMTP_MAILDIR SMSGATEWAY_PORT SMSGATEWAY_LOG
-# WeChat service (issue 19): hosts entries, MariaDB with wpm (stopped again when started here).
+# WeChat service: hosts entries, MariaDB with wpm (stopped again when started here).
 . scripts/wechat.sh
 trap 'kill $server ${writer:-} ${hosts:-} 2>/dev/null || true; [ -z "$wpm_started" ] || service mariadb stop > /dev/null' EXIT
 runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48" -name xunit.console.exe)

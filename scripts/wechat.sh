@@ -1,4 +1,4 @@
-# The WeChat service's outside hosts (issue 19), sourced by test.sh and start.sh: the names the program
+# The WeChat service's outside hosts, sourced by test.sh and start.sh: the names the program
 # holds (service.example for the web service, db.example for its MariaDB) reach this machine, and
 # MariaDB holds the wpm database, its wpm_user table and the account frm_Ownerreg3 connects with.
 # MariaDB is started only when nothing listens on 3306; wpm_started is then set.
