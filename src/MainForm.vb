@@ -196,11 +196,11 @@ Public Class MainForm
                         MessageBox.Show("您无权限开启此窗口", frm.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Sub
                     Else
-                        Dim viacpi = TryCast(frm, Pool.IForm)
-                        If Not IsNothing(viacpi) Then
+                        Dim formWithRights = TryCast(frm, Pool.IForm)
+                        If Not IsNothing(formWithRights) Then
                             ' Only forms implementing Pool.IForm receive the right object. Other
                             ' forms open with read access alone.
-                            viacpi.SetRight(term)
+                            formWithRights.SetRight(term)
                         End If
                     End If
                 End If
@@ -248,9 +248,9 @@ Public Class MainForm
                         MessageBox.Show("您无权限开启此窗口", frm.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Sub
                     Else
-                        Dim viacpi = TryCast(frm, Pool.IForm)
-                        If Not IsNothing(viacpi) Then
-                            viacpi.SetRight(term)
+                        Dim formWithRights = TryCast(frm, Pool.IForm)
+                        If Not IsNothing(formWithRights) Then
+                            formWithRights.SetRight(term)
                         End If
                     End If
                 End If
