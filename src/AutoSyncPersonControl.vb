@@ -184,8 +184,6 @@ Public Class AutoSyncPersonControl
         Dim Cn As System.Data.Common.DbConnection = Nothing
 
         Try
-            _IsRunning = True
-
             Cn = DBFactory.CreateConnection
 
             Cn.Open()

@@ -30,15 +30,11 @@ Class PrintOwnerFee
             ' Shared and would otherwise fire once more for each earlier call.
             AddHandler printDoc.BeginPrint, AddressOf PrintDoc_BeginPrint
             AddHandler printDoc.PrintPage, AddressOf PrintDoc_PrintPage
-            ' Any result other than OK prints nothing further and detaches the handlers.
+            ' Any result other than OK prints nothing further.
             If Pool.Print.ShowPreview(PrintPreview) <> Windows.Forms.DialogResult.OK Then
-                RemoveHandler printDoc.BeginPrint, AddressOf PrintDoc_BeginPrint
-                RemoveHandler printDoc.PrintPage, AddressOf PrintDoc_PrintPage
                 Exit Sub
             End If
             printDoc.Print()
-            RemoveHandler printDoc.BeginPrint, AddressOf PrintDoc_BeginPrint
-            RemoveHandler printDoc.PrintPage, AddressOf PrintDoc_PrintPage
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
