@@ -30,9 +30,7 @@ Public Module Fixtures
     ''' <summary>Points Connection/* at a new database of the SQL Server stand-in, built by DBFactory.CreateDatabase.</summary>
     Public Sub NewDatabase()
         Dim Name As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 12)
-        Func.WriteConfig(New Dictionary(Of String, String) From {
-            {"ServerName", "127.0.0.1," & Environment.GetEnvironmentVariable("SQLSERVER_PORT")}, {"DatabaseName", "master"},
-            {"IsNT", "0"}, {"Account", "sa"}, {"Password", Encrypt.EncryptString("pw")}}, "Connection")
+        UseStandIn()
         Using Cn = DBFactory.CreateConnection()
             Cn.Open()
             Dim Cmd = Cn.CreateCommand
@@ -41,6 +39,13 @@ Public Module Fixtures
             DBFactory.CreateDatabase(Name, Cmd)
         End Using
         Func.WriteConfig("Connection/DatabaseName", Name)
+    End Sub
+
+    ''' <summary>Points Connection/* at the stand-in's master, whatever server an earlier test left in the config.</summary>
+    Public Sub UseStandIn()
+        Func.WriteConfig(New Dictionary(Of String, String) From {
+            {"ServerName", "127.0.0.1," & Environment.GetEnvironmentVariable("SQLSERVER_PORT")}, {"DatabaseName", "master"},
+            {"IsNT", "0"}, {"Account", "sa"}, {"Password", Encrypt.EncryptString("pw")}}, "Connection")
     End Sub
 
     Public Function Until(ByVal Condition As Func(Of Boolean)) As Boolean

@@ -33,6 +33,7 @@ Public Class StartTests
     ''' <summary>Points Connection/* at a new database that has nothing in it, as the start script creates it.</summary>
     Friend Shared Sub EmptyDatabase()
         Dim Name As String = "E" & Guid.NewGuid.ToString("N").Substring(0, 12)
+        UseStandIn()
         DBCommon.ExecuteNonQuery("CREATE DATABASE [" & Name & "]")
         Func.WriteConfig("Connection/DatabaseName", Name)
     End Sub
