@@ -1,5 +1,5 @@
-' Stand-in for the outside NetDVR IP camera snapshot SDK: every capture draws a new JPEG from its input
-' (camera address and time); no camera is contacted.
+' Stand-in for the outside NetDVR IP camera snapshot SDK: every capture draws a new JPEG in a colour of its own
+' for the camera address and names it by the address, the time and a running number; no camera is contacted.
 Imports System.Drawing.Imaging
 
 Namespace NetDVR
@@ -29,14 +29,13 @@ Namespace NetDVR
             Dim n = Threading.Interlocked.Increment(Count)
             Dim now = Date.Now
             Try
-                Using bmp As New Bitmap(640, 480), g = Graphics.FromImage(bmp), f As New Font(FontFamily.GenericSansSerif, 20), ms As New IO.MemoryStream
+                ' No text is drawn: the program captures on a thread-pool thread, and Mono's text drawing (Pango)
+                ' corrupts memory when it runs there beside the UI thread's.
+                Using bmp As New Bitmap(640, 480), g = Graphics.FromImage(bmp), ms As New IO.MemoryStream
                     ' A background colour of its own for each camera address.
                     Dim h = ip.GetAddressBytes().Aggregate(17, Function(a, b) (a * 31 + b) And &HFFFFFF)
                     g.Clear(Color.FromArgb(255, 40 + (h And &H7F), 40 + ((h >> 8) And &H7F), 40 + ((h >> 16) And &H7F)))
                     g.DrawRectangle(Pens.White, 10, 10, 619, 459)
-                    g.DrawString(String.Format("{0}:{1}", ip, p.Port), f, Brushes.White, 30, 40)
-                    g.DrawString(now.ToString("yyyy-MM-dd HH:mm:ss.fff"), f, Brushes.White, 30, 90)
-                    g.DrawString("#" & n, f, Brushes.White, 30, 140)
                     bmp.Save(ms, ImageFormat.Jpeg)
                     imageBytes = ms.ToArray()
                 End Using
