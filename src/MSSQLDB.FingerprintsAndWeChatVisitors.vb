@@ -184,7 +184,7 @@ Partial Class MSSQLDB
             If dtowner.Rows.Count > 0 Then
                 With dtowner.Rows(0)
                     ' A person row without a fee ratio counts as no car record at all.
-                    If String.IsNullOrEmpty(.Item("carFeeRatiobz")) Then
+                    If String.IsNullOrEmpty(.Item("carFeeRatiobz").ToString) Then
                         Return Nothing
                     End If
                     result = New DBData.CarPlace
@@ -301,7 +301,7 @@ Partial Class MSSQLDB
         Dim fdata As Byte() = Nothing
         If result IsNot DBNull.Value AndAlso Not IsNothing(result) Then
             Dim fms As New MemoryStream(result, False)
-            ReDim fdata(CInt(fms.Length))
+            ReDim fdata(CInt(fms.Length) - 1)
             fms.Read(fdata, 0, fdata.Length)
             fms.Seek(0, SeekOrigin.Begin)
 
@@ -316,7 +316,7 @@ Partial Class MSSQLDB
         Dim fdata As Byte() = Nothing
         If result IsNot DBNull.Value AndAlso Not IsNothing(result) Then
             Dim fms As New MemoryStream(result, False)
-            ReDim fdata(CInt(fms.Length))
+            ReDim fdata(CInt(fms.Length) - 1)
             fms.Read(fdata, 0, fdata.Length)
             fms.Seek(0, SeekOrigin.Begin)
 

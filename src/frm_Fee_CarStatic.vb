@@ -95,12 +95,12 @@ Public Class frm_Fee_CarStatic
                 txtUserName.Text = rw("UserName").ToString           '用户名
                 txtCardNo.Text = rw("CardNo").ToString           '卡号
                 txtCardExpireDate.Text = CDate(rw("CardExpireDate")).ToString("d") '卡有效期
-                txtCarNo.Text = rw("CarNo")
-                txtCarStyle.Text = rw("CarStyleString")
-                txtCarColor.Text = rw("CarColor")
-                txtPersonalPhone.Text = rw("PersonalPhone")
+                txtCarNo.Text = rw("CarNo").ToString
+                txtCarStyle.Text = rw("CarStyleString").ToString
+                txtCarColor.Text = rw("CarColor").ToString
+                txtPersonalPhone.Text = rw("PersonalPhone").ToString
                 txtCardState.Text = GetCardStatusString(rw("CardState"))   '卡状态
-                chkCheckExpire.Checked = rw("CheckExpire")
+                chkCheckExpire.Checked = Not IsDBNull(rw("CheckExpire")) AndAlso rw("CheckExpire")
                 Dim cp As DBData.CarPlace = DBStore.GetOneCarPlaceEntityByCarNo(txtCarNo.Text.Trim)
                 If Not IsNothing(cp) Then
                     txtCarPlaceNo.Text = cp.PlaceNo
@@ -112,7 +112,7 @@ Public Class frm_Fee_CarStatic
                     txtFee.Text = String.Empty
                 End If
                 CurrentDep = rw("Department").ToString
-                txtEmail.Text = rw("Email")
+                txtEmail.Text = rw("Email").ToString
                 txtMonthCount.Text = String.Empty
                 CarID = rw("ID")
                 ' The fee rate is cleared so the next calculation looks it up for this car.
@@ -268,8 +268,7 @@ Public Class frm_Fee_CarStatic
     ''' <summary>
     ''' Each port is probed by sending the clock-set command, so a successful probe also sets the
     ''' reader's clock. The port is closed before returning, so the caller must reopen it. If no
-    ''' port answers, the result is "COM1". An exception from Open ends the scan and goes to the
-    ''' caller's handler.
+    ''' port answers, the result is "COM1". A port that fails to open is skipped.
     ''' </summary>
     Private Function getBuletoothComport() As String
         For Each port As String In System.IO.Ports.SerialPort.GetPortNames()
@@ -282,7 +281,11 @@ Public Class frm_Fee_CarStatic
             SerialPort1.Parity = IO.Ports.Parity.None
             SerialPort1.ReadTimeout = 5000
             SerialPort1.WriteTimeout = 5000
-            SerialPort1.Open()
+            Try
+                SerialPort1.Open()
+            Catch
+                Continue For
+            End Try
             If SerialPort1.IsOpen Then
                 If setBuletoothTime() Then
                     SerialPort1.Close()
@@ -764,14 +767,19 @@ Public Class frm_Fee_CarStatic
             btnUnFee.Enabled = False
             btnReadCard.Enabled = False
             btnPrint.Enabled = False
+            btn_feeGongtan.Enabled = False
+            btn_feeGongtanUn.Enabled = False
+            btn_feeGongtanPrint.Enabled = False
         Else
             If Acc.WriteDatabase = False Then
                 btnFee.Enabled = False
                 btnFind.Enabled = False
                 btnUnFee.Enabled = False
                 btnReadCard.Enabled = False
+                btn_feeGongtan.Enabled = False
+                btn_feeGongtanUn.Enabled = False
             End If
-            If Acc.Print = False Then btnPrint.Enabled = False
+            If Acc.Print = False Then btnPrint.Enabled = False : btn_feeGongtanPrint.Enabled = False
         End If
     End Sub
 
@@ -782,6 +790,7 @@ Public Class frm_Fee_CarStatic
 
 #Region "公摊费"
     Private Sub btn_feeGongtan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feeGongtan.Click
+        If CarID <= 0 Then MessageBox.Show("请先选择车辆") : Exit Sub
         ' Staff confirm before the dates and the amount are checked.
         If MessageBox.Show("请确认输入的数据是否正确，真的开始缴费吗?" & ControlChars.CrLf & ControlChars.CrLf & CurrentDep, "确认", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             If edtfcIndate.Value.Date >= edtfcoutdate.Value.Date Then MsgBox("起缴日期不能大于等于截至日期") : Exit Sub

@@ -60,6 +60,15 @@ Partial Public Class frm_Fee_Company
             btnUnFee.Enabled = False
             btnReadCard.Enabled = False
             btnPrint.Enabled = False
+            btn_feeWater.Enabled = False
+            btn_feeWaterUn.Enabled = False
+            btn_feePower.Enabled = False
+            btn_feePowerUn.Enabled = False
+            btn_feeGongtan.Enabled = False
+            btn_feeGongtanUn.Enabled = False
+            btnPrintWater.Enabled = False
+            btnPrintPower.Enabled = False
+            btn_feeGongtanPrint.Enabled = False
             Exit Sub
         End If
 
@@ -68,10 +77,19 @@ Partial Public Class frm_Fee_Company
             btnFind.Enabled = False
             btnUnFee.Enabled = False
             btnReadCard.Enabled = False
+            btn_feeWater.Enabled = False
+            btn_feeWaterUn.Enabled = False
+            btn_feePower.Enabled = False
+            btn_feePowerUn.Enabled = False
+            btn_feeGongtan.Enabled = False
+            btn_feeGongtanUn.Enabled = False
         End If
 
         If Not Acc.Print Then
             btnPrint.Enabled = False
+            btnPrintWater.Enabled = False
+            btnPrintPower.Enabled = False
+            btn_feeGongtanPrint.Enabled = False
         End If
     End Sub
 
@@ -87,19 +105,23 @@ Partial Public Class frm_Fee_Company
                 edtscFeeValue.Text = "0"
             End If
 
-            If Double.Parse(edtFeeValue.Text) < Double.Parse(edtscFeeValue.Text) Then
-                edtFeeWaterValue.Text = Double.Parse(edtFeeValue.Text) + 10000.0 - Double.Parse(edtscFeeValue.Text)
+            If Pool.Func.strToDoubleDef(edtFeeValue.Text, 0) < Pool.Func.strToDoubleDef(edtscFeeValue.Text, 0) Then
+                edtFeeWaterValue.Text = Pool.Func.strToDoubleDef(edtFeeValue.Text, 0) + 10000.0 - Pool.Func.strToDoubleDef(edtscFeeValue.Text, 0)
             Else
-                edtFeeWaterValue.Text = Double.Parse(edtFeeValue.Text) - Double.Parse(edtscFeeValue.Text)
+                edtFeeWaterValue.Text = Pool.Func.strToDoubleDef(edtFeeValue.Text, 0) - Pool.Func.strToDoubleDef(edtscFeeValue.Text, 0)
             End If
 
-            Dim val1 As Double = Double.Parse(edtFeeWaterValue.Text)
-            Dim val2 As Double = Double.Parse(edtAmount.Text)
+            Dim val1 As Double = Pool.Func.strToDoubleDef(edtFeeWaterValue.Text, 0)
+            Dim val2 As Double = Pool.Func.strToDoubleDef(edtAmount.Text, 0)
             edtAmountTotal.Text = Format(val1 * val2, "0.00")
         End If
     End Sub
 
     Private Sub btn_feeWater_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feeWater.Click
+        If HouseID <= 0 Then
+            MessageBox.Show("请先选择物业")
+            Exit Sub
+        End If
         Dim confirm As DialogResult = MessageBox.Show("请确认输入的数据是否正确，真的开始缴费吗?" + vbCrLf + vbCrLf + CurrentDep, "确认", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
         If confirm = Windows.Forms.DialogResult.Yes Then
@@ -115,35 +137,35 @@ Partial Public Class frm_Fee_Company
             If String.IsNullOrEmpty(edtscchaobiaoDate.Text) Then
                 sql = "insert into DetailFeeOwnerWater" & _
                 "(HouseID,scchaobiaoDate,scFeeValue,chaobiaoDate,FeeValue,FeeWaterValue,Amount,AmountTotal,AddDate,Flag,Operator) values (" & _
-                    HouseID & "," & _
+                    "@p0," & _
                     "NULL," & _
-                    edtscFeeValue.Text & "," & _
-                    "'" & edtchaobiaoDate.Text & "'," & _
-                    edtFeeValue.Text & "," & _
-                    edtFeeWaterValue.Text & "," & _
-                    edtAmount.Text & "," & _
-                    edtAmountTotal.Text & "," & _
+                    "@p2," & _
+                    "@p3," & _
+                    "@p4," & _
+                    "@p5," & _
+                    "@p6," & _
+                    "@p7," & _
                     "getdate()" & "," & _
-                    "0" & ",'" & _
-                    Pool.Func.UserName & "'" & _
+                    "0" & "," & _
+                    "@p8" & _
                     ")"
             Else
                 sql = "insert into DetailFeeOwnerWater" & _
                 "(HouseID,scchaobiaoDate,scFeeValue,chaobiaoDate,FeeValue,FeeWaterValue,Amount,AmountTotal,AddDate,Flag,Operator) values (" & _
-                    HouseID & "," & _
-                    "'" & edtscchaobiaoDate.Text & "'," & _
-                    edtscFeeValue.Text & "," & _
-                    "'" & edtchaobiaoDate.Text & "'," & _
-                    edtFeeValue.Text & "," & _
-                    edtFeeWaterValue.Text & "," & _
-                    edtAmount.Text & "," & _
-                    edtAmountTotal.Text & "," & _
+                    "@p0," & _
+                    "@p1," & _
+                    "@p2," & _
+                    "@p3," & _
+                    "@p4," & _
+                    "@p5," & _
+                    "@p6," & _
+                    "@p7," & _
                      "getdate()" & "," & _
-                    "0" & ",'" & _
-                    Pool.Func.UserName & "'" & _
+                    "0" & "," & _
+                    "@p8" & _
                     ")"
             End If
-            Dim count As Integer = Pool.DBCommon.ExecuteNonQuery(sql)
+            Dim count As Integer = Pool.DBCommon.ExecuteNonQuery(sql, CLng(HouseID), edtscchaobiaoDate.Text, edtscFeeValue.Text, edtchaobiaoDate.Text, edtFeeValue.Text, edtFeeWaterValue.Text, edtAmount.Text, edtAmountTotal.Text, Pool.Func.UserName)
 
             If 1 = count Then
                 MsgBox("缴费成功")
@@ -246,6 +268,10 @@ Partial Public Class frm_Fee_Company
     End Sub
 
     Private Sub btn_feePower_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feePower.Click
+        If HouseID <= 0 Then
+            MessageBox.Show("请先选择物业")
+            Exit Sub
+        End If
         Dim confirm As DialogResult = MessageBox.Show("请确认输入的数据是否正确，真的开始缴费吗?" + vbCrLf + vbCrLf + CurrentDep, "确认", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
         If confirm = Windows.Forms.DialogResult.Yes Then
@@ -264,43 +290,45 @@ Partial Public Class frm_Fee_Company
             Dim sql As String = Nothing
             If String.IsNullOrEmpty(edtscchaobiaoDatePower.Text) Then
                 sql = "insert into DetailFeeOwnerPower(HouseID,scchaobiaoDate,scFeeValue,scFeeValueGu,chaobiaoDate,FeeValue,FeeValueGu,FeePowerValue,FeePowerValueGu,Amount,AmountGu,AmountTotal,AddDate,Flag,Operator) values (" & _
-                     HouseID & "," & _
+                     "@p0," & _
                      "NULL," & _
-                     edtscFeeValuePower.Text & "," & _
-                     edtscFeeValueGuPower.Text & "," & _
-                     "'" & edtchaobiaoDatePower.Text & "'," & _
-                     Pool.Func.strToDoubleDef(edtFeeValuePower.Text, 0) & "," & _
-                     Pool.Func.strToDoubleDef(edtFeeValueGuPower.Text, 0) & "," & _
-                     edtFeePowerValue.Text & "," & _
-                     edtFeePowerValueGu.Text & "," & _
-                     Pool.Func.strToDoubleDef(edtAmountPower.Text, 0) & "," & _
-                     Pool.Func.strToDoubleDef(edtAmountGuPower.Text, 0) & "," & _
-                     edtAmountTotalPower.Text & "," & _
+                     "@p2," & _
+                     "@p3," & _
+                     "@p4," & _
+                     "@p5," & _
+                     "@p6," & _
+                     "@p7," & _
+                     "@p8," & _
+                     "@p9," & _
+                     "@p10," & _
+                     "@p11," & _
                      "getdate()" & "," & _
-                    "0" & ",'" & _
-                    Pool.Func.UserName & "'" & _
+                    "0" & "," & _
+                    "@p12" & _
                      ")"
             Else
                 sql = "insert into DetailFeeOwnerPower(HouseID,scchaobiaoDate,scFeeValue,scFeeValueGu,chaobiaoDate,FeeValue,FeeValueGu,FeePowerValue,FeePowerValueGu,Amount,AmountGu,AmountTotal,AddDate,Flag,Operator) values (" & _
-                    HouseID & "," & _
-                    "'" & edtscchaobiaoDatePower.Text & "'," & _
-                    edtscFeeValuePower.Text & "," & _
-                    edtscFeeValueGuPower.Text & "," & _
-                   "'" & edtchaobiaoDatePower.Text & "'," & _
-                   Pool.Func.strToDoubleDef(edtFeeValuePower.Text, 0) & "," & _
-                   Pool.Func.strToDoubleDef(edtFeeValueGuPower.Text, 0) & "," & _
-                     edtFeePowerValue.Text & "," & _
-                     edtFeePowerValueGu.Text & "," & _
-                     Pool.Func.strToDoubleDef(edtAmountPower.Text, 0) & "," & _
-                     Pool.Func.strToDoubleDef(edtAmountGuPower.Text, 0) & "," & _
-                    edtAmountTotalPower.Text & "," & _
+                    "@p0," & _
+                    "@p1," & _
+                    "@p2," & _
+                    "@p3," & _
+                   "@p4," & _
+                   "@p5," & _
+                   "@p6," & _
+                     "@p7," & _
+                     "@p8," & _
+                     "@p9," & _
+                     "@p10," & _
+                    "@p11," & _
                      "getdate()" & "," & _
-                    "0" & ",'" & _
-                    Pool.Func.UserName & "'" & _
+                    "0" & "," & _
+                    "@p12" & _
                     ")"
             End If
 
-            Dim count As Integer = Pool.DBCommon.ExecuteNonQuery(sql)
+            Dim count As Integer = Pool.DBCommon.ExecuteNonQuery(sql, CLng(HouseID), edtscchaobiaoDatePower.Text, edtscFeeValuePower.Text, edtscFeeValueGuPower.Text, edtchaobiaoDatePower.Text, _
+                Pool.Func.strToDoubleDef(edtFeeValuePower.Text, 0), Pool.Func.strToDoubleDef(edtFeeValueGuPower.Text, 0), edtFeePowerValue.Text, edtFeePowerValueGu.Text, _
+                Pool.Func.strToDoubleDef(edtAmountPower.Text, 0), Pool.Func.strToDoubleDef(edtAmountGuPower.Text, 0), edtAmountTotalPower.Text, Pool.Func.UserName)
 
             If 1 = count Then
                 MsgBox("缴费成功")
@@ -367,6 +395,10 @@ Partial Public Class frm_Fee_Company
 #Region "公摊及其它"
 
     Private Sub btn_feeGongtan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feeGongtan.Click
+        If HouseID <= 0 Then
+            MessageBox.Show("请先选择物业")
+            Exit Sub
+        End If
         Dim confirm As DialogResult = MessageBox.Show("请确认输入的数据是否正确，真的开始缴费吗?" + vbCrLf + vbCrLf + CurrentDep, "确认", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
         If confirm = Windows.Forms.DialogResult.Yes Then
@@ -382,43 +414,43 @@ Partial Public Class frm_Fee_Company
             Dim sql As String = Nothing
             If (rbtn_others.Checked) Then
                 sql = "insert into DetaiFeeCommon(HouseID,fcIndate,fcOutdate,fcFee,adddate,flag,feeStyle,Operator) values (" & _
-                HouseID & "," & _
-                "'" & edtfcIndate.Text & "'," & _
-                "'" & edtfcoutdate.Text & "'," & _
-                "'" & edtfcFee.Text & "'," & _
+                "@p0," & _
+                "@p1," & _
+                "@p2," & _
+                "@p3," & _
                 "getdate()" & "," & _
                 "0" & _
-                ",'" & cbx_feeStyle.Text & "'," & _
-                "'" & Pool.Func.UserName & "'" & _
+                ",@p4," & _
+                "@p5" & _
                 ")"
             Else
                 If (rbtn_water.Checked) Then
 
                     sql = "insert into DetaiFeeCommon(HouseID,fcIndate,fcOutdate,fcFee,adddate,flag,feeStyle,Operator) values (" & _
-                    HouseID & "," & _
-                    "'" & edtfcIndate.Text & "'," & _
-                    "'" & edtfcoutdate.Text & "'," & _
-                    "'" & edtfcFee.Text & "'," & _
+                    "@p0," & _
+                    "@p1," & _
+                    "@p2," & _
+                    "@p3," & _
                     "getdate()" & "," & _
                     "0" & _
                     ",'" & "0" & "'," & _
-                    "'" & Pool.Func.UserName & "'" & _
+                    "@p5" & _
                     ")"
                 Else
                     sql = "insert into DetaiFeeCommon(HouseID,fcIndate,fcOutdate,fcFee,adddate,flag,feeStyle,Operator) values (" & _
-                      HouseID & "," & _
-                      "'" & edtfcIndate.Text & "'," & _
-                      "'" & edtfcoutdate.Text & "'," & _
-                      "'" & edtfcFee.Text & "'," & _
+                      "@p0," & _
+                      "@p1," & _
+                      "@p2," & _
+                      "@p3," & _
                       "getdate()" & "," & _
                       "0" & _
                       ",'" & "1" & "'," & _
-                      "'" & Pool.Func.UserName & "'" & _
+                      "@p5" & _
                       ")"
                 End If
             End If
 
-            Dim count As Integer = Pool.DBCommon.ExecuteNonQuery(sql)
+            Dim count As Integer = Pool.DBCommon.ExecuteNonQuery(sql, CLng(HouseID), edtfcIndate.Text, edtfcoutdate.Text, edtfcFee.Text, cbx_feeStyle.Text, Pool.Func.UserName)
 
             If 1 = count Then
                 MsgBox("缴费成功")
@@ -433,7 +465,7 @@ Partial Public Class frm_Fee_Company
     Private Sub btn_feeGongtanUn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feeGongtanUn.Click
         Dim sql As String = String.Empty
         If rbtn_others.Checked Then
-            sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & cbx_feeStyle.Text & "' and flag=0 order by AddDate DESC"
+            sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle=@p0 and flag=0 order by AddDate DESC"
         Else
             If rbtn_water.Checked Then
                 sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "0" & "' and flag=0 order by AddDate DESC"
@@ -441,7 +473,7 @@ Partial Public Class frm_Fee_Company
                 sql = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "1" & "' and flag=0 order by AddDate DESC"
             End If
         End If
-        Dim tbl As DataTable = Pool.DBCommon.GetDatatable(sql)
+        Dim tbl As DataTable = Pool.DBCommon.GetDatatable(sql, cbx_feeStyle.Text)
 
         If tbl.Rows.Count <= 0 Then
             MsgBox("无缴费记录")
@@ -468,7 +500,7 @@ Partial Public Class frm_Fee_Company
     Private Sub btn_feeGongtanPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feeGongtanPrint.Click
         Dim getSQL As String = String.Empty
         If rbtn_others.Checked Then
-            getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & cbx_feeStyle.Text & "' and flag=0 order by AddDate DESC"
+            getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle=@p0 and flag=0 order by AddDate DESC"
         Else
             If rbtn_water.Checked Then
                 getSQL = "select top 1 * from DetaiFeeCommon where HouseID=" & HouseID & " and feeStyle='" & "0" & "' and flag=0 order by AddDate DESC"
@@ -477,7 +509,7 @@ Partial Public Class frm_Fee_Company
             End If
         End If
 
-        Dim tbl As DataTable = Pool.DBCommon.GetDatatable(getSQL)
+        Dim tbl As DataTable = Pool.DBCommon.GetDatatable(getSQL, cbx_feeStyle.Text)
 
         If tbl.Rows.Count <= 0 Then
             MsgBox("无缴费记录")

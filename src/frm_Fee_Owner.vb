@@ -609,6 +609,15 @@ Public Class frm_Fee_Owner
             btnUnFee.Enabled = False
             btnReadCard.Enabled = False
             btnPrint.Enabled = False
+            btn_feeWater.Enabled = False
+            btn_feeWaterUn.Enabled = False
+            btn_feePower.Enabled = False
+            btn_feePowerUn.Enabled = False
+            btn_feeGongtan.Enabled = False
+            btn_feeGongtanUn.Enabled = False
+            btnPrintWater.Enabled = False
+            btnPrintPower.Enabled = False
+            btn_feeGongtanPrint.Enabled = False
             Exit Sub
         End If
         If Not Acc.WriteDatabase Then
@@ -616,9 +625,18 @@ Public Class frm_Fee_Owner
             btnFind.Enabled = False
             btnUnFee.Enabled = False
             btnReadCard.Enabled = False
+            btn_feeWater.Enabled = False
+            btn_feeWaterUn.Enabled = False
+            btn_feePower.Enabled = False
+            btn_feePowerUn.Enabled = False
+            btn_feeGongtan.Enabled = False
+            btn_feeGongtanUn.Enabled = False
         End If
         If Not Acc.Print Then
             btnPrint.Enabled = False
+            btnPrintWater.Enabled = False
+            btnPrintPower.Enabled = False
+            btn_feeGongtanPrint.Enabled = False
         End If
     End Sub
     Private Sub edtAmount_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles edtAmount.TextChanged, edtFeeValue.TextChanged
@@ -630,24 +648,28 @@ Public Class frm_Fee_Owner
             End If
 
 
-            If Double.Parse(edtFeeValue.Text) < Double.Parse(edtscFeeValue.Text) Then
+            If Pool.Func.strToDoubleDef(edtFeeValue.Text, 0) < Pool.Func.strToDoubleDef(edtscFeeValue.Text, 0) Then
                 ' A reading lower than last time is taken as the meter having wrapped past 10000.
                 ' For example, a previous reading of 9950 and a current one of 30 give 30 + 10000
                 ' - 9950 = 80 units.
-                edtFeeWaterValue.Text = Double.Parse(edtFeeValue.Text) + 10000 - Double.Parse(edtscFeeValue.Text)
+                edtFeeWaterValue.Text = Pool.Func.strToDoubleDef(edtFeeValue.Text, 0) + 10000 - Pool.Func.strToDoubleDef(edtscFeeValue.Text, 0)
             Else
-                edtFeeWaterValue.Text = Double.Parse(edtFeeValue.Text) - Double.Parse(edtscFeeValue.Text)
+                edtFeeWaterValue.Text = Pool.Func.strToDoubleDef(edtFeeValue.Text, 0) - Pool.Func.strToDoubleDef(edtscFeeValue.Text, 0)
             End If
 
             Dim a, b As Double
-            a = Double.Parse(edtFeeWaterValue.Text)
-            b = Double.Parse(edtAmount.Text)
+            a = Pool.Func.strToDoubleDef(edtFeeWaterValue.Text, 0)
+            b = Pool.Func.strToDoubleDef(edtAmount.Text, 0)
 
             edtAmountTotal.Text = Format(a * b, "0.00")
         End If
     End Sub
 
     Private Sub btn_feeWater_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feeWater.Click
+        If HouseID <= 0 Then
+            MessageBox.Show("请先选择物业")
+            Exit Sub
+        End If
         If MessageBox.Show("请确认输入的数据是否正确，真的开始缴费吗?" + vbCrLf + vbCrLf + CurrentDep, "确认", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             If (String.IsNullOrEmpty(edtAmount.Text) OrElse String.IsNullOrEmpty(edtFeeValue.Text) OrElse String.IsNullOrEmpty(edtFeeWaterValue.Text) OrElse String.IsNullOrEmpty(edtAmountTotal.Text)) Then
                 MsgBox("本次用水量、单价、总额不能为空")
@@ -749,6 +771,10 @@ Public Class frm_Fee_Owner
     End Sub
 
     Private Sub btn_feePower_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feePower.Click
+        If HouseID <= 0 Then
+            MessageBox.Show("请先选择物业")
+            Exit Sub
+        End If
         If MessageBox.Show("请确认输入的数据是否正确，真的开始缴费吗?" + vbCrLf + vbCrLf + CurrentDep, "确认", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             If (String.IsNullOrEmpty(edtAmountPower.Text) OrElse String.IsNullOrEmpty(edtFeeValuePower.Text)) And (String.IsNullOrEmpty(edtAmountGuPower.Text) OrElse String.IsNullOrEmpty(edtFeeValueGuPower.Text)) Then
                 MsgBox("本次用电量、单价不能为空")
@@ -810,6 +836,10 @@ Public Class frm_Fee_Owner
 
     End Sub
     Private Sub btn_feeGongtan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_feeGongtan.Click
+        If HouseID <= 0 Then
+            MessageBox.Show("请先选择物业")
+            Exit Sub
+        End If
         If MessageBox.Show("请确认输入的数据是否正确，真的开始缴费吗?" + vbCrLf + vbCrLf + CurrentDep, "确认", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             ' The start must be strictly before the end, and the total must be nonzero.
             If edtfcIndate.Value.Date >= edtfcoutdate.Value.Date Then

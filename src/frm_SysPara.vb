@@ -328,7 +328,7 @@ Public Class frm_SysPara
     ''' <summary>
     ''' Finds the writer by sending the current-PC-time frame to every port in turn. It returns the
     ''' first port that answers with success, or "COM1" if none does. A port that fails to open
-    ''' throws out of the loop, so the scan stops there.
+    ''' is skipped.
     ''' </summary>
     Private Function getBuletoothComport() As String
         Dim i1 As String
@@ -343,7 +343,11 @@ Public Class frm_SysPara
             SerialPort1.Parity = IO.Ports.Parity.None
             SerialPort1.ReadTimeout = 5000
             SerialPort1.WriteTimeout = 5000
-            SerialPort1.Open()
+            Try
+                SerialPort1.Open()
+            Catch
+                Continue For
+            End Try
             If SerialPort1.IsOpen Then
                 If setBuletoothTime() = True Then
                     SerialPort1.Close()

@@ -274,6 +274,34 @@ Public Class FeeTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheOtherFeesNeedAPropertyAndTheWriteRightTakeAnyTextInTheWaterSumAndANamedFeeMayHoldAQuote()
+        NewHouse(Shop:=True)
+        Dim Screen = Host(New frm_Fee_Company)
+        Using Screen.Parent
+            Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 1
+            Type(Screen, "edtFeeValue", "12", "edtAmount", "3")
+            Assert.Equal({"请先选择物业"}, Click(Screen, "btn_feeWater_Click", DialogResult.Yes))
+            Assert.Equal(0, Count("DetailFeeOwnerWater"))
+            PickHouse(Screen)
+            Type(Screen, "edtFeeValue", "12", "edtAmount", "3元")
+            Assert.Equal("0.00", Find(Of TextBox)(Screen, "edtAmountTotal").Text)
+            Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 3
+            Find(Of DateTimePicker)(Screen, "edtfcIndate").Value = #9/1/2026#
+            Find(Of DateTimePicker)(Screen, "edtfcoutdate").Value = #10/31/2026#
+            Find(Of RadioButton)(Screen, "rbtn_others").Checked = True
+            Type(Screen, "cbx_feeStyle", "Lily's 会所费", "edtfcFee", "80")
+            Assert.Equal("缴费成功", Click(Screen, "btn_feeGongtan_Click", DialogResult.Yes)(1))
+            Assert.Equal("撤销成功", Click(Screen, "btn_feeGongtanUn_Click", DialogResult.Yes)(1))
+            Assert.Equal(1, Count("DetaiFeeCommon where feeStyle=N'Lily''s 会所费' and fcFee=-80 and flag=2"))
+        End Using
+        Dim Payments = {"btn_feeWater", "btn_feeWaterUn", "btn_feePower", "btn_feePowerUn", "btn_feeGongtan", "btn_feeGongtanUn"}
+        For Each Reader As Form In {Host(New frm_Fee_Company, AppAccession.GetInstance(1)), Host(New frm_Fee_Owner, AppAccession.GetInstance(1))}
+            Assert.All(Payments, Sub(Name) Assert.False(Find(Of Button)(Reader, Name).Enabled, Name))
+            Reader.Parent.Dispose()
+        Next
+    End Sub
+
     ''' <summary>Fixed car 粤A12345 of 李四 on place A01 at rate 1 (1000 a year), card expiry checked, as the car screens store them.</summary>
     Private Shared Sub NewCar()
         Module1.DBStore.AddFeeRatioCar(New FeeRatioCar With {.FeeID = 1, .FeeName = "年租", .FeeValue = 1000, .CountNumber = 1, .CountUnit = FeeRatioCar.UnitDefine.Year, .Note = "年租 每1年应缴1000元"})
@@ -323,6 +351,29 @@ Public Class FeeTests
             Assert.Equal("撤销成功", Click(Screen, "btn_feeGongtanUn_Click", DialogResult.Yes)(1))
             Assert.Equal({"无缴费记录"}, Click(Screen, "btn_feeGongtanUn_Click"))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ASharedCarFeeNeedsACarAndGoesToTheCarPickedLastThoughItHasNoEmailRateOrExpiryCheck()
+        NewCar()
+        Module1.DBStore.AddOwner(New Owner With {.UserID = 3, .UserName = "王五", .DepType = Para.TypeOfPerson.HouseCar, .CarNo = "粤B54321"})
+        DBCommon.ExecuteNonQuery("update Persons set Email=NULL, CheckExpire=NULL, carFeeRatiobz=NULL where UserID=3")
+        Dim Screen = Host(New frm_Fee_CarStatic)
+        Using Screen.Parent
+            Find(Of TabControl)(Screen, "TabControl1").SelectedIndex = 1
+            Find(Of DateTimePicker)(Screen, "edtfcIndate").Value = #1/1/2026#
+            Find(Of DateTimePicker)(Screen, "edtfcoutdate").Value = #12/31/2026#
+            Type(Screen, "edtfcFee", "60")
+            Assert.Equal({"请先选择车辆"}, Click(Screen, "btn_feeGongtan_Click", DialogResult.Yes))
+            Search(Of frmFindOwner)(Screen, "CarNo", "粤A")
+            Search(Of frmFindOwner)(Screen, "CarNo", "粤B")
+            Assert.Equal({"粤B54321", ""}, Texts(Screen, "txtCarNo", "txtCarPlaceNo"))
+            Assert.Equal("缴费成功", Click(Screen, "btn_feeGongtan_Click", DialogResult.Yes)(1))
+            Assert.Equal(1, Count("DetaiFeeCommonStaticCar where HouseID=2 and fcFee=60"))
+        End Using
+        Dim Reader = Host(New frm_Fee_CarStatic, AppAccession.GetInstance(1))
+        Assert.False(Find(Of Button)(Reader, "btn_feeGongtan").Enabled)
+        Reader.Parent.Dispose()
     End Sub
 
     <Fact>

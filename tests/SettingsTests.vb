@@ -275,7 +275,13 @@ Public Class SettingsTests
             Find(Of ComboBox)(Screen, "cmbCar").SelectedIndex = 1
             Find(Of DateTimePicker)(Screen, "dtp_date").Value = New Date(2027, 3, 4)
             Find(Of DateTimePicker)(Screen, "dtp_time").Value = New Date(2000, 1, 1, 5, 6, 7)
-            Assert.Equal({"请在发卡器上放好蓝牙管理卡", "写校时卡成功"}, Click(Screen, "btn_writeblue_Click", DialogResult.Yes))
+            Dim NoDevice = "/dev/ttyUSB-none-" & Guid.NewGuid.ToString("N")
+            IO.File.WriteAllText(NoDevice, "")
+            Try
+                Assert.Equal({"请在发卡器上放好蓝牙管理卡", "写校时卡成功"}, Click(Screen, "btn_writeblue_Click", DialogResult.Yes))
+            Finally
+                IO.File.Delete(NoDevice)
+            End Try
             Assert.Equal({"card 197121", "timecard 2027-03-04 05:06:07"}, IO.File.ReadAllLines(CardFile))
             IO.File.Delete(CardFile)
             Assert.Equal({"请在发卡器上放好蓝牙管理卡", "写校时卡失败"}, Click(Screen, "btn_writeblue_Click", DialogResult.Yes))
