@@ -135,6 +135,7 @@ Public Class frm_wxsetting
                         Dim CreNo As String = request.content.CreNo
                         Dim Department As String = request.content.Department
                         Dim Time As DateTime = Date.Now
+                        DBStore.yezhuadd(Name, weixin, Sex, Phone, CreNo, Department, Time)
                         Dim response As check
                         response.cmd = "yezhu.regist.resp"
                         response.seq = seq
@@ -142,10 +143,6 @@ Public Class frm_wxsetting
                         Dim response_data = Newtonsoft.Json.JsonConvert.SerializeObject(response)
                         Dim bytes_data = str2byte(response_data)
                         send_data(bytes_data)
-                        Try
-                            DBStore.yezhuadd(Name, weixin, Sex, Phone, CreNo, Department, Time)
-                        Catch
-                        End Try
                     Catch
                         Dim response As check
                         response.cmd = "yezhu.regist.resp"
@@ -167,6 +164,7 @@ Public Class frm_wxsetting
                         note = note.Split("#")(0)
                         Dim regtime As DateTime = DateTime.Now
                         Dim openid As String = appId + CLng((DateTime.UtcNow - New DateTime(1970, 1, 1, 0, 0, 0, 0, DateTimeKind.Utc)).TotalMilliseconds).ToString()
+                        DBStore.fangkeadd(weixin, Name, Phone, note, snumber, time, openid, regtime)
                         Dim response As check
                         response.cmd = "fangke.regist.resp"
                         response.seq = seq
@@ -175,11 +173,10 @@ Public Class frm_wxsetting
                         Dim bytes_data = str2byte(response_data)
                         send_data(bytes_data)
                         Try
-                            DBStore.fangkeadd(weixin, Name, Phone, note, snumber, time, openid, regtime)
                             DBStore.fangkeupdatebyweixin(weixin)
                         Catch
                         End Try
-                        Dim openidurl As String = urlser + "/notify/trade?toUser=" + weixin + "&templateId=YOUR_TEMPLATE_ID&url=" + "https%3A%2F%2Fopen.weixin.qq.com%2Fconnect%2Foauth2%2Fauthorize%3Fappid%3DYOUR_WECHAT_APPID%26redirect_uri%3Dhttp%3A%2F%2Fservice.example%2Fwpm%2Fvisitor%2Finfo%2F" + appId + "%2F" + openid + "%26response_type%3Dcode%26scope%3Dsnsapi_userinfo%26state%3DSTATE%23wechat_redirect%0A" + "&content=first:" + DBStore.yezhunameget(weixin) + "|keyword1:" + Name + "的访客权限申请" + "|keyword2:" + "审核通过"
+                        Dim openidurl As String = urlser + "/notify/trade?toUser=" + WebUtility.UrlEncode(weixin) + "&templateId=YOUR_TEMPLATE_ID&url=" + "https%3A%2F%2Fopen.weixin.qq.com%2Fconnect%2Foauth2%2Fauthorize%3Fappid%3DYOUR_WECHAT_APPID%26redirect_uri%3Dhttp%3A%2F%2Fservice.example%2Fwpm%2Fvisitor%2Finfo%2F" + appId + "%2F" + openid + "%26response_type%3Dcode%26scope%3Dsnsapi_userinfo%26state%3DSTATE%23wechat_redirect%0A" + "&content=first:" + WebUtility.UrlEncode(DBStore.yezhunameget(weixin)) + "|keyword1:" + WebUtility.UrlEncode(Name) + "的访客权限申请" + "|keyword2:" + "审核通过"
                         Dim req As HttpWebRequest
                         req = DirectCast(HttpWebRequest.Create(openidurl), HttpWebRequest)
                         req.Method = "GET"
@@ -208,6 +205,7 @@ Public Class frm_wxsetting
                         Dim weixin As String = request.content.weixin
                         Dim note As String = request.content.note
                         Dim time As DateTime = DateTime.Now
+                        DBStore.baoxiuadd(weixin, note, time)
                         Dim response As check
                         response.cmd = "baoxiu.submit.resp"
                         response.seq = seq
@@ -216,7 +214,6 @@ Public Class frm_wxsetting
                         Dim bytes_data = str2byte(response_data)
                         send_data(bytes_data)
                         Try
-                            DBStore.baoxiuadd(weixin, note, time)
                             DBStore.baoxiuupdatebyweixin(weixin)
                         Catch
                         End Try
@@ -234,6 +231,9 @@ Public Class frm_wxsetting
                         Dim request As fangkesubmit = Newtonsoft.Json.JsonConvert.DeserializeObject(Of fangkesubmit)(data)
                         Dim weixin As String = request.content.weixin
                         Dim cardNo As String = request.content.cardNo
+                        If DBStore.yezhuweixinget2(cardNo) <> weixin Then
+                            DBStore.Updatafangkeweixin(weixin, cardNo)
+                        End If
                         Dim response As check
                         response.cmd = "fangke.submit.resp"
                         response.seq = seq
@@ -241,9 +241,6 @@ Public Class frm_wxsetting
                         Dim response_data = Newtonsoft.Json.JsonConvert.SerializeObject(response)
                         Dim bytes_data = str2byte(response_data)
                         send_data(bytes_data)
-                        If DBStore.yezhuweixinget2(cardNo) <> weixin Then
-                            DBStore.Updatafangkeweixin(weixin, cardNo)
-                        End If
                     Catch
                         Dim response As check
                         response.cmd = "fangke.submit.resp"
@@ -261,12 +258,10 @@ Public Class frm_wxsetting
                         Dim response As check
                         response.cmd = "fangke.auth.resp"
                         response.seq = seq
-                        response.res = "success"
-                        Dim response_data = Newtonsoft.Json.JsonConvert.SerializeObject(response)
-                        Dim bytes_data = str2byte(response_data)
-                        send_data(bytes_data)
+                        response.res = "failure"
                         If DBStore.fangkeopendoor(weixin) Then
                             If DBStore.fangkedoorid(Convert.ToInt32(uid)) Then
+                                response.res = "success"
                                 '开门
                                 Dim request2 = New SemacV14.Request.PulseOpenDoorRequest(Convert.ToInt32(uid), SemacV14.Define.DoorNo.ALL)
                                 Dim channelIDX = Terminal.GetChannelID(Convert.ToInt32(uid))
@@ -280,6 +275,9 @@ Public Class frm_wxsetting
                             End If
 
                         End If
+                        Dim response_data = Newtonsoft.Json.JsonConvert.SerializeObject(response)
+                        Dim bytes_data = str2byte(response_data)
+                        send_data(bytes_data)
                     Catch
                         Dim response As check
                         response.cmd = "fangke.auth.resp"
@@ -334,6 +332,10 @@ Public Class frm_wxsetting
                         Dim group02 As String = request.content.group02
                         Dim group03 As String = request.content.group03
                         Dim time As DateTime = DateTime.Now
+                        Dim houseid = DBStore.getyezhuhouseid(weixin)
+                        DBStore.housefeeadd(houseid, group01, time11)
+                        DBStore.shuifeeadd(houseid, group02, time02, time12)
+                        DBStore.dianfeeadd(houseid, group03, time03, time13)
                         Dim response As check
                         response.cmd = "zhangdan.submit.resp"
                         response.seq = seq
@@ -341,11 +343,6 @@ Public Class frm_wxsetting
                         Dim response_data = Newtonsoft.Json.JsonConvert.SerializeObject(response)
                         Dim bytes_data = str2byte(response_data)
                         send_data(bytes_data)
-
-                        Dim houseid = DBStore.getyezhuhouseid(weixin)
-                        DBStore.housefeeadd(houseid, group01, time11)
-                        DBStore.shuifeeadd(houseid, group02, time02, time12)
-                        DBStore.dianfeeadd(houseid, group03, time03, time13)
 
                     Catch
                         Dim response As check

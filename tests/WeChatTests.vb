@@ -127,9 +127,12 @@ Public Class WeChatTests
         G.Ask(Applicant("o3", "张三"))
         Assert.Contains("""res"":""success""", G.Ask("fangke.regist {""weixin"":""o3"",""Name"":""王五"",""Phone"":""137"",""time"":""" & Now.ToString("yyyy-MM-ddTHH:mm:ss") & """,""note"":""送货#$粤B1""}"))
         Assert.Contains("content=first:张三|keyword1:王五的访客权限申请|keyword2:审核通过", G.WaitFor("HTTP GET /wpm/notify/trade?toUser=o3"))
+        G.Ask("fangke.regist {""weixin"":""o3"",""Name"":""王五#2"",""Phone"":""137"",""time"":""" & Now.ToString("yyyy-MM-ddTHH:mm:ss") & """,""note"":""送货#$粤B2""}")
+        Assert.Contains("keyword1:王五#2的访客权限申请|keyword2:审核通过", G.WaitFor("HTTP GET /wpm/notify/trade?toUser=o3"))
         Dim OpenId = CStr(DBCommon.ExecuteScalar("select card from wx_fangke where visitorname=N'王五' and UserName=N'张三' and car=N'粤B1'"))
         G.Ask("fangke.submit {""cardNo"":""" & OpenId & """,""weixin"":""v3""}")
         Using T = LineClient.Connect(33, False)
+            Assert.Contains("""res"":""failure""", G.Ask("fangke.auth {""uid"":""33"",""weixin"":""v4""}"))
             Dim Reply As String = Nothing
             Doing(Sub() Reply = G.Ask("fangke.auth {""uid"":""33"",""weixin"":""v3""}"))
             Assert.Contains("""res"":""success""", Reply)
