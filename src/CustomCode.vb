@@ -130,8 +130,8 @@ Public Class WelsarexEventCenter
             Dim p As New NetDVR.Para
             p.IP = ipaddress
             p.Port = 8000
-            p.UserName = "admin"
-            p.Password = "12345"
+            p.UserName = Pool.Func.GetNodeValue("Camera/UserName")
+            p.Password = Pool.Func.GetNodeValue("Camera/Password")
             Dim image As System.Drawing.Image
             image = Nothing
             Dim bmpName As String
